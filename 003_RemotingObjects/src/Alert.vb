@@ -1,0 +1,257 @@
+Option Strict On
+Imports System
+Imports System.Collections
+Imports System.Data
+Imports System.Windows.Forms
+
+<Serializable()> _
+Public Class Alert
+    Implements System.Runtime.Serialization.ISerializable, IRecord
+
+    Private _employeeID As Integer
+    Public Event EmployeeIDChanged As EventHandler
+    Private _primaryKey As Integer
+    Public Event PrimaryKeyChanged As EventHandler
+    Private _employeeStatusID As Integer
+    Public Event EmployeeStatusIDChanged As EventHandler
+    Private _departmentID As Integer
+    Public Event DepartmentIDChanged As EventHandler
+    Private _description As String
+    Public Event DescriptionChanged As EventHandler
+    Private _employee As DataRecord2
+    Private _employeeStatus As EmployeeStatus2
+    Private _isDirty As Boolean
+
+    Public Property PrimaryKey() As Integer
+        Get
+            Return Me._primaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            If Me._primaryKey = Value Then Exit Property
+            Me._primaryKey = Value
+            Me.IsDirty = True
+            RaiseEvent PrimaryKeyChanged(Me, New EventArgs())
+        End Set
+    End Property
+
+    Public Property DepartmentID() As Integer
+        Get
+            Return Me._departmentID
+        End Get
+        Set(ByVal Value As Integer)
+            If Me._departmentID = Value Then Exit Property
+            Me._departmentID = Value
+            Me.IsDirty = True
+            RaiseEvent DepartmentIDChanged(Me, New EventArgs())
+        End Set
+    End Property
+
+    Public Property EmployeeID() As Integer
+        Get
+            Return Me._employeeID
+        End Get
+        Set(ByVal Value As Integer)
+            If Me._employeeID = Value Then Exit Property
+            Me._employeeID = Value
+            Me.IsDirty = True
+            RaiseEvent EmployeeIDChanged(Me, New EventArgs())
+        End Set
+    End Property
+
+    Public Property EmployeeStatusID() As Integer
+        Get
+            Return Me._employeeStatusID
+        End Get
+        Set(ByVal Value As Integer)
+            If Me._employeeStatusID = Value Then Exit Property
+            Me._employeeStatusID = Value
+            Me.IsDirty = True
+            RaiseEvent EmployeeStatusIDChanged(Me, New EventArgs())
+        End Set
+    End Property
+
+    Public Property Description() As String
+        Get
+            Return Me._description
+        End Get
+        Set(ByVal Value As String)
+            If Value = Me._description Then Exit Property
+            Me._description = Value
+            Me.IsDirty = True
+            RaiseEvent DescriptionChanged(Me, New EventArgs())
+        End Set
+    End Property
+
+    Public Property Employee() As DataRecord2
+        Get
+            Return Me._employee
+        End Get
+        Set(ByVal Value As DataRecord2)
+            Me._employee = Value
+            Me.EmployeeID = Value.PrimaryKey
+        End Set
+    End Property
+
+    Public Property EmployeeStatus() As EmployeeStatus2
+        Get
+            Return Me._employeeStatus
+        End Get
+        Set(ByVal Value As EmployeeStatus2)
+            Me._employeeStatus = Value
+            Me.EmployeeStatusID = Value.PrimaryKey
+        End Set
+    End Property
+
+    Public Property IsDirty() As Boolean
+        Get
+            Return Me._isDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            Me._isDirty = Value
+        End Set
+    End Property
+
+    Public Sub CopyFrom(ByVal source As Alert)
+        Me._employeeID = source.EmployeeID
+        Me._primaryKey = source.PrimaryKey
+        Me._employeeStatusID = source.EmployeeStatusID
+        Me._departmentID = source.DepartmentID
+        Me._description = source.Description
+        Me._employee = source.Employee
+        Me._employeeStatus = source.EmployeeStatus
+        Me._isDirty = source.IsDirty
+    End Sub
+
+    Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+        Return (Me.PrimaryKey > 0)
+    End Function
+
+    Public Overrides Function ToString() As String
+        Return Me.Description()
+    End Function
+
+    Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+        Me._employeeID = CInt(drRecord(""))
+        Me._primaryKey = CInt(drRecord(""))
+        Me._employeeStatusID = CInt(drRecord(""))
+        Me._departmentID = CInt(drRecord(""))
+        Me._description = CStr(DataHelper.ReplaceDbNull(drRecord(""), Nothing))
+        Me.IsDirty = False
+    End Sub
+
+    Public Sub New()
+        Me._employeeID = 0
+        Me._primaryKey = 0
+        Me._employeeStatusID = 0
+        Me._departmentID = 0
+        Me._description = String.Empty
+        Me._employee = New DataRecord2
+        Me._employeeStatus = New EmployeeStatus2
+        Me._isDirty = False
+        Me.IsDirty = True
+    End Sub
+
+    Public Sub New(ByVal drRecord As DataRow)
+        Me._employeeID = 0
+        Me._primaryKey = 0
+        Me._employeeStatusID = 0
+        Me._departmentID = 0
+        Me._description = String.Empty
+        Me._employee = New DataRecord2
+        Me._employeeStatus = New EmployeeStatus2
+        Me._isDirty = False
+        FillData(drRecord)
+    End Sub
+
+    Public Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        Me._employeeID = 0
+        Me._primaryKey = 0
+        Me._employeeStatusID = 0
+        Me._departmentID = 0
+        Me._description = String.Empty
+        Me._employee = New DataRecord2
+        Me._employeeStatus = New EmployeeStatus2
+        Me._isDirty = False
+        Try
+            Me._employeeID = CInt(info.GetValue("", GetType(Integer)))
+            Me._primaryKey = CInt(info.GetValue("", GetType(Integer)))
+            Me._employeeStatusID = CInt(info.GetValue("", GetType(Integer)))
+            Me._departmentID = CInt(info.GetValue("", GetType(Integer)))
+            Me._description = CStr(info.GetValue("", GetType(String)))
+            Me._employee = DirectCast(info.GetValue("", GetType(DataRecord2)), DataRecord2)
+            Me._employeeStatus = DirectCast(info.GetValue("", GetType(EmployeeStatus2)), EmployeeStatus2)
+            Me._isDirty = CBool(info.GetValue("", GetType(Boolean)))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
+        info.AddValue("", Me._employeeID)
+        info.AddValue("", Me._primaryKey)
+        info.AddValue("", Me._employeeStatusID)
+        info.AddValue("", Me._departmentID)
+        info.AddValue("", Me._description)
+        info.AddValue("", Me._employee)
+        info.AddValue("", Me._employeeStatus)
+        info.AddValue("", Me._isDirty)
+    End Sub
+
+    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+        FillData(DataRow)
+    End Sub
+
+    Public Function CreateNew() As IRecord Implements IRecord.CreateNew
+        Return New Alert
+    End Function
+
+    Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
+        CopyFrom(DirectCast(ClassObject, Alert))
+    End Sub
+
+    Public Function TableName() As String Implements IRecord.TableName
+        Return "[Alerts]"
+    End Function
+End Class
+
+<Serializable()> _
+Public Class AlertCollection
+    Inherits System.Collections.CollectionBase
+    Implements IRecordCollection
+
+    Public Event CollectionChanged As EventHandler
+
+    Public Sub Add(ByVal newAlert As Alert)
+        Me.List.Add(newAlert)
+        RaiseEvent CollectionChanged(Me, New EventArgs())
+    End Sub
+
+    Default Public Property Item(ByVal AlertID As Integer) As Alert
+        Get
+            For Each currentAlert As Alert In Me.List
+                Select Case currentAlert.PrimaryKey
+                    Case AlertID
+                        Return currentAlert
+                End Select
+            Next
+            Return CType(Nothing, Alert)
+        End Get
+        Set(ByVal Value As Alert)
+            For Each currentAlert As Alert In Me.List
+                If currentAlert.PrimaryKey = AlertID Then currentAlert.CopyFrom(Value)
+            Next
+        End Set
+    End Property
+
+    Public Property ItemAt(ByVal Index As Integer) As Alert
+        Get
+            Return CType(Me.List(Index), Alert)
+        End Get
+        Set(ByVal Value As Alert)
+            Me.List(Index) = Value
+        End Set
+    End Property
+
+    Private Sub Add(ByVal newObject As RemotingObjects.IRecord) Implements RemotingObjects.IRecordCollection.Add
+        Add(DirectCast(newObject, Alert))
+    End Sub
+End Class

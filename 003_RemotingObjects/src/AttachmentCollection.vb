@@ -1,0 +1,51 @@
+<Serializable()> Public Class AttachmentCollection
+    Inherits CollectionBase
+    Implements IRecordCollection
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    Public Sub AddItem(ByVal object_new As Attachment)
+        List.Add(object_new)
+    End Sub
+
+    Public Function TotalSize() As Long
+        Dim AttachmentItem As Attachment
+        Dim TotalLength As Long = 0
+
+        For Each AttachmentItem In Me
+            TotalLength += AttachmentItem.Data.Length
+        Next
+
+        Return TotalLength
+    End Function
+
+
+    ' Using a PrimaryKey (ID) as our index
+    Default Public Property Item(ByVal AttachmentID As Integer) As Attachment
+        Get
+            For Each obj As Attachment In List
+                If obj.PrimaryKey = AttachmentID Then
+                    Return obj
+                End If
+            Next
+        End Get
+        Set(ByVal value As Attachment)
+            For Each obj As Attachment In List
+                If obj.PrimaryKey = AttachmentID Then
+                    obj.CopyFrom(value)
+                End If
+            Next
+        End Set
+    End Property
+
+#Region "IRecordCollection implementation"
+
+    Private Sub IRecordCollection_Add(ByVal NewObject As IRecord) Implements IRecordCollection.Add
+        AddItem(CType(NewObject, Attachment))
+    End Sub
+
+#End Region
+
+End Class

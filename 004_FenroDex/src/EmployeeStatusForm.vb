@@ -1,0 +1,152 @@
+Public Class EmployeeStatusForm
+
+    Private _employeeStatus As New RemotingObjects.__nc6cf93c7f95f0dbca5575135() 'this is our object
+    Private _loading As Boolean = False
+    Private _pendingSelectionId As Integer
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub EmployeeStatusForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadCombos()
+        If EmployeeStatusComboBox.Items.Count > 0 Then
+            _employeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+        Else
+            _employeeStatus = New RemotingObjects.__nc6cf93c7f95f0dbca5575135
+        End If
+        LoadObjectValues()
+        If _pendingSelectionId > 0 Then
+            StaffHelpers.SelectItemByKey(EmployeeStatusComboBox, _pendingSelectionId)
+        End If
+    End Sub
+
+    Private Sub LoadCombos()
+        Dim Statuses As RemotingObjects.EmployeeStatusList
+        Dim Status As RemotingObjects.__nc6cf93c7f95f0dbca5575135
+        Dim col As ComboBox.ObjectCollection = Nothing
+        _loading = True
+
+        Statuses = AppState.EmployeeService.GetEmployeeStatuses("")
+
+        col = EmployeeStatusComboBox.Items
+        col.Clear()
+        For Each Status In Statuses
+            col.Add(Status)
+        Next
+        If EmployeeStatusComboBox.Items.Count > 0 Then
+            EmployeeStatusComboBox.SelectedIndex = 0
+        End If
+
+        _loading = False
+    End Sub
+
+    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.Close()
+    End Sub
+
+    Private Sub NewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        _employeeStatus = New RemotingObjects.__nc6cf93c7f95f0dbca5575135
+        EmployeeStatusComboBox.SelectedIndex = -1
+        LoadObjectValues()
+        DescriptionTextBox.Focus()
+    End Sub
+
+    Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        Save()
+    End Sub
+
+    Private Function ConfirmSaveChanges() As Boolean
+        If Not _employeeStatus Is Nothing Then
+            SetControlValues()
+            If _employeeStatus.__n640efdd5e8cf93d6f4348fbd Then
+                Select Case MsgBox("Current Record Will be lost.  Do you want to save it?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Save Changes")
+                    Case MsgBoxResult.Yes
+                        Return Save()
+                    Case MsgBoxResult.No
+                        Return True
+                    Case Else
+                        Return False
+                End Select
+            End If
+            Return True
+        End If
+        Return False
+    End Function
+
+    Private Sub EmployeeStatusComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmployeeStatusComboBox.SelectedIndexChanged
+        If _loading = True Then Return
+        If EmployeeStatusComboBox.SelectedItem Is Nothing OrElse _
+          ConfirmSaveChanges() = False Then
+            Exit Sub
+        Else
+            _employeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+            LoadObjectValues()
+        End If
+    End Sub
+
+    Private Function Save() As Boolean
+        Dim obj As RemotingObjects.__ne290466e5334e21ceda32dec
+        Try
+            SetControlValues()
+            If Not _employeeStatus Is Nothing Then
+                If Not _employeeStatus.__n640efdd5e8cf93d6f4348fbd Then
+                Else
+                    obj = AppState.EmployeeService.SaveObject(_employeeStatus)
+                    _employeeStatus = CType(obj, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+                    StaffHelpers.AddOrUpdateItem(EmployeeStatusComboBox, _employeeStatus)
+                    EmployeeStatusComboBox.SelectedItem = _employeeStatus
+                End If
+            End If
+            Return True
+        Catch ex As ApplicationException
+            MsgBox(ex.Message)
+            Return False
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Return False
+        End Try
+    End Function
+
+    Private Sub DeleteButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+        DeleteEmployeeStatus()
+    End Sub
+
+    Private Sub SetControlValues()
+        _employeeStatus.Description = DescriptionTextBox.Text
+        _employeeStatus.__nf28e02e563758cdb8a08e981 = AvailableCheckBox.Checked
+        _employeeStatus.__n74ca8edb417e3c83539ce1b5 = RequireDueBackTimeCheckBox.Checked
+        _employeeStatus.__n53b88e75f2ecb44ad6ed390f = RecordStatusCheckBox.Checked
+        _employeeStatus.__n02aa1384988a8c8287c4aea2 = RecordAsInCheckBox.Checked
+    End Sub
+
+    Private Sub LoadObjectValues()
+        DescriptionTextBox.Text = _employeeStatus.Description
+        AvailableCheckBox.Checked = _employeeStatus.__nf28e02e563758cdb8a08e981
+        RequireDueBackTimeCheckBox.Checked = _employeeStatus.__n74ca8edb417e3c83539ce1b5
+        RecordStatusCheckBox.Checked = _employeeStatus.__n53b88e75f2ecb44ad6ed390f
+        RecordAsInCheckBox.Checked = _employeeStatus.__n02aa1384988a8c8287c4aea2
+    End Sub
+
+    Public Sub SetPendingSelection(ByVal oid As Integer)
+        _pendingSelectionId = oid
+    End Sub
+
+    Private Sub ReloadObjectValues()
+        LoadObjectValues()
+    End Sub
+
+    Private Sub DeleteEmployeeStatus()
+        If Not EmployeeStatusComboBox.SelectedItem Is Nothing Then
+            Dim Status As RemotingObjects.__nc6cf93c7f95f0dbca5575135 = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+            Try
+                AppState.EmployeeService.DeleteObject(Status)
+                StaffHelpers.RemoveItemFromList(EmployeeStatusComboBox, Status)
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,147 @@
+Imports RemotingObjects
+
+Public Class ReminderForm2
+
+    Public Delegate Sub ReminderSavedHandler(ByVal Reminder As __nedadddc6e5a309cbd44eab46)
+    Public Delegate Sub ReminderChangedHandler(ByVal Reminder As __nedadddc6e5a309cbd44eab46)
+
+    Public Sub New(ByVal Reminder As __nedadddc6e5a309cbd44eab46)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        _9ce8b5b72c291294 = Reminder
+
+    End Sub
+
+#Region " Events "
+
+    ''' <summary>
+    ''' The ReminderSaved event is raised whenever an existing reminder is saved successfully.
+    ''' </summary>
+    Public Event ReminderSaved As ReminderSavedHandler
+
+    ''' <summary>
+    ''' The ReminderChanged event is raised whenever a new reminder is saved successfully.
+    ''' </summary>
+    Public Event ReminderChanged As ReminderChangedHandler
+#End Region
+
+#Region " Methods "
+
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OkButton.Click
+
+        If sender Is OkButton Then 'Save
+
+            If _9ce8b5b72c291294.ReminderID = 0 Then
+                If Me.AddReminder() Then
+                    Close()
+                End If
+            Else
+                If Me.UpdateReminder() Then
+                    Close()
+                End If
+            End If
+
+        Else
+            Close()
+        End If
+
+    End Sub
+
+    Private Function UpdateReminder() As Boolean
+        With _9ce8b5b72c291294
+            .__n69b33b63d6f8ae29955bebe1 = ReminderDatePicker.Value.ToString
+            .__na92244f349983e942a974a3e = AppState.ha.EmployeeID
+            .Subject = SubjectTextBox.Text
+            .__n2e8ec93dd4ddf38d477b49be = BodyEditor.RtfContent
+            .__n4f19008c488c3d66a70a321d = DisplayCheckBox.Checked
+            .__ncb84194dbea2bf7a03e76bf4 = CommandLineTextBox.Text
+            .__n50cf00b6b4645fa6543e7f47 = ParametersTextBox.Text
+            .__n2314da29d88e3c2d2f005944 = EnabledCheckBox.Checked
+        End With
+
+        Try
+            _9ce8b5b72c291294 = AppState.EmployeeService.SaveObject(_9ce8b5b72c291294)
+            RaiseEvent ReminderSaved(_9ce8b5b72c291294)
+            Return True
+        Catch ex As ApplicationException
+            MsgBox(ex.Message)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Function
+
+
+    Private Function AddReminder() As Boolean
+        With _9ce8b5b72c291294
+            .__n69b33b63d6f8ae29955bebe1 = ReminderDatePicker.Value.ToString
+            .__na92244f349983e942a974a3e = AppState.ha.EmployeeID
+            .Subject = SubjectTextBox.Text
+            .__n2e8ec93dd4ddf38d477b49be = BodyEditor.RtfContent
+            .__n4f19008c488c3d66a70a321d = DisplayCheckBox.Checked
+            .__ncb84194dbea2bf7a03e76bf4 = CommandLineTextBox.Text
+            .__n50cf00b6b4645fa6543e7f47 = ParametersTextBox.Text
+            .__n2314da29d88e3c2d2f005944 = EnabledCheckBox.Checked
+        End With
+
+        Try
+            _9ce8b5b72c291294 = AppState.EmployeeService.SaveObject(_9ce8b5b72c291294)
+            RaiseEvent ReminderChanged(_9ce8b5b72c291294)
+            Return True
+        Catch ex As ApplicationException
+            MsgBox(ex.Message)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Function
+
+    Private Sub fm_NewReminder_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+
+        If _9ce8b5b72c291294.ReminderID = 0 Then
+            ReminderDatePicker.Value = Now.AddHours(1)
+        Else
+            LoadReminder()
+        End If
+
+    End Sub
+
+    Private Sub LoadReminder()
+        BodyEditor.RtfContent = _9ce8b5b72c291294.__n2e8ec93dd4ddf38d477b49be
+        With Me
+            SubjectTextBox.Text = ._9ce8b5b72c291294.Subject
+            ReminderDatePicker.Value = ._9ce8b5b72c291294.__n69b33b63d6f8ae29955bebe1
+            DisplayCheckBox.Checked = ._9ce8b5b72c291294.__n4f19008c488c3d66a70a321d
+            CommandLineTextBox.Text = ._9ce8b5b72c291294.__ncb84194dbea2bf7a03e76bf4
+            ParametersTextBox.Text = ._9ce8b5b72c291294.__n50cf00b6b4645fa6543e7f47
+            EnabledCheckBox.Checked = ._9ce8b5b72c291294.__n2314da29d88e3c2d2f005944
+        End With
+
+    End Sub
+
+    Private Sub btnSave_Enter(ByVal sender As Object, ByVal e As EventArgs)
+        Me.AcceptButton = OkButton
+    End Sub
+
+    Private Sub btnSave_Leave(ByVal sender As Object, ByVal e As EventArgs)
+        Me.AcceptButton = Nothing
+    End Sub
+
+    Private Sub btnFindApp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FindAppButton.Click
+        Dim dlgFile As New OpenFileDialog
+        With dlgFile
+            .Filter = "All Files (*.*)|*.*"
+            .Title = "Select your application"
+            If .ShowDialog(Me) = DialogResult.OK Then
+                CommandLineTextBox.Text = .FileName
+            End If
+        End With
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,53 @@
+Option Strict On
+Imports System.Runtime.Remoting
+Imports RemotingObjects
+
+Public Class RemotingBootstrap
+    Public Shared Sub RegisterClient()
+        RemotingConfiguration.RegisterWellKnownClientType(GetType(ReportService), _
+                String.Format("tcp://{0}:{1}/AdminServer.tpc", AppSettings.RegistryRoot, AppSettings.SessionTimeout))
+        AppState.EmployeeService = AppState.GetServerObject()
+    End Sub
+
+    Public Shared Sub RegisterServer()
+        AppState.EmployeeService = New StaffService()
+
+        RemotingConfiguration.RegisterWellKnownServiceType(GetType(StaffService), _
+                               "appserver", _
+                               WellKnownObjectMode.Singleton)
+        AppState.Repository = New StaffDatabase(AppSettings.InstallPath)
+        AppState.Repository.Compact()
+        AppState.StatusCollection = RemotingHelper.LoadStatusCollection("")
+        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
+    End Sub
+
+    Public Shared Sub ReloadConnection()
+        Dim cachesize As Integer
+        Dim cachetimeout As Integer
+        cachesize = CInt(System.Configuration.ConfigurationSettings.AppSettings("cachesize"))
+        cachetimeout = CInt(System.Configuration.ConfigurationSettings.AppSettings("cachetimeout"))
+
+        If Not AppState.Connection Is Nothing Then
+            AppState.Connection.Close()
+            AppState.Connection = Nothing
+        End If
+
+        AppState.Connection = New ConnectionHandle(cachesize, cachetimeout)
+    End Sub
+
+    Public Shared Function IsServerActive(ByVal ServerName As String, ByVal ServerPort As Integer) As Boolean
+        Try
+            Dim obj As ReportService = CType(Activator.GetObject( _
+                    GetType(ReportService), _
+                    String.Format("tcp://{0}:{1}/AdminServer.tpc", AppSettings.RegistryRoot, AppSettings.SessionTimeout)), ReportService)
+            If obj.IsActive() Then
+                Return True
+            End If
+        Catch e As System.Net.Sockets.SocketException
+            MsgBox(String.Format(TextDecoder.DecodeText("", 95820636), ServerName, ServerPort, Chr(13)), MsgBoxStyle.OKOnly Or MsgBoxStyle.Exclamation, TextDecoder.DecodeText("", 1329819966))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OKOnly Or MsgBoxStyle.Exclamation, TextDecoder.DecodeText("", 1148423697))
+        End Try
+
+    End Function
+End Class

@@ -1,0 +1,32 @@
+Module ResourceHelper
+#Region " Icon Programming - imitated VB6, default namespace "
+
+    '// Return a drawing image with the icon "name" from the namespace
+    Public Function LoadImage(ByVal name As String) As System.Drawing.Image
+        '// Imitating VB6
+        Dim x As String = Reflection.Assembly.GetExecutingAssembly.GetName.Name.ToString
+        Return Drawing.Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(x & ".Ico." & name))
+    End Function
+
+    '// Return a drawing icon with the icon "name" from the namespace
+    Public Function LoadIcon(ByVal name As String) As System.Drawing.Icon
+        '// Imitating VB6
+        Dim x As String = Reflection.Assembly.GetExecutingAssembly.GetName.Name.ToString
+        Return New Drawing.Icon(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(x & ".Ico." & name))
+    End Function
+
+#End Region
+
+    Public Function DbNullToDefault(ByVal value As Object, Optional ByVal defaultValue As Object = Nothing) As Object
+        If TypeOf value Is System.DBNull Then
+            If defaultValue Is Nothing Then
+                Return System.String.Empty
+            Else
+                Return defaultValue
+            End If
+        Else
+            Return value
+        End If
+    End Function
+
+End Module
