@@ -86,6 +86,15 @@ Public Class ReorderableListView
         Next
     End Sub
     Public Class ColumnOrderNative
+        ' Mono has no user32 list-view messages: the header's DisplayIndex holds the order
+        Public Shared Function GetColumnOrder(ByVal lv As System.Windows.Forms.ListView) As Integer()
+            Dim aOrder(lv.Columns.Count - 1) As Integer
+            For Each clm As System.Windows.Forms.ColumnHeader In lv.Columns
+                aOrder(clm.DisplayIndex) = clm.Index
+            Next
+            Return aOrder
+        End Function
+
         <System.Runtime.InteropServices.DllImport("user32", CharSet:=System.Runtime.InteropServices.CharSet.Ansi, EntryPoint:="SendMessageA", ExactSpelling:=True, SetLastError:=True)> _
         Private Shared Function ListViewColumnOrder(ByVal hwnd As Integer, ByVal Msg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
 
