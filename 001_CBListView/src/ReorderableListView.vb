@@ -80,6 +80,19 @@ Public Class ReorderableListView
         ColumnOrderNative.ApplyColumnOrder(Me, ord)
         LoadListState_old()
     End Sub
+    ' SortableListView and AlertListView callers know the column-order persistence under these names
+    Public Sub LoadColumns()
+        LoadColumnOrder()
+    End Sub
+    Public Sub SaveColumns()
+        SaveColumnOrder()
+    End Sub
+    Public Sub RestoreSortSettings()
+        LoadColumnOrder()
+    End Sub
+    Public Sub SaveSortSettings()
+        SaveColumnOrder()
+    End Sub
     Public Sub ResetColumnWidths()
         For Each oColumn As System.Windows.Forms.ColumnHeader In Columns
             oColumn.Width = -2
@@ -107,10 +120,16 @@ Public Class ReorderableListView
             Dim retValue As Integer
             Dim LVM_SETCOLUMNORDERARRAY As Integer = &H1000 + 58
 
-            retValue = ListViewColumnOrder(lv.Handle.ToInt32, LVM_SETCOLUMNORDERARRAY, aOrder.Length, aOrder(0))
+            Try
+                retValue = ListViewColumnOrder(lv.Handle.ToInt32, LVM_SETCOLUMNORDERARRAY, aOrder.Length, aOrder(0))
+            Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+            End Try
 
             If retValue.Equals(0) Then
-                ' Error in proc call
+                ' Error in proc call (Mono has no user32 list view): set each column's DisplayIndex instead
+                For i As Integer = 0 To aOrder.Length - 1
+                    lv.Columns(aOrder(i)).DisplayIndex = i
+                Next
             Else
                 lv.Refresh()
             End If

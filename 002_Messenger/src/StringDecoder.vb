@@ -1,6 +1,6 @@
 Imports System.Management
 
-Public Class ProductKeyValidator
+Public Class LicenseValidator
 
     Dim _keyTable As String
 
@@ -149,7 +149,7 @@ Public Class ProductKeyValidator
         Return Sn
     End Function
 
-    Public Function IsValidKey(Serial_Test As String) As Boolean
+    Public Function IsValid(Serial_Test As String) As Boolean
         Dim i As Integer
         Dim tmp_Sn_Int_Ti(1) As String
         Dim Int_Sn_tmp(1) As Integer
@@ -185,7 +185,7 @@ Public Class ProductKeyValidator
         Return flag
     End Function
 
-    Public Function ValidateLicense(Serial_Test As String) As Boolean
+    Public Function CheckRegistrationKey(Serial_Test As String) As Boolean
         Dim seriallenght As Double
         Dim i As Integer
         Dim rnd_tmp(1) As String
@@ -222,7 +222,7 @@ Public Class ProductKeyValidator
                     Loop
                 End If
 
-                If strtmp = ComputeKey(GenerateCode()) Then
+                If strtmp = ComputeKey(GetMachineID()) Then
                     flag = True
                 Else
                     flag = False
@@ -233,7 +233,7 @@ Public Class ProductKeyValidator
         Return flag
     End Function
 
-    Public Function GenerateCode() As String
+    Public Function GetMachineID() As String
         Dim i As Integer
         Dim code As String
         Dim keyParts(1) As String

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 
 <Serializable()> _
 Public Class Alert
-    Implements System.Runtime.Serialization.ISerializable, IRecord
+    Implements System.Runtime.Serialization.ISerializable, FenroDexObject
 
     Private _employeeID As Integer
     Public Event EmployeeIDChanged As EventHandler
@@ -18,11 +18,11 @@ Public Class Alert
     Public Event DepartmentIDChanged As EventHandler
     Private _description As String
     Public Event DescriptionChanged As EventHandler
-    Private _employee As DataRecord2
-    Private _employeeStatus As EmployeeStatus2
+    Private _employee As Employee2
+    Private _employeeStatus As EmployeeStatus
     Private _isDirty As Boolean
 
-    Public Property PrimaryKey() As Integer
+    Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
         Get
             Return Me._primaryKey
         End Get
@@ -82,21 +82,21 @@ Public Class Alert
         End Set
     End Property
 
-    Public Property Employee() As DataRecord2
+    Public Property Employee() As Employee2
         Get
             Return Me._employee
         End Get
-        Set(ByVal Value As DataRecord2)
+        Set(ByVal Value As Employee2)
             Me._employee = Value
             Me.EmployeeID = Value.PrimaryKey
         End Set
     End Property
 
-    Public Property EmployeeStatus() As EmployeeStatus2
+    Public Property EmployeeStatus() As EmployeeStatus
         Get
             Return Me._employeeStatus
         End Get
-        Set(ByVal Value As EmployeeStatus2)
+        Set(ByVal Value As EmployeeStatus)
             Me._employeeStatus = Value
             Me.EmployeeStatusID = Value.PrimaryKey
         End Set
@@ -120,9 +120,14 @@ Public Class Alert
         Me._employee = source.Employee
         Me._employeeStatus = source.EmployeeStatus
         Me._isDirty = source.IsDirty
+        Me._AlertTime = source.AlertTime
+        Me._Days = source.Days
+        Me._SortOrder = source.SortOrder
+        Me._CreatedByID = source.CreatedByID
+        Me._OwnerID = source.OwnerID
     End Sub
 
-    Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+    Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
         Return (Me.PrimaryKey > 0)
     End Function
 
@@ -130,12 +135,17 @@ Public Class Alert
         Return Me.Description()
     End Function
 
-    Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+    Public Sub FillData(ByVal drRecord As DataRow) Implements FenroDexObject.FillData
         Me._employeeID = CInt(drRecord(""))
         Me._primaryKey = CInt(drRecord(""))
         Me._employeeStatusID = CInt(drRecord(""))
         Me._departmentID = CInt(drRecord(""))
         Me._description = CStr(DataHelper.ReplaceDbNull(drRecord(""), Nothing))
+        _AlertTime = CStr(DataHelper.ReplaceDbNull(drRecord("AlertTime"), Nothing))
+        _Days = CInt(DataHelper.ReplaceDbNull(drRecord("Days"), 0))
+        _SortOrder = CInt(DataHelper.ReplaceDbNull(drRecord("SortOrder"), 0))
+        _CreatedByID = CInt(DataHelper.ReplaceDbNull(drRecord("CreatedByID"), 0))
+        _OwnerID = CInt(DataHelper.ReplaceDbNull(drRecord("OwnerID"), 0))
         Me.IsDirty = False
     End Sub
 
@@ -145,8 +155,8 @@ Public Class Alert
         Me._employeeStatusID = 0
         Me._departmentID = 0
         Me._description = String.Empty
-        Me._employee = New DataRecord2
-        Me._employeeStatus = New EmployeeStatus2
+        Me._employee = New Employee2
+        Me._employeeStatus = New EmployeeStatus
         Me._isDirty = False
         Me.IsDirty = True
     End Sub
@@ -157,8 +167,8 @@ Public Class Alert
         Me._employeeStatusID = 0
         Me._departmentID = 0
         Me._description = String.Empty
-        Me._employee = New DataRecord2
-        Me._employeeStatus = New EmployeeStatus2
+        Me._employee = New Employee2
+        Me._employeeStatus = New EmployeeStatus
         Me._isDirty = False
         FillData(drRecord)
     End Sub
@@ -169,8 +179,8 @@ Public Class Alert
         Me._employeeStatusID = 0
         Me._departmentID = 0
         Me._description = String.Empty
-        Me._employee = New DataRecord2
-        Me._employeeStatus = New EmployeeStatus2
+        Me._employee = New Employee2
+        Me._employeeStatus = New EmployeeStatus
         Me._isDirty = False
         Try
             Me._employeeID = CInt(info.GetValue("", GetType(Integer)))
@@ -178,9 +188,14 @@ Public Class Alert
             Me._employeeStatusID = CInt(info.GetValue("", GetType(Integer)))
             Me._departmentID = CInt(info.GetValue("", GetType(Integer)))
             Me._description = CStr(info.GetValue("", GetType(String)))
-            Me._employee = DirectCast(info.GetValue("", GetType(DataRecord2)), DataRecord2)
-            Me._employeeStatus = DirectCast(info.GetValue("", GetType(EmployeeStatus2)), EmployeeStatus2)
+            Me._employee = DirectCast(info.GetValue("", GetType(Employee2)), Employee2)
+            Me._employeeStatus = DirectCast(info.GetValue("", GetType(EmployeeStatus)), EmployeeStatus)
             Me._isDirty = CBool(info.GetValue("", GetType(Boolean)))
+            _AlertTime = CStr(info.GetValue("AlertTime", GetType(String)))
+            _Days = CInt(info.GetValue("Days", GetType(Integer)))
+            _SortOrder = CInt(info.GetValue("SortOrder", GetType(Integer)))
+            _CreatedByID = CInt(info.GetValue("CreatedByID", GetType(Integer)))
+            _OwnerID = CInt(info.GetValue("OwnerID", GetType(Integer)))
         Catch ex As Exception
         End Try
     End Sub
@@ -194,23 +209,108 @@ Public Class Alert
         info.AddValue("", Me._employee)
         info.AddValue("", Me._employeeStatus)
         info.AddValue("", Me._isDirty)
+        info.AddValue("AlertTime", _AlertTime)
+        info.AddValue("Days", _Days)
+        info.AddValue("SortOrder", _SortOrder)
+        info.AddValue("CreatedByID", _CreatedByID)
+        info.AddValue("OwnerID", _OwnerID)
     End Sub
 
-    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize
         FillData(DataRow)
     End Sub
 
-    Public Function CreateNew() As IRecord Implements IRecord.CreateNew
+    Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
         Return New Alert
     End Function
 
-    Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
+    Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
         CopyFrom(DirectCast(ClassObject, Alert))
     End Sub
 
-    Public Function TableName() As String Implements IRecord.TableName
+    Public Function TableName() As String Implements FenroDexObject.TableName
         Return "[Alerts]"
     End Function
+#Region " Names the FenroDex callers use "
+    Public Property AlertID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property AlertText() As String
+        Get
+            Return Description
+        End Get
+        Set(ByVal Value As String)
+            Description = Value
+        End Set
+    End Property
+    Public Property RecipientID() As Integer
+        Get
+            Return EmployeeID
+        End Get
+        Set(ByVal Value As Integer)
+            EmployeeID = Value
+        End Set
+    End Property
+    Public Property ApproverID() As Integer
+        Get
+            Return EmployeeID
+        End Get
+        Set(ByVal Value As Integer)
+            EmployeeID = Value
+        End Set
+    End Property
+    Public Property Approver() As Employee2
+        Get
+            Return Employee
+        End Get
+        Set(ByVal Value As Employee2)
+            Employee = Value
+        End Set
+    End Property
+    Public Property __n1e4f66c18d479693ccabe416() As Employee2
+        Get
+            Return Employee
+        End Get
+        Set(ByVal Value As Employee2)
+            Employee = Value
+        End Set
+    End Property
+    Public Property StatusID() As Integer
+        Get
+            Return EmployeeStatusID
+        End Get
+        Set(ByVal Value As Integer)
+            EmployeeStatusID = Value
+        End Set
+    End Property
+    Public Property Status() As EmployeeStatus
+        Get
+            Return EmployeeStatus
+        End Get
+        Set(ByVal Value As EmployeeStatus)
+            EmployeeStatus = Value
+        End Set
+    End Property
+    Public Property __nc6cf93c7f95f0dbca5575135() As EmployeeStatus
+        Get
+            Return EmployeeStatus
+        End Get
+        Set(ByVal Value As EmployeeStatus)
+            EmployeeStatus = Value
+        End Set
+    End Property
+
+    Public Property AlertTime As String = String.Empty
+    Public Property Days As Integer = 0
+    Public Property SortOrder As Integer = 0
+    Public Property CreatedByID As Integer = 0
+    Public Property OwnerID As Integer = 0
+#End Region
 End Class
 
 <Serializable()> _
@@ -218,11 +318,11 @@ Public Class AlertCollection
     Inherits System.Collections.CollectionBase
     Implements IRecordCollection
 
-    Public Event CollectionChanged As EventHandler
+    Public Event OnPulseUpdate As EventHandler
 
     Public Sub Add(ByVal newAlert As Alert)
         Me.List.Add(newAlert)
-        RaiseEvent CollectionChanged(Me, New EventArgs())
+        RaiseEvent OnPulseUpdate(Me, New EventArgs())
     End Sub
 
     Default Public Property Item(ByVal AlertID As Integer) As Alert
@@ -242,6 +342,10 @@ Public Class AlertCollection
         End Set
     End Property
 
+    Public Sub AddSubitem(ByVal newAlert As Alert)
+        Add(newAlert)
+    End Sub
+
     Public Property ItemAt(ByVal Index As Integer) As Alert
         Get
             Return CType(Me.List(Index), Alert)
@@ -251,7 +355,7 @@ Public Class AlertCollection
         End Set
     End Property
 
-    Private Sub Add(ByVal newObject As RemotingObjects.IRecord) Implements RemotingObjects.IRecordCollection.Add
+    Private Sub Add(ByVal newObject As RemotingObjects.FenroDexObject) Implements RemotingObjects.IRecordCollection.Add
         Add(DirectCast(newObject, Alert))
     End Sub
 End Class

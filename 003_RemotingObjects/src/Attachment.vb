@@ -1,9 +1,9 @@
 Imports System.IO
 Imports System.Runtime.Serialization
 
-<Serializable()> Public Class Attachment
+<Serializable()> Public Class Attachment2
     Implements System.Runtime.Serialization.ISerializable
-    Implements IRecord
+    Implements FenroDexObject
 
     Public Event OwnerKeyChanged As EventHandler
     Public Event PrimaryKeyChanged As EventHandler
@@ -16,7 +16,7 @@ Imports System.Runtime.Serialization
     Private _Attachment() As Byte
     Private _Updated As Boolean
 
-    Public Property PrimaryKey() As Integer
+    Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
         Get
             Return _AttachmentID
         End Get
@@ -116,7 +116,7 @@ Imports System.Runtime.Serialization
 
 #End Region
 
-    Public Sub CopyFrom(ByVal ClassObject As Attachment)
+    Public Sub CopyFrom(ByVal ClassObject As Attachment2)
         _AttachmentID = ClassObject.PrimaryKey
         _EmployeeID = ClassObject.OwnerKey
         _Description = ClassObject.FileName
@@ -124,7 +124,7 @@ Imports System.Runtime.Serialization
         _Updated = ClassObject.IsDirty
     End Sub
 
-    Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+    Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
         Return (PrimaryKey > 0)
     End Function
 
@@ -132,7 +132,7 @@ Imports System.Runtime.Serialization
         Return (FileName)
     End Function
 
-    Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+    Public Sub FillData(ByVal drRecord As DataRow) Implements FenroDexObject.FillData
         _AttachmentID = CInt(drRecord("EmployeeAttachmentID"))
         _EmployeeID = CInt(drRecord("EmployeeID"))
         _Description = CStr(DataHelper.ReplaceDbNull(drRecord("Description"), ""))
@@ -169,16 +169,24 @@ Imports System.Runtime.Serialization
         info.AddValue("Updated", _Updated)
     End Sub
 
+    Public Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        _AttachmentID = CInt(info.GetValue("AttachmentID", GetType(Integer)))
+        _EmployeeID = CInt(info.GetValue("EmployeeID", GetType(Integer)))
+        _Description = CStr(info.GetValue("Description", GetType(String)))
+        _Attachment = CType(info.GetValue("Attachment", GetType(Byte())), Byte())
+        _Updated = CBool(info.GetValue("Updated", GetType(Boolean)))
+    End Sub
+
 #End Region
 
-#Region "IRecord implementation"
+#Region "FenroDexObject implementation"
 
-    Public Function CreateNew() As IRecord Implements IRecord.CreateNew
-        Return New Attachment
+    Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
+        Return New Attachment2
     End Function
 
-    Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
-        CopyFrom(CType(ClassObject, Attachment))
+    Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
+        CopyFrom(CType(ClassObject, Attachment2))
     End Sub
 
     Public Property Description() As String
@@ -190,14 +198,74 @@ Imports System.Runtime.Serialization
         End Set
     End Property
 
-    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize
         FillData(DataRow)
     End Sub
 
-    Public Function TableName() As String Implements IRecord.TableName
+    Public Function TableName() As String Implements FenroDexObject.TableName
         Return "EmployeeAttachments"
     End Function
 
+#End Region
+
+#Region " Names the FenroDex callers use "
+    Public Property AttachmentID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property ID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property FileData() As Byte()
+        Get
+            Return Data
+        End Get
+        Set(ByVal Value As Byte())
+            Data = Value
+        End Set
+    End Property
+    Public Property Content() As Byte()
+        Get
+            Return Data
+        End Get
+        Set(ByVal Value As Byte())
+            Data = Value
+        End Set
+    End Property
+    Public Property ParentMessageID() As Integer
+        Get
+            Return OwnerKey
+        End Get
+        Set(ByVal Value As Integer)
+            OwnerKey = Value
+        End Set
+    End Property
+    Public Property DatabaseChanged() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+    Public Sub LoadFromFile(ByVal FileName As String)
+        LoadFile(FileName)
+    End Sub
+    Public Sub SetFilename(ByVal FileName As String)
+        LoadFile(FileName)
+    End Sub
+    Public Sub SaveToFile(ByVal FileName As String)
+        SaveFile(FileName)
+    End Sub
 #End Region
 
 End Class

@@ -6,12 +6,12 @@
         MyBase.New()
     End Sub
 
-    Public Sub AddItem(ByVal object_new As Attachment)
+    Public Sub AddItem(ByVal object_new As Attachment2)
         List.Add(object_new)
     End Sub
 
     Public Function TotalSize() As Long
-        Dim AttachmentItem As Attachment
+        Dim AttachmentItem As Attachment2
         Dim TotalLength As Long = 0
 
         For Each AttachmentItem In Me
@@ -23,16 +23,16 @@
 
 
     ' Using a PrimaryKey (ID) as our index
-    Default Public Property Item(ByVal AttachmentID As Integer) As Attachment
+    Default Public Property Item(ByVal AttachmentID As Integer) As Attachment2
         Get
-            For Each obj As Attachment In List
+            For Each obj As Attachment2 In List
                 If obj.PrimaryKey = AttachmentID Then
                     Return obj
                 End If
             Next
         End Get
-        Set(ByVal value As Attachment)
-            For Each obj As Attachment In List
+        Set(ByVal value As Attachment2)
+            For Each obj As Attachment2 In List
                 If obj.PrimaryKey = AttachmentID Then
                     obj.CopyFrom(value)
                 End If
@@ -40,10 +40,18 @@
         End Set
     End Property
 
+    Public Sub Add(ByVal object_new As Attachment2)
+        AddItem(object_new)
+    End Sub
+
+    Public Function GetTotalFileLength() As Long
+        Return TotalSize()
+    End Function
+
 #Region "IRecordCollection implementation"
 
-    Private Sub IRecordCollection_Add(ByVal NewObject As IRecord) Implements IRecordCollection.Add
-        AddItem(CType(NewObject, Attachment))
+    Private Sub IRecordCollection_Add(ByVal NewObject As FenroDexObject) Implements IRecordCollection.Add
+        AddItem(CType(NewObject, Attachment2))
     End Sub
 
 #End Region

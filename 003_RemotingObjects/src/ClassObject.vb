@@ -1,9 +1,9 @@
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.IO
 <Serializable()> _
-Public Class ClassObject
+Public Class Message2
     Implements System.Runtime.Serialization.ISerializable
-    Implements IRecord
+    Implements FenroDexObject
 
     Public Event DescriptionChanged As EventHandler
     Public Event PositionChanged As EventHandler
@@ -23,7 +23,7 @@ Public Class ClassObject
     Private _sDescription As String
     Private _sNotes As String
     Private _bIsActive As Boolean
-    Private _PreviousCopy As IRecord
+    Private _PreviousCopy As FenroDexObject
     Private _arrItems As ArrayList
     Private _Children As AttachmentCollection
     Private _bChanged As Boolean
@@ -37,7 +37,7 @@ Public Class ClassObject
         End Set
     End Property
 
-    Public Property PrimaryKey() As Integer
+    Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
         Get
             Return _iPrimaryKey
         End Get
@@ -200,29 +200,29 @@ Public Class ClassObject
     End Function
 
     Private Sub CreateCopy()
-        _PreviousCopy = New ClassObject()
-        With CType(_PreviousCopy, ClassObject)
+        _PreviousCopy = New Message2()
+        With CType(_PreviousCopy, Message2)
             .CopyFrom(Me)
         End With
     End Sub
 
     Public Sub RestoreSnapshot()
         If Not _PreviousCopy Is Nothing Then
-            CopyFrom(CType(_PreviousCopy, ClassObject))
+            CopyFrom(CType(_PreviousCopy, Message2))
         End If
     End Sub
 
     'Assign the data from the Source object
     'to this object. PreviousCopy
     'will not be assigned.
-    Public Sub CopyFrom(ByVal Source As ClassObject)
+    Public Sub CopyFrom(ByVal Source As Message2)
         'Transfer Data from Source
         'by serializing Source
         'and deserializing to a new object
 
         Dim objStream As New MemoryStream()
         Dim objFormatter As New BinaryFormatter()
-        Dim objClassObject As ClassObject
+        Dim objClassObject As Message2
 
         'Serialize the object to the stream
         objFormatter.Serialize(objStream, Source)
@@ -232,7 +232,7 @@ Public Class ClassObject
 
         'deserialize the contenet of the stream
         'to a new object
-        objClassObject = CType(objFormatter.Deserialize(objStream), ClassObject)
+        objClassObject = CType(objFormatter.Deserialize(objStream), Message2)
 
         'close the stream
         objStream.Close()
@@ -251,9 +251,18 @@ Public Class ClassObject
         _Children = objClassObject.Children
         _arrItems = objClassObject.Items
         _bChanged = objClassObject.IsDirty
+        _Subject = objClassObject.Subject
+        _Body = objClassObject.Body
+        _SenderName = objClassObject.SenderName
+        _Timestamp = objClassObject.Timestamp
+        _DateRead = objClassObject.DateRead
+        _SenderID = objClassObject.SenderID
+        _RecipientID = objClassObject.RecipientID
+        _ReadReceipt = objClassObject.ReadReceipt
+        _SendEmail = objClassObject.SendEmail
     End Sub
 
-    Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+    Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
         Return (PrimaryKey > 0)
     End Function
 
@@ -261,7 +270,7 @@ Public Class ClassObject
         Return Description
     End Function
 
-    Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+    Public Sub FillData(ByVal drRecord As DataRow) Implements FenroDexObject.FillData
         _sNotes = ReplaceDbNull(drRecord(TextLookup.d52e02d81cdf024a("", 524234298)), "")
         _sDateValue = ReplaceDbNull(drRecord(TextLookup.d52e02d81cdf024a("", 933431614)), "")
         _sName = ReplaceDbNull(drRecord(TextLookup.d52e02d81cdf024a("", 563823079)), "")
@@ -271,6 +280,15 @@ Public Class ClassObject
         _iLevel = drRecord(TextLookup.d52e02d81cdf024a("", 518449710))
         _bIsActive = drRecord(TextLookup.d52e02d81cdf024a("", 1865559395))
         _sReference = drRecord(TextLookup.d52e02d81cdf024a("", 153455469))
+        _Subject = CStr(DataHelper.ReplaceDbNull(drRecord("Subject"), Nothing))
+        _Body = CStr(DataHelper.ReplaceDbNull(drRecord("Body"), Nothing))
+        _SenderName = CStr(DataHelper.ReplaceDbNull(drRecord("SenderName"), Nothing))
+        _Timestamp = CStr(DataHelper.ReplaceDbNull(drRecord("Timestamp"), Nothing))
+        _DateRead = CStr(DataHelper.ReplaceDbNull(drRecord("DateRead"), Nothing))
+        _SenderID = CInt(DataHelper.ReplaceDbNull(drRecord("SenderID"), 0))
+        _RecipientID = CInt(DataHelper.ReplaceDbNull(drRecord("RecipientID"), 0))
+        _ReadReceipt = CBool(DataHelper.ReplaceDbNull(drRecord("ReadReceipt"), False))
+        _SendEmail = CBool(DataHelper.ReplaceDbNull(drRecord("SendEmail"), False))
 
         IsDirty = False
     End Sub
@@ -338,12 +356,21 @@ Public Class ClassObject
             _iLevel = info.GetValue(TextLookup.d52e02d81cdf024a("", 335041589), GetType(System.Int32))
             _bIsActive = info.GetValue(TextLookup.d52e02d81cdf024a("", 297871494), GetType(System.Boolean))
 
-            _PreviousCopy = info.GetValue("PreviousCopy", GetType(IRecord))
+            _PreviousCopy = info.GetValue("PreviousCopy", GetType(FenroDexObject))
             _sReference = info.GetValue(TextLookup.d52e02d81cdf024a("", 2033655822), GetType(System.String))
             _Children = info.GetValue(TextLookup.d52e02d81cdf024a("", 1729034875), GetType(AttachmentCollection))
             _arrItems = info.GetValue(TextLookup.d52e02d81cdf024a("", 1968090294), GetType(System.Collections.ArrayList))
 
             _bChanged = info.GetValue("bChanged", GetType(System.Boolean))
+            _Subject = CStr(info.GetValue("Subject", GetType(String)))
+            _Body = CStr(info.GetValue("Body", GetType(String)))
+            _SenderName = CStr(info.GetValue("SenderName", GetType(String)))
+            _Timestamp = CStr(info.GetValue("Timestamp", GetType(String)))
+            _DateRead = CStr(info.GetValue("DateRead", GetType(String)))
+            _SenderID = CInt(info.GetValue("SenderID", GetType(Integer)))
+            _RecipientID = CInt(info.GetValue("RecipientID", GetType(Integer)))
+            _ReadReceipt = CBool(info.GetValue("ReadReceipt", GetType(Boolean)))
+            _SendEmail = CBool(info.GetValue("SendEmail", GetType(Boolean)))
 
         Catch ex As Exception
         End Try
@@ -369,40 +396,199 @@ Public Class ClassObject
         info.AddValue(TextLookup.d52e02d81cdf024a("", 2069166613), Items)
 
         info.AddValue("bChanged", _bChanged)
+        info.AddValue("Subject", _Subject)
+        info.AddValue("Body", _Body)
+        info.AddValue("SenderName", _SenderName)
+        info.AddValue("Timestamp", _Timestamp)
+        info.AddValue("DateRead", _DateRead)
+        info.AddValue("SenderID", _SenderID)
+        info.AddValue("RecipientID", _RecipientID)
+        info.AddValue("ReadReceipt", _ReadReceipt)
+        info.AddValue("SendEmail", _SendEmail)
 
     End Sub
 #End Region
-    Public Function CreateNew() As IRecord Implements IRecord.CreateNew
-        Return New ClassObject()
+    Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
+        Return New Message2()
     End Function
 
-    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize
         FillData(DataRow)
     End Sub
 
-    Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
-        CopyFrom(CType(ClassObject, ClassObject))
+    Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
+        CopyFrom(CType(ClassObject, Message2))
     End Sub
 
-    Public Function TableName() As String Implements IRecord.TableName
+    Public Function TableName() As String Implements FenroDexObject.TableName
         Return "PhoneMessage"
     End Function
+#Region " Names the FenroDex callers use "
+    Public Property MessageID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property Attachments() As AttachmentCollection
+        Get
+            Return Children
+        End Get
+        Set(ByVal Value As AttachmentCollection)
+            Children = Value
+        End Set
+    End Property
+    Public Property MessageAttachments() As AttachmentCollection
+        Get
+            Return Children
+        End Get
+        Set(ByVal Value As AttachmentCollection)
+            Children = Value
+        End Set
+    End Property
+    Public Function HasAttachments() As Boolean
+        Return HasChildren()
+    End Function
+    Public Property Recipients() As ArrayList
+        Get
+            Return Items
+        End Get
+        Set(ByVal Value As ArrayList)
+            Items = Value
+        End Set
+    End Property
+    Public Property DueDate() As String
+        Get
+            Return DateValue
+        End Get
+        Set(ByVal Value As String)
+            DateValue = Value
+        End Set
+    End Property
+    Public Function HasDueDate() As Boolean
+        Return HasValidDate()
+    End Function
+    Public Property DatabaseChanged() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+    Public Property FromEmployeeID() As Integer
+        Get
+            Return SenderID
+        End Get
+        Set(ByVal Value As Integer)
+            SenderID = Value
+        End Set
+    End Property
+    Public Property FromName() As String
+        Get
+            Return SenderName
+        End Get
+        Set(ByVal Value As String)
+            SenderName = Value
+        End Set
+    End Property
+    Public Property ToEmployeeID() As Integer
+        Get
+            Return RecipientID
+        End Get
+        Set(ByVal Value As Integer)
+            RecipientID = Value
+        End Set
+    End Property
+    Public Property EmployeeID() As Integer
+        Get
+            Return RecipientID
+        End Get
+        Set(ByVal Value As Integer)
+            RecipientID = Value
+        End Set
+    End Property
+    Public Property ReadReceiptRequested() As Boolean
+        Get
+            Return ReadReceipt
+        End Get
+        Set(ByVal Value As Boolean)
+            ReadReceipt = Value
+        End Set
+    End Property
+    Public Property DeliveryDate() As String
+        Get
+            Return Timestamp
+        End Get
+        Set(ByVal Value As String)
+            Timestamp = Value
+        End Set
+    End Property
+    Public Property MessageText() As String
+        Get
+            Return Body
+        End Get
+        Set(ByVal Value As String)
+            Body = Value
+        End Set
+    End Property
+    Public Property __n2e8ec93dd4ddf38d477b49be() As String
+        Get
+            Return Body
+        End Get
+        Set(ByVal Value As String)
+            Body = Value
+        End Set
+    End Property
+    Public Property __nb3951a35073c55719ef637ed() As String
+        Get
+            Return SenderName
+        End Get
+        Set(ByVal Value As String)
+            SenderName = Value
+        End Set
+    End Property
+    Public Property __n841714f523256d6e73080978() As String
+        Get
+            Return Timestamp
+        End Get
+        Set(ByVal Value As String)
+            Timestamp = Value
+        End Set
+    End Property
+    Public Function IsRead() As Boolean
+        Return IsDate(DateRead)
+    End Function
+
+    Public Property Subject As String = String.Empty
+    Public Property Body As String = String.Empty
+    Public Property SenderName As String = String.Empty
+    Public Property Timestamp As String = String.Empty
+    Public Property DateRead As String = String.Empty
+    Public Property SenderID As Integer = 0
+    Public Property RecipientID As Integer = 0
+    Public Property ReadReceipt As Boolean = False
+    Public Property SendEmail As Boolean = False
+#End Region
+
 End Class
 
 <Serializable()> _
-Public Class ClassObjectCollection
+Public Class PhoneMessageCollection
     Inherits CollectionBase
     Implements IRecordCollection
 
 #Region "Enumerate Collection Values"
-    Public Sub AddItem(ByVal NewItem As DataRecord)
+    Public Sub AddItem(ByVal NewItem As PhoneMessage2)
         MyBase.List.Add(NewItem)
     End Sub
 
-    Default Public Property Item(ByVal PhoneMessageID As Integer) As DataRecord
+    Default Public Property Item(ByVal PhoneMessageID As Integer) As PhoneMessage2
         'Enumerator for item locating based on PrimaryKey
         Get
-            For Each objRecord As DataRecord In MyBase.List
+            For Each objRecord As PhoneMessage2 In MyBase.List
                 If objRecord.PrimaryKey = PhoneMessageID Then
                     Return objRecord
                 End If
@@ -410,8 +596,8 @@ Public Class ClassObjectCollection
             'failure
             Return Nothing
         End Get
-        Set(ByVal Value As DataRecord)
-            Dim objRecord As DataRecord
+        Set(ByVal Value As PhoneMessage2)
+            Dim objRecord As PhoneMessage2
             'Enumerator for item locating based on PrimaryKey
             For Each objRecord In MyBase.List
                 If objRecord.PrimaryKey = PhoneMessageID Then
@@ -422,7 +608,15 @@ Public Class ClassObjectCollection
     End Property
 #End Region
 
-    Private Sub Add(ByVal NewObject As IRecord) Implements IRecordCollection.Add
-        Me.AddItem(CType(NewObject, DataRecord))
+    Private Sub Add(ByVal NewObject As FenroDexObject) Implements IRecordCollection.Add
+        Me.AddItem(CType(NewObject, PhoneMessage2))
     End Sub
+
+    Public Sub Add(ByVal NewItem As PhoneMessage2)
+        Me.AddItem(NewItem)
+    End Sub
+
+    Public Function ByID(ByVal PhoneMessageID As Integer) As PhoneMessage2
+        Return Item(PhoneMessageID)
+    End Function
 End Class

@@ -3,8 +3,8 @@ Imports System.Data
 Imports System.Runtime.Serialization
 
 <Serializable()> _
-Public Class DataRecord
-	Implements ISerializable, IRecord
+Public Class PhoneMessage2
+	Implements ISerializable, FenroDexObject
 
 	Public Event CodeChanged As EventHandler
 	Public Event PublishedChanged As EventHandler
@@ -38,7 +38,7 @@ Public Class DataRecord
 	Private _Hidden As Boolean = False
 	Private _Published As Boolean = False
 	Private _Notes As String = String.Empty
-	Private m_Backup As IRecord
+	Private m_Backup As FenroDexObject
 	Private m_IsDirty As Boolean = False
 
 #Region "Properties"
@@ -168,7 +168,7 @@ Public Class DataRecord
 		End Set
 	End Property
 
-	Public Property PrimaryKey() As Integer
+	Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
 		Get
 			Return _PrimaryKey
 		End Get
@@ -269,19 +269,19 @@ Public Class DataRecord
 	End Function 'HasValidDate
 
 	Private Sub CreateBackup()
-		m_Backup = New DataRecord()
-		With DirectCast(m_Backup, DataRecord)
+		m_Backup = New PhoneMessage2()
+		With DirectCast(m_Backup, PhoneMessage2)
 			.CopyFrom(Me)
 		End With
 	End Sub 'CreateBackup
 
 	Public Sub RestoreBackup()
 		If Not m_Backup Is Nothing Then
-			CopyFrom(DirectCast(m_Backup, DataRecord))
+			CopyFrom(DirectCast(m_Backup, PhoneMessage2))
 		End If
 	End Sub 'RestoreBackup
 
-	Public Sub CopyFrom(ByVal Source As DataRecord)
+	Public Sub CopyFrom(ByVal Source As PhoneMessage2)
 		_Code = Source.Code
 		_Active = Source.Active
 		_Description = Source.Description
@@ -299,9 +299,28 @@ Public Class DataRecord
 		_Published = Source.Published
 		_Notes = Source.Notes
 		m_IsDirty = Source.IsDirty
+		_CallerName = Source.CallerName
+		_Company = Source.Company
+		_Phone = Source.Phone
+		_MobileNumber = Source.MobileNumber
+		_FaxNumber = Source.FaxNumber
+		_CallerEMail = Source.CallerEMail
+		_Extension = Source.Extension
+		_Message = Source.Message
+		_Timestamp = Source.Timestamp
+		_DateRead = Source.DateRead
+		_SenderName = Source.SenderName
+		_SenderID = Source.SenderID
+		_RecipientID = Source.RecipientID
+		_CallBack = Source.CallBack
+		_Telephoned = Source.Telephoned
+		_ReturnedCall = Source.ReturnedCall
+		_Urgent = Source.Urgent
+		_WantsToSeeYou = Source.WantsToSeeYou
+		_WillCallBack = Source.WillCallBack
 	End Sub 'CopyFrom
 
-	Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+	Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
 		Return PrimaryKey > 0
 	End Function 'ExistsInDB
 
@@ -309,7 +328,7 @@ Public Class DataRecord
 		Return Description
 	End Function 'ToString
 
-	Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+	Public Sub FillData(ByVal drRecord As DataRow) Implements FenroDexObject.FillData
 		_Code = CStr(DataHelper.ReplaceDbNull(drRecord("Code"), Nothing))
 		_Active = CBool(drRecord("Active"))
 		_Description = CStr(DataHelper.ReplaceDbNull(drRecord("Description"), Nothing))
@@ -326,6 +345,25 @@ Public Class DataRecord
 		_Hidden = CBool(drRecord("Hidden"))
 		_Published = CBool(drRecord("Published"))
 		_Notes = CStr(drRecord("Notes"))
+		_CallerName = CStr(DataHelper.ReplaceDbNull(drRecord("CallerName"), Nothing))
+		_Company = CStr(DataHelper.ReplaceDbNull(drRecord("Company"), Nothing))
+		_Phone = CStr(DataHelper.ReplaceDbNull(drRecord("Phone"), Nothing))
+		_MobileNumber = CStr(DataHelper.ReplaceDbNull(drRecord("MobileNumber"), Nothing))
+		_FaxNumber = CStr(DataHelper.ReplaceDbNull(drRecord("FaxNumber"), Nothing))
+		_CallerEMail = CStr(DataHelper.ReplaceDbNull(drRecord("CallerEMail"), Nothing))
+		_Extension = CStr(DataHelper.ReplaceDbNull(drRecord("Extension"), Nothing))
+		_Message = CStr(DataHelper.ReplaceDbNull(drRecord("Message"), Nothing))
+		_Timestamp = CStr(DataHelper.ReplaceDbNull(drRecord("Timestamp"), Nothing))
+		_DateRead = CStr(DataHelper.ReplaceDbNull(drRecord("DateRead"), Nothing))
+		_SenderName = CStr(DataHelper.ReplaceDbNull(drRecord("SenderName"), Nothing))
+		_SenderID = CInt(DataHelper.ReplaceDbNull(drRecord("SenderID"), 0))
+		_RecipientID = CInt(DataHelper.ReplaceDbNull(drRecord("RecipientID"), 0))
+		_CallBack = CBool(DataHelper.ReplaceDbNull(drRecord("CallBack"), False))
+		_Telephoned = CBool(DataHelper.ReplaceDbNull(drRecord("Telephoned"), False))
+		_ReturnedCall = CBool(DataHelper.ReplaceDbNull(drRecord("ReturnedCall"), False))
+		_Urgent = CBool(DataHelper.ReplaceDbNull(drRecord("Urgent"), False))
+		_WantsToSeeYou = CBool(DataHelper.ReplaceDbNull(drRecord("WantsToSeeYou"), False))
+		_WillCallBack = CBool(DataHelper.ReplaceDbNull(drRecord("WillCallBack"), False))
 		IsDirty = False
 	End Sub 'FillData
 #End Region ' Methods
@@ -365,8 +403,27 @@ Public Class DataRecord
 			_Hidden = CBool(info.GetValue("Hidden", GetType(Boolean)))
 			_Published = CBool(info.GetValue("Published", GetType(Boolean)))
 			_Notes = CStr(info.GetValue("Notes", GetType(String)))
-			m_Backup = DirectCast(info.GetValue("Backup", GetType(IRecord)), IRecord)
+			m_Backup = DirectCast(info.GetValue("Backup", GetType(FenroDexObject)), FenroDexObject)
 			m_IsDirty = CBool(info.GetValue("IsDirty", GetType(Boolean)))
+			_CallerName = CStr(info.GetValue("CallerName", GetType(String)))
+			_Company = CStr(info.GetValue("Company", GetType(String)))
+			_Phone = CStr(info.GetValue("Phone", GetType(String)))
+			_MobileNumber = CStr(info.GetValue("MobileNumber", GetType(String)))
+			_FaxNumber = CStr(info.GetValue("FaxNumber", GetType(String)))
+			_CallerEMail = CStr(info.GetValue("CallerEMail", GetType(String)))
+			_Extension = CStr(info.GetValue("Extension", GetType(String)))
+			_Message = CStr(info.GetValue("Message", GetType(String)))
+			_Timestamp = CStr(info.GetValue("Timestamp", GetType(String)))
+			_DateRead = CStr(info.GetValue("DateRead", GetType(String)))
+			_SenderName = CStr(info.GetValue("SenderName", GetType(String)))
+			_SenderID = CInt(info.GetValue("SenderID", GetType(Integer)))
+			_RecipientID = CInt(info.GetValue("RecipientID", GetType(Integer)))
+			_CallBack = CBool(info.GetValue("CallBack", GetType(Boolean)))
+			_Telephoned = CBool(info.GetValue("Telephoned", GetType(Boolean)))
+			_ReturnedCall = CBool(info.GetValue("ReturnedCall", GetType(Boolean)))
+			_Urgent = CBool(info.GetValue("Urgent", GetType(Boolean)))
+			_WantsToSeeYou = CBool(info.GetValue("WantsToSeeYou", GetType(Boolean)))
+			_WillCallBack = CBool(info.GetValue("WillCallBack", GetType(Boolean)))
 		Catch ex As Exception
 		End Try
 	End Sub 'New
@@ -391,25 +448,287 @@ Public Class DataRecord
 		info.AddValue("Notes", _Notes)
 		info.AddValue("Backup", m_Backup)
 		info.AddValue("IsDirty", m_IsDirty)
+		info.AddValue("CallerName", _CallerName)
+		info.AddValue("Company", _Company)
+		info.AddValue("Phone", _Phone)
+		info.AddValue("MobileNumber", _MobileNumber)
+		info.AddValue("FaxNumber", _FaxNumber)
+		info.AddValue("CallerEMail", _CallerEMail)
+		info.AddValue("Extension", _Extension)
+		info.AddValue("Message", _Message)
+		info.AddValue("Timestamp", _Timestamp)
+		info.AddValue("DateRead", _DateRead)
+		info.AddValue("SenderName", _SenderName)
+		info.AddValue("SenderID", _SenderID)
+		info.AddValue("RecipientID", _RecipientID)
+		info.AddValue("CallBack", _CallBack)
+		info.AddValue("Telephoned", _Telephoned)
+		info.AddValue("ReturnedCall", _ReturnedCall)
+		info.AddValue("Urgent", _Urgent)
+		info.AddValue("WantsToSeeYou", _WantsToSeeYou)
+		info.AddValue("WillCallBack", _WillCallBack)
 	End Sub 'GetObjectData
 #End Region ' Serialization/Deserialization
 
-#Region "IRecord methods"
-	Public Function CreateNew() As IRecord Implements IRecord.CreateNew
-		Return New DataRecord()
+#Region "FenroDexObject methods"
+	Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
+		Return New PhoneMessage2()
 	End Function 'CreateNew
 
-	Public Function TableName() As String Implements IRecord.TableName
+	Public Function TableName() As String Implements FenroDexObject.TableName
 		Return "Projects"
 	End Function 'TableName
 
-	Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
-		CopyFrom(DirectCast(ClassObject, DataRecord))
+	Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
+		CopyFrom(DirectCast(ClassObject, PhoneMessage2))
 	End Sub 'Assimilate
 
-	Public Sub Initialize(ByVal DataRow As DataRow) Implements IRecord.Initialize
+	Public Sub Initialize(ByVal DataRow As DataRow) Implements FenroDexObject.Initialize
 		FillData(DataRow)
 	End Sub 'Initialize
-#End Region	'IRecord methods
+#End Region	'FenroDexObject methods
 
-End Class 'DataRecord
+#Region " Names the FenroDex callers use "
+    Public Property PhoneMessageID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property DueDate() As String
+        Get
+            Return [Date]
+        End Get
+        Set(ByVal Value As String)
+            [Date] = Value
+        End Set
+    End Property
+    Public Function HasDueDate() As Boolean
+        Return HasValidDate()
+    End Function
+    Public Property DatabaseChanged() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+    Public Property CallerCompany() As String
+        Get
+            Return Company
+        End Get
+        Set(ByVal Value As String)
+            Company = Value
+        End Set
+    End Property
+    Public Property CallerPhone() As String
+        Get
+            Return Phone
+        End Get
+        Set(ByVal Value As String)
+            Phone = Value
+        End Set
+    End Property
+    Public Property PhoneNumber() As String
+        Get
+            Return Phone
+        End Get
+        Set(ByVal Value As String)
+            Phone = Value
+        End Set
+    End Property
+    Public Property MessageText() As String
+        Get
+            Return Message
+        End Get
+        Set(ByVal Value As String)
+            Message = Value
+        End Set
+    End Property
+    Public Property Body() As String
+        Get
+            Return Message
+        End Get
+        Set(ByVal Value As String)
+            Message = Value
+        End Set
+    End Property
+    Public Property TimeOfCall() As String
+        Get
+            Return Timestamp
+        End Get
+        Set(ByVal Value As String)
+            Timestamp = Value
+        End Set
+    End Property
+    Public Property DateSent() As String
+        Get
+            Return Timestamp
+        End Get
+        Set(ByVal Value As String)
+            Timestamp = Value
+        End Set
+    End Property
+    Public Property FromEmployeeID() As Integer
+        Get
+            Return SenderID
+        End Get
+        Set(ByVal Value As Integer)
+            SenderID = Value
+        End Set
+    End Property
+    Public Property FromEmployeeName() As String
+        Get
+            Return SenderName
+        End Get
+        Set(ByVal Value As String)
+            SenderName = Value
+        End Set
+    End Property
+    Public Property ToEmployeeID() As Integer
+        Get
+            Return RecipientID
+        End Get
+        Set(ByVal Value As Integer)
+            RecipientID = Value
+        End Set
+    End Property
+    Public Property PleaseCall() As Boolean
+        Get
+            Return CallBack
+        End Get
+        Set(ByVal Value As Boolean)
+            CallBack = Value
+        End Set
+    End Property
+	' the report's names, paired by the order of the form's fields
+    Public Property __n2e8ec93dd4ddf38d477b49be() As String
+        Get
+            Return Message
+        End Get
+        Set(ByVal Value As String)
+            Message = Value
+        End Set
+    End Property
+    Public Property __nb3951a35073c55719ef637ed() As String
+        Get
+            Return Extension
+        End Get
+        Set(ByVal Value As String)
+            Extension = Value
+        End Set
+    End Property
+    Public Property __n841714f523256d6e73080978() As String
+        Get
+            Return Timestamp
+        End Get
+        Set(ByVal Value As String)
+            Timestamp = Value
+        End Set
+    End Property
+    Public Property __nc22e670568ca66663f28a0e8() As String
+        Get
+            Return CallerName
+        End Get
+        Set(ByVal Value As String)
+            CallerName = Value
+        End Set
+    End Property
+    Public Property ce03a68b7791b52e() As String
+        Get
+            Return Company
+        End Get
+        Set(ByVal Value As String)
+            Company = Value
+        End Set
+    End Property
+    Public Property d460d233c169dfd2() As String
+        Get
+            Return Phone
+        End Get
+        Set(ByVal Value As String)
+            Phone = Value
+        End Set
+    End Property
+    Public Property eda1836bd3c02ea9() As String
+        Get
+            Return MobileNumber
+        End Get
+        Set(ByVal Value As String)
+            MobileNumber = Value
+        End Set
+    End Property
+    Public Property __n8522630c3fe622a2ca6be1cf() As Boolean
+        Get
+            Return CallBack
+        End Get
+        Set(ByVal Value As Boolean)
+            CallBack = Value
+        End Set
+    End Property
+    Public Property ef17d5dadc1fe0ff() As Boolean
+        Get
+            Return Telephoned
+        End Get
+        Set(ByVal Value As Boolean)
+            Telephoned = Value
+        End Set
+    End Property
+    Public Property fa4c55f4de5e49fc() As Boolean
+        Get
+            Return ReturnedCall
+        End Get
+        Set(ByVal Value As Boolean)
+            ReturnedCall = Value
+        End Set
+    End Property
+    Public Property d3a039e5c8f1a815() As Boolean
+        Get
+            Return Urgent
+        End Get
+        Set(ByVal Value As Boolean)
+            Urgent = Value
+        End Set
+    End Property
+    Public Property db3b284c4cb5f861() As Boolean
+        Get
+            Return WantsToSeeYou
+        End Get
+        Set(ByVal Value As Boolean)
+            WantsToSeeYou = Value
+        End Set
+    End Property
+    Public Property __n03e31d1d519de6794b20dc0a() As Boolean
+        Get
+            Return WillCallBack
+        End Get
+        Set(ByVal Value As Boolean)
+            WillCallBack = Value
+        End Set
+    End Property
+
+    Public Property CallerName As String = String.Empty
+    Public Property Company As String = String.Empty
+    Public Property Phone As String = String.Empty
+    Public Property MobileNumber As String = String.Empty
+    Public Property FaxNumber As String = String.Empty
+    Public Property CallerEMail As String = String.Empty
+    Public Property Extension As String = String.Empty
+    Public Property Message As String = String.Empty
+    Public Property Timestamp As String = String.Empty
+    Public Property DateRead As String = String.Empty
+    Public Property SenderName As String = String.Empty
+    Public Property SenderID As Integer = 0
+    Public Property RecipientID As Integer = 0
+    Public Property CallBack As Boolean = False
+    Public Property Telephoned As Boolean = False
+    Public Property ReturnedCall As Boolean = False
+    Public Property Urgent As Boolean = False
+    Public Property WantsToSeeYou As Boolean = False
+    Public Property WillCallBack As Boolean = False
+#End Region
+
+End Class 'PhoneMessage2

@@ -3,10 +3,10 @@ Imports System.Data
 Imports System.Runtime.Serialization
 Imports System.IO
 
-<Serializable()> Public Class DataRecord2
+<Serializable()> Public Class Employee2
 
   Implements ISerializable
-  Implements IRecord
+  Implements FenroDexObject
 
   Public Event IsActiveChanged As EventHandler
   Public Event CategoryChanged As EventHandler
@@ -46,11 +46,11 @@ Imports System.IO
   Private _IsEnabled As Boolean
   Private _IsLocked As Boolean
 
-  Private _Parent As Department2
-  Private _Child As EmployeeStatus2
+  Private _Parent As Department
+  Private _Child As EmployeeStatus
   Private _IsModified As Boolean
 
-  Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+  Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
     Return PrimaryKey > 0
   End Function
 
@@ -62,18 +62,18 @@ Imports System.IO
       _IsModified = Value
     End Set
   End Property
-  Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+  Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize
 
     FillData(DataRow)
   End Sub
-  Public Function CreateNew() As IRecord Implements IRecord.CreateNew
-    Return New DataRecord2
+  Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
+    Return New Employee2
   End Function
-  Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
-    CopyFrom(CType(ClassObject, DataRecord2))
+  Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
+    CopyFrom(CType(ClassObject, Employee2))
   End Sub
 
-  Public Sub CopyFrom(ByVal record As DataRecord2)
+  Public Sub CopyFrom(ByVal record As Employee2)
 
     _ParentId = record.ParentId
     _PrimaryKey = record.PrimaryKey
@@ -96,6 +96,27 @@ Imports System.IO
     Parent = record.Parent
     Child = record.Child
     _IsModified = record.IsModified
+    _FirstName = record.FirstName
+    _LastName = record.LastName
+    _Initials = record.Initials
+    _Phone = record.Phone
+    _Extension = record.Extension
+    _MobilePhone = record.MobilePhone
+    _HomePhone = record.HomePhone
+    _Location = record.Location
+    _EmployeeNumber = record.EmployeeNumber
+    _DueBack = record.DueBack
+    _StatusComment = record.StatusComment
+    _StatusMessage = record.StatusMessage
+    _SortOrder = record.SortOrder
+    _OrganizationID = record.OrganizationID
+    _CanChat = record.CanChat
+    _CanSendFiles = record.CanSendFiles
+    _CanAttachFiles = record.CanAttachFiles
+    _IsGroupAccount = record.IsGroupAccount
+    _AllowMultipleSessions = record.AllowMultipleSessions
+    _IsLoggedIn = record.IsLoggedIn
+    _IsOnline = record.IsOnline
 
   End Sub
 
@@ -109,7 +130,7 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property PrimaryKey() As Integer
+    Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
         Get
             Return _PrimaryKey
         End Get
@@ -349,21 +370,21 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property Parent() As Department2
+    Public Property Parent() As Department
         Get
             Return _Parent
         End Get
-        Set(ByVal Value As Department2)
+        Set(ByVal Value As Department)
             _Parent = Value
             ParentId = Value.PrimaryKey
         End Set
     End Property
 
-    Public Property Child() As EmployeeStatus2
+    Public Property Child() As EmployeeStatus
         Get
             Return _Child
         End Get
-        Set(ByVal Value As EmployeeStatus2)
+        Set(ByVal Value As EmployeeStatus)
             _Child = Value
             ChildId = Value.PrimaryKey
         End Set
@@ -383,7 +404,7 @@ Imports System.IO
         Return Description
     End Function
 
-    Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+    Public Sub FillData(ByVal drRecord As DataRow) Implements FenroDexObject.FillData
 
         _ParentId = CInt(drRecord("c_company"))
         _PrimaryKey = CInt(drRecord("c_ID"))
@@ -404,11 +425,31 @@ Imports System.IO
         _IsDefault = CBool(DataHelper.ReplaceDbNull(drRecord("c_isactive"), Nothing))
         _IsEnabled = CBool(DataHelper.ReplaceDbNull(drRecord("c_creationdatetime"), Nothing))
 
+        _FirstName = CStr(DataHelper.ReplaceDbNull(drRecord("c_firstname"), Nothing))
+        _LastName = CStr(DataHelper.ReplaceDbNull(drRecord("c_lastname"), Nothing))
+        _Initials = CStr(DataHelper.ReplaceDbNull(drRecord("c_initials"), Nothing))
+        _Phone = CStr(DataHelper.ReplaceDbNull(drRecord("c_phone"), Nothing))
+        _Extension = CStr(DataHelper.ReplaceDbNull(drRecord("c_extension"), Nothing))
+        _MobilePhone = CStr(DataHelper.ReplaceDbNull(drRecord("c_mobilephone"), Nothing))
+        _HomePhone = CStr(DataHelper.ReplaceDbNull(drRecord("c_homephone"), Nothing))
+        _Location = CStr(DataHelper.ReplaceDbNull(drRecord("c_location"), Nothing))
+        _EmployeeNumber = CStr(DataHelper.ReplaceDbNull(drRecord("c_employeenumber"), Nothing))
+        _DueBack = CStr(DataHelper.ReplaceDbNull(drRecord("c_dueback"), Nothing))
+        _StatusComment = CStr(DataHelper.ReplaceDbNull(drRecord("c_statuscomment"), Nothing))
+        _StatusMessage = CStr(DataHelper.ReplaceDbNull(drRecord("c_statusmessage"), Nothing))
+        _SortOrder = CInt(DataHelper.ReplaceDbNull(drRecord("c_sortorder"), 0))
+        _OrganizationID = CInt(DataHelper.ReplaceDbNull(drRecord("c_organizationid"), 0))
+        _CanChat = CBool(DataHelper.ReplaceDbNull(drRecord("c_canchat"), False))
+        _CanSendFiles = CBool(DataHelper.ReplaceDbNull(drRecord("c_cansendfiles"), False))
+        _CanAttachFiles = CBool(DataHelper.ReplaceDbNull(drRecord("c_canattachfiles"), False))
+        _IsGroupAccount = CBool(DataHelper.ReplaceDbNull(drRecord("c_isgroupaccount"), False))
+        _AllowMultipleSessions = CBool(DataHelper.ReplaceDbNull(drRecord("c_allowmultiplesessions"), False))
+
         IsModified = False
 
     End Sub
 
-    Public Function TableName() As String Implements IRecord.TableName
+    Public Function TableName() As String Implements FenroDexObject.TableName
         Return "RevolutionUser"
     End Function
 #End Region
@@ -437,8 +478,8 @@ Imports System.IO
         _IsDefault = True
         _IsEnabled = True
     _IsLocked = False
-    _Parent = New Department2
-    _Child = New EmployeeStatus2
+    _Parent = New Department
+    _Child = New EmployeeStatus
     _IsModified = False
     IsModified = True
   End Sub
@@ -463,8 +504,8 @@ Imports System.IO
     _IsDefault = True
     _IsEnabled = True
     _IsLocked = False
-    _Parent = New Department2
-    _Child = New EmployeeStatus2
+    _Parent = New Department
+    _Child = New EmployeeStatus
     _IsModified = False
 
     FillData(drRecord)
@@ -494,8 +535,263 @@ Imports System.IO
     info.AddValue("_CreationDateTime", _IsEnabled)
     info.AddValue("_EnableKIOSKRemoting", _IsLocked)
     info.AddValue("_DataChanged", _IsModified)
+    info.AddValue("_FirstName", _FirstName)
+    info.AddValue("_LastName", _LastName)
+    info.AddValue("_Initials", _Initials)
+    info.AddValue("_Phone", _Phone)
+    info.AddValue("_Extension", _Extension)
+    info.AddValue("_MobilePhone", _MobilePhone)
+    info.AddValue("_HomePhone", _HomePhone)
+    info.AddValue("_Location", _Location)
+    info.AddValue("_EmployeeNumber", _EmployeeNumber)
+    info.AddValue("_DueBack", _DueBack)
+    info.AddValue("_StatusComment", _StatusComment)
+    info.AddValue("_StatusMessage", _StatusMessage)
+    info.AddValue("_SortOrder", _SortOrder)
+    info.AddValue("_OrganizationID", _OrganizationID)
+    info.AddValue("_CanChat", _CanChat)
+    info.AddValue("_CanSendFiles", _CanSendFiles)
+    info.AddValue("_CanAttachFiles", _CanAttachFiles)
+    info.AddValue("_IsGroupAccount", _IsGroupAccount)
+    info.AddValue("_AllowMultipleSessions", _AllowMultipleSessions)
+    info.AddValue("_IsLoggedIn", _IsLoggedIn)
+    info.AddValue("_IsOnline", _IsOnline)
 
   End Sub
+  Public Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+
+    _ParentId = CInt(info.GetValue("_Company", GetType(Integer)))
+    _PrimaryKey = CInt(info.GetValue("_PrimaryKey", GetType(Integer)))
+    _ChildId = CInt(info.GetValue("_Workgroup", GetType(Integer)))
+    _Code = CStr(info.GetValue("_User", GetType(String)))
+    _Title = CStr(info.GetValue("_Password", GetType(String)))
+    _Notes = CStr(info.GetValue("_Description", GetType(String)))
+    _Remarks = CStr(info.GetValue("_Notes", GetType(String)))
+    _Reference = CStr(info.GetValue("_Language", GetType(String)))
+    _Owner = CStr(info.GetValue("_Values", GetType(String)))
+    _Alias = CStr(info.GetValue("_Email", GetType(String)))
+    _Category = CStr(info.GetValue("_UnlockCode", GetType(String)))
+    _IsActive = CBool(info.GetValue("_NewsLetter", GetType(Boolean)))
+    _IsDeleted = CBool(info.GetValue("_IsSupervisor", GetType(Boolean)))
+    _IsVisible = CBool(info.GetValue("_CanBeDeleted", GetType(Boolean)))
+    _IsDefault = CBool(info.GetValue("_IsActive", GetType(Boolean)))
+    _IsEnabled = CBool(info.GetValue("_CreationDateTime", GetType(Boolean)))
+    _IsLocked = CBool(info.GetValue("_EnableKIOSKRemoting", GetType(Boolean)))
+    _IsModified = CBool(info.GetValue("_DataChanged", GetType(Boolean)))
+    _Picture = CType(info.GetValue("_Image", GetType(Byte())), Byte())
+    _Parent = CType(info.GetValue("_DeviceToken", GetType(Department)), Department)
+    _Child = CType(info.GetValue("_WorkgroupObject", GetType(EmployeeStatus)), EmployeeStatus)
+    _FirstName = CStr(info.GetValue("_FirstName", GetType(String)))
+    _LastName = CStr(info.GetValue("_LastName", GetType(String)))
+    _Initials = CStr(info.GetValue("_Initials", GetType(String)))
+    _Phone = CStr(info.GetValue("_Phone", GetType(String)))
+    _Extension = CStr(info.GetValue("_Extension", GetType(String)))
+    _MobilePhone = CStr(info.GetValue("_MobilePhone", GetType(String)))
+    _HomePhone = CStr(info.GetValue("_HomePhone", GetType(String)))
+    _Location = CStr(info.GetValue("_Location", GetType(String)))
+    _EmployeeNumber = CStr(info.GetValue("_EmployeeNumber", GetType(String)))
+    _DueBack = CStr(info.GetValue("_DueBack", GetType(String)))
+    _StatusComment = CStr(info.GetValue("_StatusComment", GetType(String)))
+    _StatusMessage = CStr(info.GetValue("_StatusMessage", GetType(String)))
+    _SortOrder = CInt(info.GetValue("_SortOrder", GetType(Integer)))
+    _OrganizationID = CInt(info.GetValue("_OrganizationID", GetType(Integer)))
+    _CanChat = CBool(info.GetValue("_CanChat", GetType(Boolean)))
+    _CanSendFiles = CBool(info.GetValue("_CanSendFiles", GetType(Boolean)))
+    _CanAttachFiles = CBool(info.GetValue("_CanAttachFiles", GetType(Boolean)))
+    _IsGroupAccount = CBool(info.GetValue("_IsGroupAccount", GetType(Boolean)))
+    _AllowMultipleSessions = CBool(info.GetValue("_AllowMultipleSessions", GetType(Boolean)))
+    _IsLoggedIn = CBool(info.GetValue("_IsLoggedIn", GetType(Boolean)))
+    _IsOnline = CBool(info.GetValue("_IsOnline", GetType(Boolean)))
+
+  End Sub
+#End Region
+
+#Region " Names the FenroDex callers use "
+    Public Property EmployeeID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property DepartmentID() As Integer
+        Get
+            Return ParentId
+        End Get
+        Set(ByVal Value As Integer)
+            ParentId = Value
+        End Set
+    End Property
+    Public Property Department() As Department
+        Get
+            Return Parent
+        End Get
+        Set(ByVal Value As Department)
+            Parent = Value
+        End Set
+    End Property
+    Public Property StatusID() As Integer
+        Get
+            Return ChildId
+        End Get
+        Set(ByVal Value As Integer)
+            ChildId = Value
+        End Set
+    End Property
+    Public Property EmployeeStatusID() As Integer
+        Get
+            Return ChildId
+        End Get
+        Set(ByVal Value As Integer)
+            ChildId = Value
+        End Set
+    End Property
+    Public Property Status() As EmployeeStatus
+        Get
+            Return Child
+        End Get
+        Set(ByVal Value As EmployeeStatus)
+            Child = Value
+        End Set
+    End Property
+    Public Property EmployeeStatus() As EmployeeStatus
+        Get
+            Return Child
+        End Get
+        Set(ByVal Value As EmployeeStatus)
+            Child = Value
+        End Set
+    End Property
+    Public Property IsDirty() As Boolean
+        Get
+            Return IsModified
+        End Get
+        Set(ByVal Value As Boolean)
+            IsModified = Value
+        End Set
+    End Property
+    Public Property DatabaseChanged() As Boolean
+        Get
+            Return IsModified
+        End Get
+        Set(ByVal Value As Boolean)
+            IsModified = Value
+        End Set
+    End Property
+    Public Property Password() As String
+        Get
+            Return Title
+        End Get
+        Set(ByVal Value As String)
+            Title = Value
+        End Set
+    End Property
+    Public Property UserName() As String
+        Get
+            Return Code
+        End Get
+        Set(ByVal Value As String)
+            Code = Value
+        End Set
+    End Property
+    Public Property LoginName() As String
+        Get
+            Return Code
+        End Get
+        Set(ByVal Value As String)
+            Code = Value
+        End Set
+    End Property
+    Public Property EMailAddress() As String
+        Get
+            Return [Alias]
+        End Get
+        Set(ByVal Value As String)
+            [Alias] = Value
+        End Set
+    End Property
+    Public Property IsAdministrator() As Boolean
+        Get
+            Return IsDeleted
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDeleted = Value
+        End Set
+    End Property
+    Public Property LockedOut() As Boolean
+        Get
+            Return IsLocked
+        End Get
+        Set(ByVal Value As Boolean)
+            IsLocked = Value
+        End Set
+    End Property
+    Public Property ChatEnabled() As Boolean
+        Get
+            Return CanChat
+        End Get
+        Set(ByVal Value As Boolean)
+            CanChat = Value
+        End Set
+    End Property
+    Public Property CanSendAttachments() As Boolean
+        Get
+            Return CanAttachFiles
+        End Get
+        Set(ByVal Value As Boolean)
+            CanAttachFiles = Value
+        End Set
+    End Property
+    Public ReadOnly Property FullName() As String
+        Get
+            Return Trim(FirstName & " " & LastName)
+        End Get
+    End Property
+    Public ReadOnly Property DisplayName() As String
+        Get
+            Return FullName
+        End Get
+    End Property
+
+    Public Property FirstName As String = String.Empty
+    Public Property LastName As String = String.Empty
+    Public Property Initials As String = String.Empty
+    Public Property Phone As String = String.Empty
+    Public Property Extension As String = String.Empty
+    Public Property MobilePhone As String = String.Empty
+    Public Property HomePhone As String = String.Empty
+    Public Property Location As String = String.Empty
+    Public Property EmployeeNumber As String = String.Empty
+    Public Property DueBack As String = String.Empty
+    Public Property StatusComment As String = String.Empty
+    Public Property StatusMessage As String = String.Empty
+    ' The board shows the due-back time and the status comment under these names
+    Public Property EndDate() As String
+        Get
+            Return DueBack
+        End Get
+        Set(ByVal Value As String)
+            DueBack = Value
+        End Set
+    End Property
+    Public Property ScheduleCode() As String
+        Get
+            Return StatusComment
+        End Get
+        Set(ByVal Value As String)
+            StatusComment = Value
+        End Set
+    End Property
+    Public Property SortOrder As Integer = 0
+    Public Property OrganizationID As Integer = 0
+    Public Property CanChat As Boolean = False
+    Public Property CanSendFiles As Boolean = False
+    Public Property CanAttachFiles As Boolean = False
+    Public Property IsGroupAccount As Boolean = False
+    Public Property AllowMultipleSessions As Boolean = False
+    Public Property IsLoggedIn As Boolean = False
+    Public Property IsOnline As Boolean = False
 #End Region
 
 End Class

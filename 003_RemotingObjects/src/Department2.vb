@@ -1,8 +1,8 @@
 Imports System.Runtime.Serialization
 
-<Serializable()> Public Class Department2
+<Serializable()> Public Class Department
     Implements System.Runtime.Serialization.ISerializable
-    Implements IRecord
+    Implements FenroDexObject
 
     Private _DepartmentID As Integer = 0
     Private _Description As String = String.Empty
@@ -11,7 +11,7 @@ Imports System.Runtime.Serialization
     Public Event PrimaryKeyChanged As EventHandler
     Public Event DescriptionChanged As EventHandler
 
-    Public Property PrimaryKey() As Integer
+    Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
         Get
             Return _DepartmentID
         End Get
@@ -46,7 +46,7 @@ Imports System.Runtime.Serialization
         End Set
     End Property
 
-    Public Sub CopyFrom(ByVal ClassObject As Department2)
+    Public Sub CopyFrom(ByVal ClassObject As Department)
         _DepartmentID = ClassObject.PrimaryKey
         _Description = ClassObject.Description
         _Updated = ClassObject.IsDirty
@@ -56,7 +56,7 @@ Imports System.Runtime.Serialization
         Return (Description)
     End Function
 
-    Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+    Public Sub FillData(ByVal drRecord As DataRow) Implements FenroDexObject.FillData
         _DepartmentID = CInt(drRecord("DepartmentID"))
         _Description = CStr(drRecord("Description"))
         _Updated = False
@@ -78,32 +78,64 @@ Imports System.Runtime.Serialization
         info.AddValue("Updated", _Updated)
     End Sub
 
-#End Region
-
-#Region "IRecord implementation"
-
-    Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
-        CopyFrom(CType(ClassObject, Department2))
+    Public Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        _DepartmentID = CInt(info.GetValue("DepartmentID", GetType(Integer)))
+        _Description = CStr(info.GetValue("Description", GetType(String)))
+        _Updated = CBool(info.GetValue("Updated", GetType(Boolean)))
     End Sub
 
-    Public Function CreateNew() As IRecord Implements IRecord.CreateNew
-        Return New Department2
+#End Region
+
+#Region "FenroDexObject implementation"
+
+    Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
+        CopyFrom(CType(ClassObject, Department))
+    End Sub
+
+    Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
+        Return New Department
     End Function
 
 
-    Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+    Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
         Return (_DepartmentID > 0)
     End Function
 
-    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize
         FillData(DataRow)
     End Sub
 
-    Public Function TableName() As String Implements IRecord.TableName
+    Public Function TableName() As String Implements FenroDexObject.TableName
         Return "Departments"
     End Function
 
 #End Region
 
+#Region " Names the FenroDex callers use "
+    Public Property DepartmentID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property HasChanged() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+    Public Property DatabaseChanged() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+#End Region
 
 End Class

@@ -3,11 +3,11 @@ Imports System
 Imports System.Data
 Imports System.Runtime.Serialization
 
-#Region " EmployeeStatus2 "
+#Region " EmployeeStatus "
 
 <Serializable()> _
-Public Class EmployeeStatus2
-    Implements ISerializable, IRecord
+Public Class EmployeeStatus
+    Implements ISerializable, FenroDexObject
 
 
 #Region " Events "
@@ -28,7 +28,7 @@ Public Class EmployeeStatus2
 
 #Region " Properties "
 
-    Public Property PrimaryKey() As Integer
+    Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
         Get
             Return _PrimaryKey
         End Get
@@ -117,7 +117,7 @@ Public Class EmployeeStatus2
 #End Region
 
 #Region " CopyFrom "
-    Public Sub CopyFrom(ByVal theFrom As EmployeeStatus2)
+    Public Sub CopyFrom(ByVal theFrom As EmployeeStatus)
 
         With theFrom
 
@@ -128,12 +128,18 @@ Public Class EmployeeStatus2
             _IsVisible = .IsVisible
             _IsLocked = .IsLocked
             _IsDirty = .IsDirty
+            _ForeColor = .ForeColor
+            _BackColor = .BackColor
+            _IsAvailable = .IsAvailable
+            _RequiresDueBack = .RequiresDueBack
+            _Required = .Required
+            _IsCurrent = .IsCurrent
 
         End With
     End Sub
 #End Region
 
-    Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+    Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
         Return PrimaryKey > 0
     End Function
 
@@ -144,7 +150,7 @@ Public Class EmployeeStatus2
 #End Region
 
 #Region " FillData "
-    Public Sub FillData(ByVal drRecord As DataRow) Implements IRecord.FillData
+    Public Sub FillData(ByVal drRecord As DataRow) Implements FenroDexObject.FillData
 
         With drRecord
 
@@ -154,6 +160,12 @@ Public Class EmployeeStatus2
             _IsDefault = CType(.Item("InActive"), Boolean)
             _IsVisible = CType(.Item("CanLogIn"), Boolean)
             _IsLocked = CType(.Item("CanRestartClient"), Boolean)
+            _ForeColor = CInt(DataHelper.ReplaceDbNull(drRecord("ForeColor"), 0))
+            _BackColor = CInt(DataHelper.ReplaceDbNull(drRecord("BackColor"), 0))
+            _IsAvailable = CBool(DataHelper.ReplaceDbNull(drRecord("IsAvailable"), False))
+            _RequiresDueBack = CBool(DataHelper.ReplaceDbNull(drRecord("RequiresDueBack"), False))
+            _Required = CBool(DataHelper.ReplaceDbNull(drRecord("Required"), False))
+            _IsCurrent = CBool(DataHelper.ReplaceDbNull(drRecord("IsCurrent"), False))
 
             IsDirty = False
 
@@ -191,6 +203,12 @@ Public Class EmployeeStatus2
             _IsVisible = CType(info.GetValue("CanLogIn", GetType(Boolean)), Boolean)
             _IsLocked = CType(info.GetValue("CanRestartClient", GetType(Boolean)), Boolean)
             _IsDirty = CType(info.GetValue("Revised", GetType(Boolean)), Boolean)
+            _ForeColor = CInt(info.GetValue("ForeColor", GetType(Integer)))
+            _BackColor = CInt(info.GetValue("BackColor", GetType(Integer)))
+            _IsAvailable = CBool(info.GetValue("IsAvailable", GetType(Boolean)))
+            _RequiresDueBack = CBool(info.GetValue("RequiresDueBack", GetType(Boolean)))
+            _Required = CBool(info.GetValue("Required", GetType(Boolean)))
+            _IsCurrent = CBool(info.GetValue("IsCurrent", GetType(Boolean)))
 
         Catch ex As Exception
         End Try
@@ -206,25 +224,97 @@ Public Class EmployeeStatus2
         info.AddValue("CanLogIn", _IsVisible)
         info.AddValue("CanRestartClient", _IsLocked)
         info.AddValue("Revised", _IsDirty)
+        info.AddValue("ForeColor", _ForeColor)
+        info.AddValue("BackColor", _BackColor)
+        info.AddValue("IsAvailable", _IsAvailable)
+        info.AddValue("RequiresDueBack", _RequiresDueBack)
+        info.AddValue("Required", _Required)
+        info.AddValue("IsCurrent", _IsCurrent)
 
     End Sub
 
-    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize
         FillData(DataRow)
     End Sub
 
-    Public Function CreateNew() As IRecord Implements IRecord.CreateNew
-        Return New EmployeeStatus2
+    Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
+        Return New EmployeeStatus
     End Function
 
-    Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
-        CopyFrom(CType(ClassObject, EmployeeStatus2))
+    Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
+        CopyFrom(CType(ClassObject, EmployeeStatus))
     End Sub
 
-    Public Function TableName() As String Implements IRecord.TableName
+    Public Function TableName() As String Implements FenroDexObject.TableName
         Return "EmployeeStatus"
     End Function
 
+#End Region
+
+#Region " Names the FenroDex callers use "
+    Public Property EmployeeStatusID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property DatabaseChanged() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+    Public Property __n640efdd5e8cf93d6f4348fbd() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+    Public Property __nf28e02e563758cdb8a08e981() As Boolean
+        Get
+            Return IsAvailable
+        End Get
+        Set(ByVal Value As Boolean)
+            IsAvailable = Value
+        End Set
+    End Property
+    Public Property __n74ca8edb417e3c83539ce1b5() As Boolean
+        Get
+            Return RequiresDueBack
+        End Get
+        Set(ByVal Value As Boolean)
+            RequiresDueBack = Value
+        End Set
+    End Property
+    Public Property __n53b88e75f2ecb44ad6ed390f() As Boolean
+        Get
+            Return Required
+        End Get
+        Set(ByVal Value As Boolean)
+            Required = Value
+        End Set
+    End Property
+    Public Property __n02aa1384988a8c8287c4aea2() As Boolean
+        Get
+            Return IsCurrent
+        End Get
+        Set(ByVal Value As Boolean)
+            IsCurrent = Value
+        End Set
+    End Property
+
+    Public Property ForeColor As Integer = 0
+    Public Property BackColor As Integer = 0
+    Public Property IsAvailable As Boolean = False
+    Public Property RequiresDueBack As Boolean = False
+    Public Property Required As Boolean = False
+    Public Property IsCurrent As Boolean = False
 #End Region
 
 End Class

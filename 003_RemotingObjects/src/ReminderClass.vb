@@ -5,7 +5,7 @@ Imports System.Data
 <Serializable()> Public Class Reminder
 
 
-    Implements Runtime.Serialization.ISerializable, IRecord
+    Implements Runtime.Serialization.ISerializable, FenroDexObject
 
 #Region " Reminder Class Properties "
 
@@ -79,7 +79,7 @@ Imports System.Data
             RaiseEvent StartDateChanged(Me, New EventArgs)
         End Set
     End Property
-    Public Property PrimaryKey() As Integer
+    Public Property PrimaryKey() As Integer Implements FenroDexObject.PrimaryKey
         Get
             Return _PrimaryKey
         End Get
@@ -206,7 +206,7 @@ Imports System.Data
 #Region " Public Subs for the Reminder Class "
 
 
-    Dim TempReminder As IRecord
+    Dim TempReminder As FenroDexObject
 
     Private Sub LoadData()
 
@@ -234,10 +234,23 @@ Imports System.Data
         _IsEnabled = NewReminder.IsEnabled
 
         _IsDirty = NewReminder.IsDirty
+        _Subject = NewReminder.Subject
+        _Body = NewReminder.Body
+        _Command = NewReminder.Command
+        _Arguments = NewReminder.Arguments
+        _Category = NewReminder.Category
+        _Recurrence = NewReminder.Recurrence
+        _AssignedTo = NewReminder.AssignedTo
+        _IsImportant = NewReminder.IsImportant
+        _IsRead = NewReminder.IsRead
+        _Remind = NewReminder.Remind
+        _Completed = NewReminder.Completed
+        _Notified = NewReminder.Notified
+        _SentBy = NewReminder.SentBy
 
     End Sub
 
-    Public Function ExistsInDB() As Boolean Implements IRecord.ExistsInDB
+    Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
         Return (PrimaryKey > 0)
     End Function
 
@@ -245,7 +258,7 @@ Imports System.Data
         Return Description
     End Function
 
-    Public Sub FillData(ByVal drRecord As System.Data.DataRow) Implements IRecord.FillData
+    Public Sub FillData(ByVal drRecord As System.Data.DataRow) Implements FenroDexObject.FillData
         _Name = CStr(drRecord(""))
         _Sequence = CInt(drRecord(""))
         _StartDate = CStr(drRecord(""))
@@ -255,6 +268,18 @@ Imports System.Data
         _Code = CStr(DataHelper.ReplaceDbNull(drRecord(""), Nothing))
         _Note = CStr(DataHelper.ReplaceDbNull(drRecord(""), Nothing))
         _IsEnabled = CBool(drRecord(""))
+        _Subject = CStr(DataHelper.ReplaceDbNull(drRecord("Subject"), Nothing))
+        _Body = CStr(DataHelper.ReplaceDbNull(drRecord("Body"), Nothing))
+        _Command = CStr(DataHelper.ReplaceDbNull(drRecord("Command"), Nothing))
+        _Arguments = CStr(DataHelper.ReplaceDbNull(drRecord("Arguments"), Nothing))
+        _Category = CStr(DataHelper.ReplaceDbNull(drRecord("Category"), Nothing))
+        _Recurrence = CStr(DataHelper.ReplaceDbNull(drRecord("Recurrence"), Nothing))
+        _AssignedTo = CInt(DataHelper.ReplaceDbNull(drRecord("AssignedTo"), 0))
+        _IsImportant = CBool(DataHelper.ReplaceDbNull(drRecord("IsImportant"), False))
+        _IsRead = CBool(DataHelper.ReplaceDbNull(drRecord("IsRead"), False))
+        _Remind = CBool(DataHelper.ReplaceDbNull(drRecord("Remind"), False))
+        _Completed = CBool(DataHelper.ReplaceDbNull(drRecord("Completed"), False))
+        _Notified = CBool(DataHelper.ReplaceDbNull(drRecord("Notified"), False))
         IsDirty = False
     End Sub
 
@@ -316,41 +341,219 @@ Imports System.Data
         info.AddValue("_ExecuteBlock", TempReminder)
 
         info.AddValue("_bNew", _IsDirty)
+        info.AddValue("_Subject", _Subject)
+        info.AddValue("_Body", _Body)
+        info.AddValue("_Command", _Command)
+        info.AddValue("_Arguments", _Arguments)
+        info.AddValue("_Category", _Category)
+        info.AddValue("_Recurrence", _Recurrence)
+        info.AddValue("_AssignedTo", _AssignedTo)
+        info.AddValue("_IsImportant", _IsImportant)
+        info.AddValue("_IsRead", _IsRead)
+        info.AddValue("_Remind", _Remind)
+        info.AddValue("_Completed", _Completed)
+        info.AddValue("_Notified", _Notified)
+        info.AddValue("_SentBy", _SentBy)
 
+    End Sub
+
+    Public Sub New(ByVal info As Runtime.Serialization.SerializationInfo, ByVal context As Runtime.Serialization.StreamingContext)
+        MyBase.New()
+        _Name = CStr(info.GetValue("_OnEvent", GetType(String)))
+        _Sequence = CInt(info.GetValue("_AlterSource", GetType(Integer)))
+        _StartDate = CStr(info.GetValue("_EventExact", GetType(String)))
+        _PrimaryKey = CInt(info.GetValue("_ReminderID", GetType(Integer)))
+        _Description = CStr(info.GetValue("", GetType(String)))
+        _IsActive = CBool(info.GetValue("_bDialogue", GetType(Boolean)))
+        _Code = CStr(info.GetValue("", GetType(String)))
+        _Note = CStr(info.GetValue("", GetType(String)))
+        _IsEnabled = CBool(info.GetValue("_bLogFile", GetType(Boolean)))
+        TempReminder = CType(info.GetValue("_ExecuteBlock", GetType(FenroDexObject)), FenroDexObject)
+        _IsDirty = CBool(info.GetValue("_bNew", GetType(Boolean)))
+        _Subject = CStr(info.GetValue("_Subject", GetType(String)))
+        _Body = CStr(info.GetValue("_Body", GetType(String)))
+        _Command = CStr(info.GetValue("_Command", GetType(String)))
+        _Arguments = CStr(info.GetValue("_Arguments", GetType(String)))
+        _Category = CStr(info.GetValue("_Category", GetType(String)))
+        _Recurrence = CStr(info.GetValue("_Recurrence", GetType(String)))
+        _AssignedTo = CInt(info.GetValue("_AssignedTo", GetType(Integer)))
+        _IsImportant = CBool(info.GetValue("_IsImportant", GetType(Boolean)))
+        _IsRead = CBool(info.GetValue("_IsRead", GetType(Boolean)))
+        _Remind = CBool(info.GetValue("_Remind", GetType(Boolean)))
+        _Completed = CBool(info.GetValue("_Completed", GetType(Boolean)))
+        _Notified = CBool(info.GetValue("_Notified", GetType(Boolean)))
+        _SentBy = CType(info.GetValue("_SentBy", GetType(Employee2)), Employee2)
     End Sub
 
 
 #End Region
 
-#Region " Implementations of the IRecord Interface "
+#Region " Implementations of the FenroDexObject Interface "
 
-    Public Function CreateNew() As IRecord Implements IRecord.CreateNew
+    Public Function CreateNew() As FenroDexObject Implements FenroDexObject.CreateNew
         Return New Reminder
     End Function
 
-    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements IRecord.Initialize
+    Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize
         FillData(DataRow)
     End Sub
 
-    Public Sub Assimilate(ByVal ClassObject As IRecord) Implements IRecord.Assimilate
+    Public Sub Assimilate(ByVal ClassObject As FenroDexObject) Implements FenroDexObject.Assimilate
         CopyFrom(ClassObject)
     End Sub
 
-    Public Function TableName() As String Implements IRecord.TableName
+    Public Function TableName() As String Implements FenroDexObject.TableName
         Return "ObjectTable"
     End Function
 
 #End Region
 
+#Region " Names the FenroDex callers use "
+    Public Property ReminderID() As Integer
+        Get
+            Return PrimaryKey
+        End Get
+        Set(ByVal Value As Integer)
+            PrimaryKey = Value
+        End Set
+    End Property
+    Public Property DatabaseChanged() As Boolean
+        Get
+            Return IsDirty
+        End Get
+        Set(ByVal Value As Boolean)
+            IsDirty = Value
+        End Set
+    End Property
+    Public Property ReminderDate() As String
+        Get
+            Return StartDate
+        End Get
+        Set(ByVal Value As String)
+            StartDate = Value
+        End Set
+    End Property
+    Public Property RemindTime() As String
+        Get
+            Return StartDate
+        End Get
+        Set(ByVal Value As String)
+            StartDate = Value
+        End Set
+    End Property
+    Public Property ReminderTime() As String
+        Get
+            Return StartDate
+        End Get
+        Set(ByVal Value As String)
+            StartDate = Value
+        End Set
+    End Property
+    Public Property __n69b33b63d6f8ae29955bebe1() As String
+        Get
+            Return StartDate
+        End Get
+        Set(ByVal Value As String)
+            StartDate = Value
+        End Set
+    End Property
+    Public Property ShowPopup() As Boolean
+        Get
+            Return IsActive
+        End Get
+        Set(ByVal Value As Boolean)
+            IsActive = Value
+        End Set
+    End Property
+    Public Property __n4f19008c488c3d66a70a321d() As Boolean
+        Get
+            Return IsActive
+        End Get
+        Set(ByVal Value As Boolean)
+            IsActive = Value
+        End Set
+    End Property
+    Public Property __n2314da29d88e3c2d2f005944() As Boolean
+        Get
+            Return IsEnabled
+        End Get
+        Set(ByVal Value As Boolean)
+            IsEnabled = Value
+        End Set
+    End Property
+    Public Property Message() As String
+        Get
+            Return Body
+        End Get
+        Set(ByVal Value As String)
+            Body = Value
+        End Set
+    End Property
+    Public Property MessageText() As String
+        Get
+            Return Body
+        End Get
+        Set(ByVal Value As String)
+            Body = Value
+        End Set
+    End Property
+    Public Property __n2e8ec93dd4ddf38d477b49be() As String
+        Get
+            Return Body
+        End Get
+        Set(ByVal Value As String)
+            Body = Value
+        End Set
+    End Property
+    Public Property __ncb84194dbea2bf7a03e76bf4() As String
+        Get
+            Return Command
+        End Get
+        Set(ByVal Value As String)
+            Command = Value
+        End Set
+    End Property
+    Public Property __n50cf00b6b4645fa6543e7f47() As String
+        Get
+            Return Arguments
+        End Get
+        Set(ByVal Value As String)
+            Arguments = Value
+        End Set
+    End Property
+    Public Property __na92244f349983e942a974a3e() As Integer
+        Get
+            Return AssignedTo
+        End Get
+        Set(ByVal Value As Integer)
+            AssignedTo = Value
+        End Set
+    End Property
+
+    Public Property Subject As String = String.Empty
+    Public Property Body As String = String.Empty
+    Public Property Command As String = String.Empty
+    Public Property Arguments As String = String.Empty
+    Public Property Category As String = String.Empty
+    Public Property Recurrence As String = String.Empty
+    Public Property AssignedTo As Integer = 0
+    Public Property IsImportant As Boolean = False
+    Public Property IsRead As Boolean = False
+    Public Property Remind As Boolean = False
+    Public Property Completed As Boolean = False
+    Public Property Notified As Boolean = False
+    Public Property SentBy As Employee2 = New Employee2
+#End Region
+
 End Class
 
 
-<Serializable()> Public Class ReminderCollection
+<Serializable()> Public Class ReminderList
     Inherits CollectionBase
     Implements IRecordCollection
 
     ''' <summary>
-    ''' Initalizes a new empty instance of the <see cref="ReminderCollection"></see> class.
+    ''' Initalizes a new empty instance of the <see cref="ReminderList"></see> class.
     ''' </summary>
     Public Sub New()
         ' empty
@@ -404,7 +607,15 @@ End Class
 
     End Property
 
-    Private Sub IRecordCollection_Add(ByVal NewObject As IRecord) Implements IRecordCollection.Add
+    Public Sub Add(ByVal Value As Reminder)
+        AddReminder(Value)
+    End Sub
+
+    Public Sub Remove(ByVal Value As Reminder)
+        RemoveReminder(Value)
+    End Sub
+
+    Private Sub IRecordCollection_Add(ByVal NewObject As FenroDexObject) Implements IRecordCollection.Add
         AddReminder(NewObject)
     End Sub
 End Class

@@ -8,27 +8,35 @@ Public Class MessageCollection
     Implements IRecordCollection
 
 #Region " Add "
-    Public Sub AddMessage(ByVal theObject As ClassObject)
+    Public Sub AddMessage(ByVal theObject As Message2)
         List.Add(theObject)
     End Sub
 
-    Private Sub Add(ByVal NewObject As IRecord) Implements IRecordCollection.Add
-        AddMessage(CType(NewObject, ClassObject))
+    Private Sub Add(ByVal NewObject As FenroDexObject) Implements IRecordCollection.Add
+        AddMessage(CType(NewObject, Message2))
     End Sub
+
+    Public Sub Add(ByVal theObject As Message2)
+        AddMessage(theObject)
+    End Sub
+
+    Public Function ByID(ByVal MessageID As Integer) As Message2
+        Return Item(MessageID)
+    End Function
 #End Region
 
 #Region " Item "
-    Default Public Property Item(ByVal MessageID As Integer) As ClassObject
+    Default Public Property Item(ByVal MessageID As Integer) As Message2
         Get
-            Dim objCurrent As ClassObject
+            Dim objCurrent As Message2
             For Each objCurrent In List
                 If objCurrent.PrimaryKey = MessageID Then
                     Return objCurrent
                 End If
             Next
         End Get
-        Set(ByVal Value As ClassObject)
-            Dim objCurrent As ClassObject
+        Set(ByVal Value As Message2)
+            Dim objCurrent As Message2
             For Each objCurrent In List
                 If objCurrent.PrimaryKey = MessageID Then
                     objCurrent.CopyFrom(Value)
@@ -41,34 +49,42 @@ Public Class MessageCollection
 End Class
 #End Region
 
-#Region " EmployeeStatusCollection "
+#Region " EmployeeStatusList "
 <Serializable()> _
-Public Class EmployeeStatusCollection
+Public Class EmployeeStatusList
     Inherits CollectionBase
     Implements IRecordCollection
 
 #Region " Add "
-    Public Sub AddEmployeeStatus(ByVal theObject As EmployeeStatus2)
+    Public Sub AddEmployeeStatus(ByVal theObject As EmployeeStatus)
         List.Add(theObject)
     End Sub
 
-    Private Sub Add(ByVal NewObject As IRecord) Implements IRecordCollection.Add
-        AddEmployeeStatus(CType(NewObject, EmployeeStatus2))
+    Private Sub Add(ByVal NewObject As FenroDexObject) Implements IRecordCollection.Add
+        AddEmployeeStatus(CType(NewObject, EmployeeStatus))
     End Sub
+
+    Public Sub Add(ByVal theObject As EmployeeStatus)
+        AddEmployeeStatus(theObject)
+    End Sub
+
+    Public Function ItemByID(ByVal EmployeeStatusID As Integer) As EmployeeStatus
+        Return Item(EmployeeStatusID)
+    End Function
 #End Region
 
 #Region " Item "
-    Default Public Property Item(ByVal EmployeeStatusID As Integer) As EmployeeStatus2
+    Default Public Property Item(ByVal EmployeeStatusID As Integer) As EmployeeStatus
         Get
-            Dim objCurrent As EmployeeStatus2
+            Dim objCurrent As EmployeeStatus
             For Each objCurrent In List
                 If objCurrent.PrimaryKey = EmployeeStatusID Then
                     Return objCurrent
                 End If
             Next
         End Get
-        Set(ByVal Value As EmployeeStatus2)
-            Dim objCurrent As EmployeeStatus2
+        Set(ByVal Value As EmployeeStatus)
+            Dim objCurrent As EmployeeStatus
             For Each objCurrent In List
                 If objCurrent.PrimaryKey = EmployeeStatusID Then
                     objCurrent.CopyFrom(Value)
@@ -82,7 +98,7 @@ End Class
 #End Region
 
 <Serializable()> _
-Public Class FileEntry
+Public Class FileMetadata
 
 #Region " Properties "
 

@@ -1,20 +1,20 @@
 Imports System.Runtime.Remoting.Messaging
 
-<Serializable()> Public Class SessionInfo
+<Serializable()> Public Class SessionContext
     Implements ILogicalThreadAffinative
 
     Private _UserLogin As String = ""
     Private _MachineName As String = ""
     Private _MachineAddress As String = String.Empty
     Private _EmployeeID As Integer = 0
-    Private _Client As IClientCallback
+    Private _Client As ChatClient
     Private _WindowsName As String
 
     Public Sub New()
         GetMe()
     End Sub
 
-    Public Sub New(ByVal EmployeeID As Integer, ByVal UserName As String, ByVal Client As IClientCallback)
+    Public Sub New(ByVal EmployeeID As Integer, ByVal UserName As String, ByVal Client As ChatClient)
         _UserLogin = UserName
         GetMe()
         _EmployeeID = EmployeeID
@@ -52,7 +52,7 @@ Imports System.Runtime.Remoting.Messaging
             Return _EmployeeID
         End Get
     End Property
-    Public ReadOnly Property Client() As IClientCallback
+    Public ReadOnly Property Client() As ChatClient
         Get
             Return _Client
         End Get

@@ -5,6 +5,16 @@ Partial Class ChatForm
     Private m_bUserTyping As Boolean
     Private m_UserTable As Hashtable
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        al = New ArrayList
+        _Key = System.Guid.NewGuid()
+    End Sub
+
 #Region " Public Properties "
 
     Public Property CheckedEmployeeIds() As ArrayList
@@ -51,6 +61,19 @@ Partial Class ChatForm
             End If
         End If
 
+    End Sub
+
+    'shows or clears who is typing in this chat
+    Private Sub UpdateTypingStatus(ByVal FromEmployeeID As Integer, ByVal IsTyping As Boolean)
+        If IsTyping Then
+            TypingLabel.Text = GetEmployeeName(FromEmployeeID) & " is typing..."
+        Else
+            TypingLabel.Text = String.Empty
+        End If
+    End Sub
+
+    Public Sub InvokeSetChatVisible(ByVal FromEmployeeID As Integer, ByVal IsTyping As Boolean)
+        Me.BeginInvoke(New TypingHandler(AddressOf UpdateTypingStatus), New Object() {FromEmployeeID, IsTyping})
     End Sub
 
     Public Sub ShowMessage(ByVal EmployeeID As Integer, ByVal UserName As String, ByVal Message As String)

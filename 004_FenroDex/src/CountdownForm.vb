@@ -40,7 +40,7 @@ Public Class CountdownForm
 
 #Region " Event Handlers "
 
-	Private Sub tmrUpate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tmrUpate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CountdownTimer.Tick
 
 		mintTimeCount -= 1
 
@@ -53,7 +53,7 @@ Public Class CountdownForm
 
 	End Sub
 
-	Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
 
 		mblnCancelClick = True
 		CountdownTimer.Enabled = False

@@ -45,7 +45,7 @@ Public Class EmployeeForm
 
     Private Sub LoadLists()
 
-        Dim Employee As RemotingObjects.BusinessObject
+        Dim Employee As RemotingObjects.FenroDexObject
         Dim ID As Integer
 
         With DepartmentComboBox.Items

@@ -1,6 +1,6 @@
 Public Class EmployeeStatusForm
 
-    Private _employeeStatus As New RemotingObjects.__nc6cf93c7f95f0dbca5575135() 'this is our object
+    Private _employeeStatus As New RemotingObjects.EmployeeStatus() 'this is our object
     Private _loading As Boolean = False
     Private _pendingSelectionId As Integer
 
@@ -12,9 +12,9 @@ Public Class EmployeeStatusForm
     Private Sub EmployeeStatusForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadCombos()
         If EmployeeStatusComboBox.Items.Count > 0 Then
-            _employeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+            _employeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.EmployeeStatus)
         Else
-            _employeeStatus = New RemotingObjects.__nc6cf93c7f95f0dbca5575135
+            _employeeStatus = New RemotingObjects.EmployeeStatus
         End If
         LoadObjectValues()
         If _pendingSelectionId > 0 Then
@@ -24,7 +24,7 @@ Public Class EmployeeStatusForm
 
     Private Sub LoadCombos()
         Dim Statuses As RemotingObjects.EmployeeStatusList
-        Dim Status As RemotingObjects.__nc6cf93c7f95f0dbca5575135
+        Dim Status As RemotingObjects.EmployeeStatus
         Dim col As ComboBox.ObjectCollection = Nothing
         _loading = True
 
@@ -47,7 +47,7 @@ Public Class EmployeeStatusForm
     End Sub
 
     Private Sub NewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        _employeeStatus = New RemotingObjects.__nc6cf93c7f95f0dbca5575135
+        _employeeStatus = New RemotingObjects.EmployeeStatus
         EmployeeStatusComboBox.SelectedIndex = -1
         LoadObjectValues()
         DescriptionTextBox.Focus()
@@ -81,20 +81,20 @@ Public Class EmployeeStatusForm
           ConfirmSaveChanges() = False Then
             Exit Sub
         Else
-            _employeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+            _employeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.EmployeeStatus)
             LoadObjectValues()
         End If
     End Sub
 
     Private Function Save() As Boolean
-        Dim obj As RemotingObjects.__ne290466e5334e21ceda32dec
+        Dim obj As RemotingObjects.FenroDexObject
         Try
             SetControlValues()
             If Not _employeeStatus Is Nothing Then
                 If Not _employeeStatus.__n640efdd5e8cf93d6f4348fbd Then
                 Else
                     obj = AppState.EmployeeService.SaveObject(_employeeStatus)
-                    _employeeStatus = CType(obj, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+                    _employeeStatus = CType(obj, RemotingObjects.EmployeeStatus)
                     StaffHelpers.AddOrUpdateItem(EmployeeStatusComboBox, _employeeStatus)
                     EmployeeStatusComboBox.SelectedItem = _employeeStatus
                 End If
@@ -139,7 +139,7 @@ Public Class EmployeeStatusForm
 
     Private Sub DeleteEmployeeStatus()
         If Not EmployeeStatusComboBox.SelectedItem Is Nothing Then
-            Dim Status As RemotingObjects.__nc6cf93c7f95f0dbca5575135 = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.__nc6cf93c7f95f0dbca5575135)
+            Dim Status As RemotingObjects.EmployeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.EmployeeStatus)
             Try
                 AppState.EmployeeService.DeleteObject(Status)
                 StaffHelpers.RemoveItemFromList(EmployeeStatusComboBox, Status)

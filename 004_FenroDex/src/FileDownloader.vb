@@ -10,9 +10,9 @@ Public Class FileDownloader
     Public Delegate Sub ProgressHandler(ByVal BytesSent As Long, ByVal FileSize As Long)
     Public Delegate Sub TransferFinishedHandler(ByVal Data As FileMetadata)
 
-    Public Event Progress As ProgressHandler
-    Public Event TransferFinished As TransferFinishedHandler
-    Public Event Completed As CompletedHandler
+    Public Event DownloadRefreshStatus As ProgressHandler
+    Public Event DownloadSucceeded As TransferFinishedHandler
+    Public Event DownloadFinished As CompletedHandler
 
     Private _hasFailed As Boolean
     Private _isFinished As Boolean
@@ -83,10 +83,10 @@ Public Class FileDownloader
                         Dim oData() As Byte = .RequestFile(Me._transferId, LastByteRead, intRead)
                         SyncLock oStream
 
-                            oStream.Write(oData, 0, (oData.Length - 1))
+                            oStream.Write(oData, 0, oData.Length)
 
                         End SyncLock
-                        RaiseEvent Progress(LastByteRead, intFileSize)
+                        RaiseEvent DownloadRefreshStatus(LastByteRead, intFileSize)
                         Dim internalLastByteRead As Long = LastByteRead + intRead
                         LastByteRead = internalLastByteRead
 
@@ -125,11 +125,11 @@ Public Class FileDownloader
             If Me._hasFailed Then
 
                 If File.Exists(sTempFileName) Then File.Delete(sTempFileName)
-                RaiseEvent Completed()
+                RaiseEvent DownloadFinished()
 
             Else
 
-                RaiseEvent TransferFinished(Me._fileData)
+                RaiseEvent DownloadSucceeded(Me._fileData)
 
             End If
 

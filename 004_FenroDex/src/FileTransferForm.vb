@@ -23,6 +23,14 @@ Public Class FileTransferForm
         AddHandler Me.Load, AddressOf FileTransferForm_Load
     End Sub
 
+    'start the download on its own thread once the window is up
+    Private Sub FileTransferForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        dtLastBlock = Now
+        thXferThread = New Thread(AddressOf _FileWorker.Download)
+        thXferThread.IsBackground = True
+        thXferThread.Start()
+    End Sub
+
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'on a cancel, if bFinished     =    true, play nice and leave, otherwise
         'pop a message box asking the user if they really want to cancel this xfer

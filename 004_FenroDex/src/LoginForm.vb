@@ -10,7 +10,7 @@ Public Class LoginForm
     Private _blnOK As Boolean = False
 
 	Private Sub btnOK_Clicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles OkButton.Click, CancelButton.Click
-		_blnOK = (sender Is CancelButton)
+		_blnOK = (sender Is OkButton)
 
         Me.StatusLabel.Visible = True
 		Me.Hide()

@@ -13,11 +13,11 @@ Partial Public Class MainForm
     Friend WithEvents QuitButton As FenroDex.SkinnedButton
     Friend WithEvents UpdateStatusButton As FenroDex.SkinnedButton
     Friend WithEvents DueBackComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents PhoneMessageList As CBListView.SortableListView
-    Friend WithEvents AlertList As CBListView.SortableListView
+    Friend WithEvents PhoneMessageList As CBListView.ReorderableListView
+    Friend WithEvents AlertList As CBListView.ReorderableListView
     Friend WithEvents UsersTab As System.Windows.Forms.TabPage
     Friend WithEvents TransfersTab As System.Windows.Forms.TabPage
-    Friend WithEvents UserListView As CBListView.SortableListView
+    Friend WithEvents UserListView As CBListView.ReorderableListView
     Friend WithEvents TabImageList As System.Windows.Forms.ImageList
     Friend WithEvents AddMenuItem As FenroDex.IconMenuItem
     Friend WithEvents FileMenuItem As System.Windows.Forms.MenuItem

@@ -42,6 +42,8 @@ Partial Public Class MainForm
 		AddHandler mSettingsMenuItem.Click, AddressOf ShowSettingsDialog
 
 		UsersContextMenu.MenuItems.Clear()
+		UsersContextMenu.MenuItems.AddRange(New MenuItem() {ChatMenuItem, RefreshMenuItem, SendPhoneMessageMenuItem, SendFileMenuItem, UserSep1MenuItem, NewUserMenuItem, EditUserMenuItem, UserSep2MenuItem, ChatMenuItem2})
+		AlertsContextMenu.MenuItems.AddRange(New MenuItem() {NewAlertMenuItem, EditAlertMenuItem, AlertSep1MenuItem, DeleteAlertMenuItem})
 		FilesContextMenu.MenuItems.Clear()
 		FilesContextMenu.MenuItems.Add(CancelTransferMenuItem)
 
@@ -185,7 +187,7 @@ Partial Public Class MainForm
 
 		SyncLock AppState.ConnectedClients
 			For Each mMessageServer In AppState.ConnectedClients
-				If CInt(mMessageServer.Key) <> aEmployeeID Then
+				If CInt(mMessageServer.Key) <> aEmployeeID And CInt(mMessageServer.Key) <> AppState.CurrentEmployee.EmployeeID Then
 					mMessageServers = mMessageServer.Value
 					Try
 						mMessageServers.UserLoggedOff(aEmployeeID)
@@ -209,27 +211,27 @@ Partial Public Class MainForm
 		Focus()
 	End Sub
 
-	Private Sub ReceiveChatMessage(ByVal aMsgID As String, ByVal aReceiverID As System.Guid, ByVal aSender As FileMetadata, ByVal aMsgServer As ChatClient)
+	Private Sub ReceiveChatMessage(ByVal aMsgID As String, ByVal aReceiverID As System.Guid, ByVal aSender As FileMetadata, ByVal aMsgServer As ChatClient) Handles Client.FileOffer
 		Me.BeginInvoke(New ChatMessageHandler(AddressOf SaveReport), New Object() {aMsgID, aReceiverID, aSender, aMsgServer})
 	End Sub
 
-	Private Sub InvokeShowChatWindow(ByVal aAlert As Alert)
+	Private Sub InvokeShowChatWindow(ByVal aAlert As Alert) Handles Client.IncomingAlert
 		Me.BeginInvoke(New AlertHandler(AddressOf ShowChatWindow), New Object() {aAlert})
 	End Sub
 
-	Private Sub InvokeEmployeeStatus(ByVal aMsgID As Message2)
+	Private Sub InvokeEmployeeStatus(ByVal aMsgID As Message2) Handles Client.IncomingMessage
 		Me.BeginInvoke(New EmployeeStatusHandler(AddressOf OnEmployeeChanged), New Object() {aMsgID})
 	End Sub
 
-	Private Sub InvokeStatusChange(ByVal aResponse As PhoneMessage2)
+	Private Sub InvokeStatusChange(ByVal aResponse As PhoneMessage2) Handles Client.IncomingPhoneMessage
 		Me.BeginInvoke(New PhoneMessageHandler(AddressOf OnMessageChanged), New Object() {aResponse})
 	End Sub
 
-	Private Sub InvokeRefresh()
+	Private Sub InvokeRefresh() Handles Client.SelfTerminate
 		Me.BeginInvoke(New RefreshHandler(AddressOf ForceClose))
 	End Sub
 
-	Private Sub InvokeSetChatVisible(ByVal aRecipientID As Integer, ByVal aExpedite As Boolean)
+	Private Sub InvokeSetChatVisible(ByVal aRecipientID As Integer, ByVal aExpedite As Boolean) Handles Client.TypingActivityEvent
 		Me.BeginInvoke(New SetChatVisibleHandler(AddressOf ShowEmployeeChat), _
 		  New Object() {aRecipientID, aExpedite})
 	End Sub

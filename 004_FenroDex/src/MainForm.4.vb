@@ -34,33 +34,33 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnReminderCountChanged(ByVal PhoneMessage As PhoneMessage2, ByVal RowIndex As Integer)
+    Private Sub OnReminderCountChanged(ByVal PhoneMessage As PhoneMessage2, ByVal RowIndex As Integer) Handles ListContainer.MessageAdded
 
         ' Set the caption
         Call UpdateReminderTabTitle()
 
     End Sub
 
-    Private Sub OnReminderListChanged(ByVal PhoneMessage As PhoneMessage2)
+    Private Sub OnReminderListChanged(ByVal PhoneMessage As PhoneMessage2) Handles ListContainer.MessageRead
 
         ' Set the caption
         Call UpdateReminderTabTitle()
 
     End Sub
 
-    Private Sub OnReminderSelected(ByVal PhoneMessage As PhoneMessage2)
+    Private Sub OnReminderSelected(ByVal PhoneMessage As PhoneMessage2) Handles ListContainer.MessageSelected
 
         OpenEmployeeDialog(PhoneMessage)
 
     End Sub
 
-    Private Sub OnDeleteMessagesMenu()
+    Private Sub OnDeleteMessagesMenu() Handles ListContainer.DeleteRequested
 
         ConfirmAndDeleteMessages()
 
     End Sub
 
-    Private Sub OnPhoneMessagesMenu()
+    Private Sub OnPhoneMessagesMenu() Handles ListContainer.NewRequested
 
         ShowAssigneeDialog()
 
@@ -85,14 +85,14 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnEmployeeCountChanged(ByVal Message As Message2, ByVal RowIndex As Integer)
+    Private Sub OnEmployeeCountChanged(ByVal Message As Message2, ByVal RowIndex As Integer) Handles MessageViewPanel.MessageAdded
 
         ' Set the caption
         Call UpdateEmployeeTabTitle()
 
     End Sub
 
-    Private Sub OnEmployeeListChanged(ByVal Message As Message2)
+    Private Sub OnEmployeeListChanged(ByVal Message As Message2) Handles MessageViewPanel.MessageSelected
 
         ' Set the caption
         Call UpdateEmployeeTabTitle()
@@ -317,19 +317,19 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnEditReminderMenu()
+    Private Sub OnEditReminderMenu() Handles ReminderViewPanel.EditRequested
 
         EditReminder()
 
     End Sub
 
-    Private Sub OnDeleteReminderMenu()
+    Private Sub OnDeleteReminderMenu() Handles ReminderViewPanel.DeleteRequested
 
         DeleteReminders()
 
     End Sub
 
-    Private Sub OnAddReminderMenu()
+    Private Sub OnAddReminderMenu() Handles ReminderViewPanel.NewRequested
 
         AddReminder()
 
@@ -339,7 +339,7 @@ Partial Public Class MainForm
 
 #Region " Event Handlers - Employee Status Changes "
 
-    Private Sub SaveStatusChange()
+    Private Sub SaveStatusChange() Handles UpdateStatusButton.Click
 
         Dim oStatus As EmployeeStatus = CType(StatusComboBox.SelectedItem, EmployeeStatus)
 
@@ -363,7 +363,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub QueueEmployeeUpdate(ByVal e As Department, ByVal blnDeleted As Boolean)
+    Private Sub QueueEmployeeUpdate(ByVal e As Department, ByVal blnDeleted As Boolean) Handles Client.DepartmentChangedEvent
 
         ' Call us back on the UI thread so we are safe
         Me.BeginInvoke(New EmployeeInvoker(AddressOf UpdateEmployeeItems), _
@@ -371,7 +371,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub QueueStatusUpdate(ByVal e As EmployeeStatus, ByVal blnDeleted As Boolean)
+    Private Sub QueueStatusUpdate(ByVal e As EmployeeStatus, ByVal blnDeleted As Boolean) Handles Client.EmployeeStatusChangedEvent
 
         ' Call us back on the UI thread so we are safe
         Me.BeginInvoke(New StatusInvoker(AddressOf UpdateStatusItems), _
@@ -478,7 +478,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles EditEmployeeStatusMenu.Click
 
         Dim frmNew As New EmployeeStatusForm
 
@@ -510,7 +510,7 @@ Partial Public Class MainForm
         ShowSelectedAlertDialog()
     End Sub
 
-    Private Sub OnReloadClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnReloadClick(ByVal sender As Object, ByVal e As EventArgs) Handles RefreshMenuItem.Click
         LoadEmployees()
     End Sub
 
@@ -522,7 +522,7 @@ Partial Public Class MainForm
         SendEmail()
     End Sub
 
-    Private Sub OnUnlinkClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnUnlinkClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteAlertMenuItem.Click
         UnlinkSelected()
     End Sub
 
@@ -530,7 +530,7 @@ Partial Public Class MainForm
         CopySelected()
     End Sub
 
-    Private Sub OnEditEmployeeClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnEditEmployeeClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditUserMenuItem.Click
         EditEmployee()
     End Sub
 
@@ -542,7 +542,7 @@ Partial Public Class MainForm
         Logout()
     End Sub
 
-    Private Sub OnOptionsClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnOptionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsOptionsMenu.Click
         ShowOptions()
     End Sub
 
@@ -550,7 +550,7 @@ Partial Public Class MainForm
         ComposeMessage()
     End Sub
 
-    Private Sub OnNewEmployeeClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnNewEmployeeClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditDepartmentsMenu.Click
         OpenEmployeeEditor()
     End Sub
 
@@ -558,15 +558,15 @@ Partial Public Class MainForm
         ShowSelectedAlertDialog()
     End Sub
 
-    Private Sub OnPhoneMessagesClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPhoneMessagesClick(ByVal sender As Object, ByVal e As EventArgs) Handles SendPhoneMessageMenuItem.Click
         ShowAssigneeDialog()
     End Sub
 
-    Private Sub OnSendMessageMenu(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSendMessageMenu(ByVal sender As Object, ByVal e As EventArgs) Handles ChatMenuItem2.Click
         ComposeMessage()
     End Sub
 
-    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddMenuItem.Click, QuitButton.Click
         Close()
     End Sub
 
@@ -588,15 +588,15 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnTrayRestore(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnTrayRestore(ByVal sender As Object, ByVal e As EventArgs) Handles SysTrayIcon.DoubleClick
         RestoreFromTray()
     End Sub
 
-    Private Sub OnMinimizeClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnMinimizeClick(ByVal sender As Object, ByVal e As EventArgs) Handles FileHideMenu.Click
         MinimizeToTray()
     End Sub
 
-    Private Sub OnRestoreMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRestoreMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles SysTrayOpenMenu.Click
         RestoreFromTray()
     End Sub
 
@@ -604,7 +604,7 @@ Partial Public Class MainForm
 
 #Region " Event Handlers - Sorting and Keys "
 
-    Private Sub OnEmployeeColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
+    Private Sub OnEmployeeColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles PhoneMessageList.ColumnClick
 
         Dim oSorter As New ColumnSorter(e.Column)
         Static _sortColumnPrimary As Integer = -1
@@ -629,7 +629,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnStatusColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
+    Private Sub OnStatusColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles AlertList.ColumnClick
 
         Dim oSorter As New ColumnSorter(e.Column)
         Static _sortColumnSecondary As Integer = -1
@@ -665,7 +665,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnListKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnListKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles PhoneMessageList.KeyDown
 
         Select Case e.KeyCode
             Case Keys.Delete
@@ -676,10 +676,334 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnDeleteKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnDeleteKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles AlertList.KeyDown
 
         If e.KeyCode = Keys.Delete Then UnlinkSelected()
 
+    End Sub
+
+#End Region
+
+#Region " Start and Close "
+
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+
+        ' Each list is a job of its own: one that fails leaves the others loaded
+        For Each oStep As MethodInvoker In New MethodInvoker() {AddressOf InitializeMenus, AddressOf LoadDepartments, AddressOf LoadEmployeeStatuses, AddressOf LoadEmployees, AddressOf MessageViewPanel.RefreshMessages, AddressOf LoadPhoneMessages, AddressOf StartReminderMonitor, AddressOf LoadAlerts}
+            Try
+                oStep.Invoke()
+            Catch ex As Exception
+                Console.WriteLine(oStep.Method.Name & ": " & ex.Message)
+            End Try
+        Next
+
+        ' Picking a department filters the board
+        AddHandler DepartmentComboBox.SelectedIndexChanged, AddressOf OnReloadClick
+
+    End Sub
+
+    Private Sub MainForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+
+        ' Closing the window logs off, unless the server has already let us go
+        If Not _isClosing Then
+            Try
+                AppState.EmployeeService.LogOff(AppState.CurrentEmployee.UserName)
+            Catch ex As Exception
+                Console.WriteLine(ex.Message)
+            End Try
+        End If
+
+        If Not _clientState Is Nothing Then _clientState.Stop()
+        SysTrayIcon.Visible = False
+
+    End Sub
+
+    Private Sub Logout()
+        ' Closing logs off (MainForm_Closing)
+        Close()
+    End Sub
+
+    Private Sub ForceClose()
+        ' The server has ended this session: close without logging off
+        _isClosing = True
+        Close()
+    End Sub
+
+    Private Sub LoadEmployees()
+
+        PhoneMessageList.Items.Clear()
+
+        For Each oEmployee As Employee2 In AppState.EmployeeService.GetEmployees("")
+            If IsDepartmentSelected(oEmployee.DepartmentID) Then AddEmployeeItem(oEmployee)
+        Next
+
+        MarkLoggedOnEmployees()
+
+    End Sub
+
+    Private Sub LoadPhoneMessages()
+
+        For Each oPhoneMessage As PhoneMessage2 In AppState.EmployeeService.GetPhoneMessages()
+            ListContainer.AddMessage(oPhoneMessage)
+        Next
+
+        UpdateReminderTabTitle()
+
+    End Sub
+
+    Private Sub LoadAlerts()
+
+        _alertData = New AlertForm
+        _alertData.Alerts = New AlertCollection
+
+        AlertList.Items.Clear()
+        For Each oAlert As Alert In AppState.EmployeeService.GetAlerts(False)
+            AlertList.Items.Add(New AlertListItem(oAlert))
+        Next
+
+    End Sub
+
+#End Region
+
+#Region " Callbacks - Board and Chat "
+
+    Private Sub InvokeUserLoggedOn(ByVal aEmployeeID As Integer) Handles Client.UserLoggedOnEvent
+        Me.BeginInvoke(New MethodInvoker(Sub() SetEmployeeImage(aEmployeeID, 1)))
+    End Sub
+
+    Private Sub InvokeUserLoggedOff(ByVal aEmployeeID As Integer) Handles Client.UserLoggedOffEvent
+        Me.BeginInvoke(New MethodInvoker(Sub() HandleUserLoggedOff(aEmployeeID)))
+    End Sub
+
+    Private Sub InvokeEmployeeChanged(ByVal aEmployee As Employee2) Handles Client.EmployeeChangedEvent
+        Me.BeginInvoke(New MethodInvoker(Sub() UpdateEmployeeItem(aEmployee)))
+    End Sub
+
+    Private Sub UpdateEmployeeItem(ByVal aEmployee As Employee2)
+
+        ' Redraw the employee's row, or add the employee if the board shows the department
+        For Each oItem As EmployeeListItem In PhoneMessageList.Items
+            If oItem.Staff.EmployeeID = aEmployee.EmployeeID Then oItem.Staff = aEmployee
+        Next
+        If IsDepartmentSelected(aEmployee.DepartmentID) Then AddEmployeeItem(aEmployee)
+
+    End Sub
+
+    Private Sub InvokeIncomingChat(ByVal aEmployeeID As Integer, ByVal aUserName As String, ByVal aRespondToList As ArrayList, ByVal aMessage As String) Handles Client.IncomingChat
+        Me.BeginInvoke(New MethodInvoker(Sub() ShowIncomingChat(aEmployeeID, aUserName, aRespondToList, aMessage)))
+    End Sub
+
+    Private Sub ShowIncomingChat(ByVal aEmployeeID As Integer, ByVal aUserName As String, ByVal aRespondToList As ArrayList, ByVal aMessage As String)
+
+        Dim oChatForm As ChatForm = Nothing
+
+        ' The window already talking with the sender
+        For Each oEntry As DictionaryEntry In AppState.ChatForms
+            If TypeOf oEntry.Value Is ChatForm AndAlso CType(oEntry.Value, ChatForm).CheckedEmployeeIds.Contains(aEmployeeID) Then oChatForm = oEntry.Value
+        Next
+
+        ' Or a new one with everybody the sender wrote to, but me
+        If oChatForm Is Nothing Then
+            oChatForm = New ChatForm
+            oChatForm.CheckedEmployeeIds = New ArrayList(aRespondToList)
+            oChatForm.CheckedEmployeeIds.Remove(AppState.CurrentEmployee.EmployeeID)
+            oChatForm.Show()
+        End If
+
+        oChatForm.ShowMessage(aEmployeeID, aUserName, aMessage)
+
+    End Sub
+
+#End Region
+
+#Region " Callbacks - Transfers "
+
+    Private Sub InvokeDataTransferred(ByVal aGUID As String, ByVal aUserName As String, ByVal aFileName As String, ByVal aPercent As String) Handles Client.DataTransferred
+        Me.BeginInvoke(New MethodInvoker(Sub() ShowTransfer(aGUID, aUserName, aFileName, aPercent)))
+    End Sub
+
+    Private Sub InvokeTransferCompleted(ByVal aGUID As String) Handles Client.TransferCompleted
+        Me.BeginInvoke(New MethodInvoker(Sub() RemoveTransfer(aGUID)))
+    End Sub
+
+    Private Function FindTransfer(ByVal aGUID As String) As UploadListItem
+        For Each oItem As UploadListItem In UserListView.Items
+            If oItem.Guid = aGUID Then Return oItem
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub ShowTransfer(ByVal aGUID As String, ByVal aUserName As String, ByVal aFileName As String, ByVal aPercent As String)
+        Dim oItem As UploadListItem = FindTransfer(aGUID)
+        If oItem Is Nothing Then
+            UserListView.Items.Add(New UploadListItem(aGUID, aUserName, aFileName, aPercent))
+        Else
+            oItem.Percent = aPercent
+        End If
+    End Sub
+
+    Private Sub RemoveTransfer(ByVal aGUID As String)
+        Dim oItem As UploadListItem = FindTransfer(aGUID)
+        If Not oItem Is Nothing Then oItem.Remove()
+    End Sub
+
+    Private Sub SaveReport(ByVal aFromUser As String, ByVal aGUID As System.Guid, ByVal aData As FileMetadata, ByVal aSender As ChatClient)
+
+        ' Accept the offered file and pick where it goes, or tell the sender no
+        If MsgBox(String.Format("{0} offers you the file {1}. Do you want it?", aFromUser, aData.FileName), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            SaveFileDialog.FileName = aData.FileName
+            If SaveFileDialog.ShowDialog(Me) = DialogResult.OK Then
+                Dim frmTransfer As New FileTransferForm(aGUID, aData, aSender, SaveFileDialog.FileName)
+                frmTransfer.Show()
+                Exit Sub
+            End If
+        End If
+
+        aSender.CancelTransfer(aGUID)
+
+    End Sub
+
+#End Region
+
+#Region " Actions - Board "
+
+    ' The employee of the board's first selected row, or Nothing
+    Private Function SelectedEmployee() As Employee2
+        If PhoneMessageList.SelectedItems.Count > 0 Then Return CType(PhoneMessageList.SelectedItems(0), EmployeeListItem).Staff
+        Return Nothing
+    End Function
+
+    Private Sub EditEmployee()
+
+        If SelectedEmployee() Is Nothing Then Exit Sub
+
+        Dim frmEmployee As New EmployeeForm(SelectedEmployee())
+        frmEmployee.ShowDialog(Me)
+
+    End Sub
+
+    Private Sub RemoveEmployee()
+        If AppState.CurrentEmployee.IsAdministrator Then DeleteSelectedItems()
+    End Sub
+
+    Private Sub DeleteSelectedItems()
+
+        If PhoneMessageList.SelectedItems.Count <= 0 Then Exit Sub
+        If MsgBox("Do you wish to delete the selected employees?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+
+        ' The server refuses an employee who is logged on
+        For Each oItem As EmployeeListItem In New ArrayList(PhoneMessageList.SelectedItems)
+            Try
+                If AppState.EmployeeService.DeleteObject(oItem.Staff) Then oItem.Remove()
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, oItem.Text)
+            End Try
+        Next
+
+    End Sub
+
+    Private Sub SendEmail()
+
+        ' A new mail to the selected employees (Alias holds the e-mail address)
+        Dim aAddresses As New ArrayList
+        For Each oItem As EmployeeListItem In PhoneMessageList.SelectedItems
+            If Not String.IsNullOrEmpty(oItem.Staff.Alias) Then aAddresses.Add(oItem.Staff.Alias)
+        Next
+        If aAddresses.Count > 0 Then Process.Start("mailto:" & String.Join(";", CType(aAddresses.ToArray(GetType(String)), String())))
+
+    End Sub
+
+    Private Sub CopySelected()
+
+        ' The selected rows as text, one line each, columns split by tabs
+        Dim sbText As New System.Text.StringBuilder
+        For Each oItem As ListViewItem In PhoneMessageList.SelectedItems
+            For Each oSubItem As ListViewItem.ListViewSubItem In oItem.SubItems
+                sbText.Append(oSubItem.Text).Append(vbTab)
+            Next
+            sbText.AppendLine()
+        Next
+        If sbText.Length > 0 Then Clipboard.SetText(sbText.ToString())
+
+    End Sub
+
+    Private Sub ComposeMessage() Handles MessageViewPanel.NewMessageRequested
+
+        Dim frmCompose As New ComposeMessageForm
+
+        If Not SelectedEmployee() Is Nothing Then
+            frmCompose.SelectEmployee(SelectedEmployee().EmployeeID)
+            frmCompose.FocusBodyOnLoad = True
+        End If
+
+        frmCompose.Show()
+
+    End Sub
+
+    Private Sub ShowAssigneeDialog()
+
+        Dim iEmployeeID As Integer
+        If Not SelectedEmployee() Is Nothing Then iEmployeeID = SelectedEmployee().EmployeeID
+
+        Dim frmPhoneMessage As New PhoneMessageForm(Nothing, iEmployeeID)
+        frmPhoneMessage.Show()
+
+    End Sub
+
+    Private Sub OpenEmployeeDialog(ByVal PhoneMessage As PhoneMessage2)
+
+        Dim frmPhoneMessage As New PhoneMessageForm(PhoneMessage)
+        frmPhoneMessage.Show()
+
+    End Sub
+
+    Private Sub ShowOptions()
+        ShowAboutDialog()
+    End Sub
+
+    Private Sub ShowSettingsDialog(ByVal sender As Object, ByVal e As EventArgs)
+        ' The server's settings live on the same options page
+        ShowAboutDialog()
+    End Sub
+
+#End Region
+
+#Region " Actions - Alerts "
+
+    Private Sub ShowSelectedAlert()
+
+        If AlertList.SelectedItems.Count = 0 Then Exit Sub
+
+        For Each oItem As AlertListItem In AlertList.SelectedItems
+            _alertData.Alerts.AddSubitem(oItem.Alert)
+        Next
+        _alertData.Show()
+
+    End Sub
+
+    Private Sub ShowSelectedAlertDialog()
+        For Each oItem As AlertListItem In AlertList.SelectedItems
+            MsgBox(oItem.Alert.AlertText, MsgBoxStyle.Information, oItem.Text)
+        Next
+    End Sub
+
+    Private Sub UnlinkSelected()
+        DeleteAlerts(AlertList.SelectedItems)
+    End Sub
+
+    Private Sub DeleteAllAlerts()
+
+        If AlertList.Items.Count = 0 Then Exit Sub
+        If MsgBox("Do you wish to delete all your alerts?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+
+        DeleteAlerts(AlertList.Items)
+
+    End Sub
+
+    Private Sub DeleteAlerts(ByVal Items As ICollection)
+        For Each oItem As AlertListItem In New ArrayList(Items)
+            If AppState.EmployeeService.DeleteObject(oItem.Alert) Then oItem.Remove()
+        Next
     End Sub
 
 #End Region

@@ -20,7 +20,7 @@ Partial Public Class MainForm
     ''' Replacing Client stops the old instance's events from reaching this form without an explicit
     ''' RemoveHandler; setting it to Nothing detaches all of them.
     ''' </summary>
-    Private WithEvents Client As ChatClient
+    Friend WithEvents Client As ChatClient
     Private _alertData As AlertForm
     Private _clientState As ReminderScheduler
     Private _isClosing As Boolean

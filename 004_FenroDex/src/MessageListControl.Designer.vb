@@ -14,7 +14,7 @@ Partial Class MessageListControl
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents MessageList As CBListView.SortableListView
+    Friend WithEvents MessageList As CBListView.ReorderableListView
     Friend WithEvents Splitter As System.Windows.Forms.Splitter
     Friend WithEvents MessageImages As System.Windows.Forms.ImageList
     Friend WithEvents MessageContextMenu As System.Windows.Forms.ContextMenu
@@ -26,7 +26,7 @@ Partial Class MessageListControl
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(MessageListControl))
-        Me.MessageList = New CBListView.SortableListView
+        Me.MessageList = New CBListView.ReorderableListView
         Me.MessageContextMenu = New System.Windows.Forms.ContextMenu
         Me.MessageImages = New System.Windows.Forms.ImageList(Me.components)
         Me.Splitter = New System.Windows.Forms.Splitter

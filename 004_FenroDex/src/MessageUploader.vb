@@ -44,7 +44,7 @@ Public Class MessageUploader
         Console.WriteLine("MessageFinished - ListenMessageThread Finished at:" + Now.ToString())
     End Sub
 
-    Private Sub OnUploadMessage(ByVal Position As Integer, ByVal TotalSize As Integer, ByVal MessageBytes As Byte(), ByRef MessageID As Integer) Handles myChannel.UploadMessage
+    Private Sub OnUploadMessage(ByVal Position As Integer, ByVal TotalSize As Integer, ByVal MessageBytes As Byte(), ByRef MessageID As Integer) Handles myChannel.UploadMessageEvent
         Dim oStream As FileStream
         Dim oFormatter As BinaryFormatter
         Dim oTempMessage As Message2
@@ -73,7 +73,7 @@ Public Class MessageUploader
         End If
 
     End Sub
-    Private Sub OnMessageFinished() Handles myChannel.MessageFinished
+    Private Sub OnMessageFinished() Handles myChannel.MessageFinishedEvent
         _finished = True
         Console.WriteLine("MessageFinished - ListenMessageThread Finished at:" + Now.ToString())
     End Sub

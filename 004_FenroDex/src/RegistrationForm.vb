@@ -2,6 +2,8 @@ Imports FenroDex.Activate
 
 Public Class RegistrationForm
 
+    Private validator As Messenger.LicenseValidator
+
     Public Sub New()
         MyBase.New()
 

@@ -2,10 +2,12 @@ Imports RemotingObjects
 
 Public Class ReminderForm2
 
-    Public Delegate Sub ReminderSavedHandler(ByVal Reminder As __nedadddc6e5a309cbd44eab46)
-    Public Delegate Sub ReminderChangedHandler(ByVal Reminder As __nedadddc6e5a309cbd44eab46)
+    Public Delegate Sub ReminderSavedHandler(ByVal Reminder As Reminder)
+    Public Delegate Sub ReminderChangedHandler(ByVal Reminder As Reminder)
 
-    Public Sub New(ByVal Reminder As __nedadddc6e5a309cbd44eab46)
+    Private _9ce8b5b72c291294 As Reminder
+
+    Public Sub New(ByVal Reminder As Reminder)
         MyBase.New()
 
         'This call is required by the Windows Form Designer.

@@ -13,7 +13,7 @@ Partial Class ReminderPanel
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
 
-	Friend WithEvents Reminders As Global.CBListView.AlertListView
+	Friend WithEvents Reminders As Global.CBListView.ReorderableListView
 	Friend WithEvents HorizontalSplitter As System.Windows.Forms.Splitter
 	Friend WithEvents ReminderIcons As System.Windows.Forms.ImageList
 	Friend WithEvents ReminderContextMenu As System.Windows.Forms.ContextMenu
@@ -26,7 +26,7 @@ Partial Class ReminderPanel
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Me.components = New System.ComponentModel.Container()
 		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(ReminderPanel))
-		Me.Reminders = New Global.CBListView.AlertListView()
+		Me.Reminders = New Global.CBListView.ReorderableListView()
 		Me.ReminderContextMenu = New System.Windows.Forms.ContextMenu()
 		Me.SeparatorItem = New IconMenuItem()
 		Me.ReminderIcons = New System.Windows.Forms.ImageList(Me.components)

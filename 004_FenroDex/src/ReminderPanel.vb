@@ -14,6 +14,13 @@ Public Class ReminderPanel
 
 #End Region
 
+	Public Sub New()
+		MyBase.New()
+
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+	End Sub
+
 #Region " Events "
 
 	Public Event NewRequested As NewRequestedHandler

@@ -12,6 +12,13 @@ Public Class ReminderScheduler
 
 	Public Event ReminderDue As ReminderDueHandler
 
+	Public Sub Start()
+		stop_variable = False
+		main_thread = New Threading.Thread(AddressOf CheckReminders)
+		main_thread.IsBackground = True
+		main_thread.Start()
+	End Sub
+
 	Public Sub [Stop]()
 		stop_variable = True
 	End Sub

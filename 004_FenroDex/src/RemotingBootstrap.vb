@@ -13,12 +13,15 @@ Public Class RemotingBootstrap
         AppState.EmployeeService = New StaffService()
 
         RemotingConfiguration.RegisterWellKnownServiceType(GetType(StaffService), _
-                               "appserver", _
+                               "AdminServer.tpc", _
                                WellKnownObjectMode.Singleton)
+        DatabaseSetup.EnsureDatabase(AppSettings.InstallPath)
         AppState.Repository = New StaffDatabase(AppSettings.InstallPath)
         AppState.Repository.Compact()
         AppState.StatusCollection = RemotingHelper.LoadStatusCollection("")
         AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
+        AppState.Employees = RemotingHelper.LoadEmployeeList("")
+        ReloadConnection()
     End Sub
 
     Public Shared Sub ReloadConnection()

@@ -316,7 +316,7 @@ Partial Module RemotingHelper
         Dim iEmployeeID As Integer = Integer.Parse(EmployeeID, System.Globalization.NumberStyles.Integer, System.Globalization.CultureInfo.InvariantCulture)
         oApprover = LoadActiveEmployees(String.Format(" WHERE EmployeeID = {0}", iEmployeeID.ToString(System.Globalization.CultureInfo.InvariantCulture)))
         If oApprover.Count = 1 Then
-            oEmployee = oApprover.Item(0)
+            oEmployee = oApprover.ItemAt(0)
             If Not AppSettings.AutoRefresh Then
                 If Not StaffHelpers.MatchesPattern(Password, oEmployee.Password) Then
                     oEmployee = Nothing

@@ -94,7 +94,7 @@ Public Class ReportForm
 
         Dim i As Int32
         For i = 0 To selectiveList.CheckedItems.Count - 1
-            selItemId = CStr(CType(selectiveList.CheckedItems.Item(i), Core).PrimaryKey)
+            selItemId = CStr(CType(selectiveList.CheckedItems.Item(i), FenroDexObject).PrimaryKey)
             strCat += selItemId
             If i < (selectiveList.CheckedItems.Count - 1) Then
                 strCat += " OR "

@@ -86,6 +86,21 @@ Partial Public Class RichTextEditor
         End If
     End Sub
 
+    'apply the pushed bold/italic/underline buttons to the selected text
+    Private Sub ToggleFontStyle()
+        Dim style As FontStyle = FontStyle.Regular
+        If BoldButton.Pushed Then style = style Or FontStyle.Bold
+        If ItalicButton.Pushed Then style = style Or FontStyle.Italic
+        If UnderlineButton.Pushed Then style = style Or FontStyle.Underline
+
+        Dim current As Font = Editor.SelectionFont
+        If current Is Nothing Then current = Editor.Font
+        Editor.SelectionFont = New Font(current, style)
+
+        'return focus to RichTextBox
+        Editor.Focus()
+    End Sub
+
     'display font dialog to change font/color of text
     Private Sub ShowFontDialog()
         'construct the font dialog

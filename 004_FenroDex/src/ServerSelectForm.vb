@@ -25,7 +25,7 @@ Public Class ServerSelectForm
 			Return _ServerInfo
 		End Get
 	End Property
-	Private Sub SendServerInfoToInvoke(ByVal ServerInfo As ServerInfo)
+	Private Sub SendServerInfoToInvoke(ByVal ServerInfo As ServerInfo) Handles _Listener.ServerInfoReceived
 		Me.BeginInvoke(New ServerAddedHandler(AddressOf SendServerInfo), New Object() {ServerInfo})
 	End Sub
 	Private Sub SendServerInfo(ByVal ServerInfo As ServerInfo)

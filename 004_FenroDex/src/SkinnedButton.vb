@@ -306,6 +306,8 @@ Partial Public Class SkinnedButton
 
         Me.m_isMouseOver = True
         SetButton()
+        ' As a Button does: the form takes this button's DialogResult, which closes a modal dialog.
+        If Not Me.FindForm Is Nothing Then Me.FindForm.DialogResult = m_DialogResult
         MyBase.OnClick(e)
 
     End Sub

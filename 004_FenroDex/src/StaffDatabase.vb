@@ -14,7 +14,7 @@ Public Class StaffDatabase
         Me.connection = New OleDbConnection(ConnectionString)
     End Sub
 
-    Public Function [Delete](ByVal ClassObject As BaseClass) As Boolean
+    Public Overrides Function [Delete](ByVal ClassObject As FenroDexObject) As Boolean
         Dim Command As OleDbCommand
         Dim RowCount As Integer
         Dim Sql As String
@@ -45,7 +45,7 @@ Public Class StaffDatabase
         End SyncLock
     End Function
 
-    Public Function Save(ByVal ClassObject As BaseClass) As BaseClass
+    Public Overrides Function Save(ByVal ClassObject As FenroDexObject) As FenroDexObject
         Dim Attachment As Attachment2
         Dim RecipientID As Integer
         Dim SavedMessage As Message2
@@ -94,7 +94,7 @@ Public Class StaffDatabase
 
     End Function
 
-    Public Function LoadRecords(ByVal Sql As String) As DataSet
+    Public Overrides Function LoadRecords(ByVal Sql As String) As DataSet
         Dim DataAdapter As OleDbDataAdapter
         Dim Exception As Exception
 
@@ -408,7 +408,7 @@ Public Class StaffDatabase
         Return Status
     End Function
 
-    Public Sub WriteToTimeSheet(ByVal Employee As Employee2)
+    Public Overrides Sub WriteToTimeSheet(ByVal Employee As Employee2)
         Dim Command As OleDbCommand
         Dim Exception As Exception
 
@@ -481,7 +481,7 @@ Public Class StaffDatabase
         End If
     End Sub
 
-    Public Sub Compact()
+    Public Overrides Sub Compact()
         Dim TempFile As String
         Dim NormalFile As String
         Dim JetEngine As JRO.JetEngine
@@ -500,7 +500,7 @@ Public Class StaffDatabase
         End Try
     End Sub
 
-    Public Sub ExecuteSQL(ByVal Sql As String)
+    Public Overrides Sub ExecuteSQL(ByVal Sql As String)
         Dim Command As OleDbCommand
         Dim Exception As Exception
 

@@ -56,7 +56,7 @@ Public Class StaffService
         Return RemotingHelper.LoadEmployeeStatuses(Criteria)
     End Function
 
-    Public Sub ChangeStatus(ByVal EmployeeStatus As EmployeeStatus2, ByVal Comment As String, ByVal DueBack As String) Implements ReportService.ChangeStatus
+    Public Sub ChangeStatus(ByVal EmployeeStatus As EmployeeStatus, ByVal Comment As String, ByVal DueBack As String) Implements ReportService.ChangeStatus
 
         RemotingHelper.ChangeEmployeeStatus(RemotingHelper.LoadEmployee(RemotingHelper.GetCurrentSession().EmployeeID), EmployeeStatus, Comment, DueBack, False)
 
@@ -135,13 +135,13 @@ Public Class StaffService
         Next
 
     End Sub
-    Function DeleteObject(ByVal ClassObject As BusinessObject) As Boolean Implements ReportService.deleteobject
+    Function DeleteObject(ByVal ClassObject As FenroDexObject) As Boolean Implements ReportService.deleteobject
 
         Dim success As Boolean
-        Dim EmployeeStatus As EmployeeStatus2
+        Dim EmployeeStatus As EmployeeStatus
         Dim Employee As Employee2
 
-        If TypeOf ClassObject Is EmployeeStatus2 Then
+        If TypeOf ClassObject Is EmployeeStatus Then
 
             EmployeeStatus = ClassObject
             If AppSettings.StartupEnabled Then
@@ -167,7 +167,7 @@ Public Class StaffService
             If TypeOf ClassObject Is Department Then
                 NotifyDepartmentChanged(ClassObject, True)
 
-            ElseIf TypeOf ClassObject Is EmployeeStatus2 Then
+            ElseIf TypeOf ClassObject Is EmployeeStatus Then
                 NotifyEmployeeStatusChanged(ClassObject, True)
 
             ElseIf TypeOf ClassObject Is Message2 Then
@@ -185,10 +185,10 @@ Public Class StaffService
 
     End Function
 
-    Overloads Function SaveObject(ByVal ClassObject As BusinessObject) As BusinessObject Implements ReportService.saveobject
+    Overloads Function SaveObject(ByVal ClassObject As FenroDexObject) As FenroDexObject Implements ReportService.saveobject
 
         Dim ErrorMessage As String = StaffHelpers.GetValidationErrors(ClassObject)
-        Dim ReturnObject As BusinessObject
+        Dim ReturnObject As FenroDexObject
 
         If Not ErrorMessage.Trim.Length = 0 Then
             Throw New ApplicationException(TextDecoder.DecodeText("", 963484862) _
@@ -200,7 +200,7 @@ Public Class StaffService
             NotifyEmployeeChanged(ReturnObject)
         ElseIf TypeOf ReturnObject Is Department Then
             NotifyDepartmentChanged(ReturnObject, False)
-        ElseIf TypeOf ReturnObject Is EmployeeStatus2 Then
+        ElseIf TypeOf ReturnObject Is EmployeeStatus Then
             NotifyEmployeeStatusChanged(ReturnObject, False)
         End If
         Return ReturnObject
@@ -238,7 +238,7 @@ Public Class StaffService
     ''' <param name="EmployeeStatus">Changed EmployeeStatus object</param>
     ''' <param name="ByCascadingChanges">True if employeestatus was deleted</param>
     ''' <remarks></remarks>
-    Sub NotifyEmployeeStatusChanged(ByVal EmployeeStatus As EmployeeStatus2, ByVal ByCascadingChanges As Boolean)
+    Sub NotifyEmployeeStatusChanged(ByVal EmployeeStatus As EmployeeStatus, ByVal ByCascadingChanges As Boolean)
         Dim FileTransfer As ChatClient
         For Each T As DictionaryEntry In AppState.ConnectedClients
             FileTransfer = AppState.ConnectedClients(T.Key)
@@ -436,6 +436,30 @@ Public Class StaffService
     Function IsAutoLogonEnabled() As Boolean Implements ReportService.IsAutoLogOnEnabled
 
         Return AppSettings.AutoRefresh
+
+    End Function
+
+    '''<summary>
+    '''Logs an employee on (the user name is the employee number) and keeps its client for the callbacks
+    '''</summary>
+    Public Function Logon(ByVal UserName As String, ByVal PassWord As String, ByVal Client As ChatClient) As Employee2 Implements ReportService.Logon
+
+        Dim Employee As Employee2 = RemotingHelper.FindEmployee(UserName, PassWord)
+        If Employee Is Nothing Then Return Nothing
+
+        SyncLock AppState.ConnectedClients
+            AppState.ConnectedClients(Employee.EmployeeID) = Client
+            For Each Entry As DictionaryEntry In AppState.ConnectedClients
+                If CInt(Entry.Key) <> Employee.EmployeeID Then
+                    Try
+                        CType(Entry.Value, ChatClient).UserLoggedOn(Employee.EmployeeID)
+                    Catch ex As Exception
+                        Console.WriteLine(ex.Message)
+                    End Try
+                End If
+            Next
+        End SyncLock
+        Return Employee
 
     End Function
 

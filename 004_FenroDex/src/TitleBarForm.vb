@@ -37,6 +37,13 @@ Partial Public Class TitleBarForm
     Const SWP_NOZORDER As Int32 = &H4
     Const SWP_NOSIZE As Int32 = &H1
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+
 #Region " Form Properties "
 
     Public Property CloseVisible() As Boolean
@@ -101,6 +108,7 @@ Partial Public Class TitleBarForm
     Private Function Set_FormBorder() As Boolean
         Dim lngNewStyle As Int32
 
+        Try
         lngNewStyle = GetWindowLong(Handle, GWL_STYLE)
         If m_blnHideCaption Then
             lngNewStyle = lngNewStyle Or WS_BORDER
@@ -111,6 +119,9 @@ Partial Public Class TitleBarForm
         SetWindowLong(Handle, GWL_STYLE, lngNewStyle)
         Call RefreshXPStyle()
         Return (lngNewStyle = GetWindowLong(Handle, GWL_STYLE))
+        Catch ex As TypeLoadException
+            ' No user32 here (DllNotFound/EntryPointNotFound): the border stays as the form set it.
+        End Try
     End Function
 
 #Region " Title Properties "
@@ -286,12 +297,18 @@ Partial Public Class TitleBarForm
     Private Sub FlashTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles FlashTimer.Tick
         Static intCount As Integer = 0
         intCount = intCount + 1
+        Try
         Call FlashWindow(Me.Handle, 1)
         If intCount >= 10 Then
             Call FlashWindow(Me.Handle, 0)
             intCount = 0
             FlashTimer.Enabled = False
         End If
+        Catch ex As TypeLoadException
+            ' No user32 here to flash the window with: stop trying.
+            intCount = 0
+            FlashTimer.Enabled = False
+        End Try
     End Sub
 
     Private Sub TitleBarForm_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
@@ -306,6 +323,31 @@ Partial Public Class TitleBarForm
     End Sub
 
 #Region "Titlebar Logic"
+
+    ''' <summary>
+    ''' Places the title bar buttons now and again whenever the form is resized.
+    ''' </summary>
+    Private Sub LoadLayout()
+        TitleBarLogic(Me, EventArgs.Empty)
+        AddHandler Me.Resize, AddressOf TitleBarLogic
+    End Sub
+
+    ''' <summary>
+    ''' Gives the skinned buttons on Target (this form when Nothing) the theme's text colours.
+    ''' </summary>
+    Private Sub ApplyThemeForThisForm(ByVal Target As Object)
+        If Target Is Nothing Then Target = Me
+        For Each ctl As Control In CType(Target, Control).Controls
+            If TypeOf ctl Is SkinnedButton Then
+                With CType(ctl, SkinnedButton)
+                    .NormalColor = AppSettings.SelectionColor
+                    .FocusColor = AppSettings.ErrorColor
+                    .DisabledColor = AppSettings.DisabledColor
+                End With
+            End If
+            ApplyThemeForThisForm(ctl)
+        Next
+    End Sub
 
     Private Sub Maximize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaximizeButton.Click
         If Me.WindowState <> FormWindowState.Maximized Then

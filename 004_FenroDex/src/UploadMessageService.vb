@@ -6,19 +6,19 @@ Imports RemotingObjects
 ''' </summary>
 Public Class UploadMessageService
     Inherits MarshalByRefObject
-    Implements MessageUploader
+    Implements RemotingObjects.MessageUploader
 
-    Public Event UploadMessageEvent As MessageUploader.UploadMessageHandler
-    Public Event MessageFinishedEvent As MessageUploader.MessageFinishedHandler
+    Public Event UploadMessageEvent As RemotingObjects.MessageUploader.UploadMessageHandler Implements RemotingObjects.MessageUploader.UploadMessageEvent
+    Public Event MessageFinishedEvent As RemotingObjects.MessageUploader.MessageFinishedHandler Implements RemotingObjects.MessageUploader.MessageFinishedEvent
 
-    Public Function UploadMessage(ByVal OffSet As Integer, ByVal DataLength As Integer, ByVal MessageData() As Byte) As Integer Implements MessageUploader.UploadMessage
+    Public Function UploadMessage(ByVal OffSet As Integer, ByVal DataLength As Integer, ByVal MessageData() As Byte) As Integer Implements RemotingObjects.MessageUploader.UploadMessage
         Dim i As Integer
         ' With no subscriber attached, nothing runs and 0 is returned.
         RaiseEvent UploadMessageEvent(OffSet, DataLength, MessageData, i)
 
         Return i
     End Function
-    Public Sub MessageFinished() Implements MessageUploader.MessageFinished
+    Public Sub MessageFinished() Implements RemotingObjects.MessageUploader.MessageFinished
         RaiseEvent MessageFinishedEvent()
     End Sub
 End Class

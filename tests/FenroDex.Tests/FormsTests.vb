@@ -1,0 +1,82 @@
+Imports System.IO
+Imports System.Runtime.Remoting.Messaging
+Imports FenroDex
+Imports RemotingObjects
+
+' Every window of 004 opens (a form that can't open is a job that can't start), here against the
+' server's own StaffService on a new database, logged on as the starter administrator.
+Public Class FormsTests
+    Implements IDisposable
+
+    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+
+    Private Sub StartServerAndLogOn()
+        Dim ConnectionString As String = "Data Source=" & DatabaseFile
+        DatabaseSetup.EnsureDatabase(ConnectionString)
+        AppState.Repository = New StaffDatabase(ConnectionString)
+        AppState.Departments = RemotingHelper.LoadStatusCollection("")
+        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
+        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
+        AppState.EmployeeService = New StaffService
+        Dim Callback As New ClientCallback
+        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Callback)
+        CallContext.SetData("SessionObject", New SessionContext(1, "1", Callback))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CallContext.FreeNamedDataSlot("SessionObject")
+        If File.Exists(DatabaseFile) Then File.Delete(DatabaseFile)
+    End Sub
+
+    <Fact>
+    Public Sub EveryFormAndControlOpens()
+        StartServerAndLogOn()
+        Dim Failed As New List(Of String)
+        Dim Windows As New List(Of Func(Of Form)) From {
+            Function() New AlertForm, Function() New AutoLogonOptionsPage, Function() New ChatForm,
+            Function() New ComposeMessageForm, Function() New ConnectionSettingsForm, Function() New CountdownForm,
+            Function() New DepartmentForm, Function() New EmployeeForm(AppState.CurrentEmployee), Function() New EmployeeStatusForm,
+            Function() New FileTransferForm(Guid.NewGuid(), New FileMetadata("a.txt", Path.GetTempFileName(), 0), New ClientCallback, Path.GetTempFileName()),
+            Function() New FileTransferForm2(New Attachment2), Function() New LoginForm, Function() New PasswordForm,
+            Function() New PhoneMessageForm(New PhoneMessage2), Function() New RegistrationForm, Function() New ReminderForm(New Reminder),
+            Function() New ReminderForm2(New Reminder), Function() New ReportForm, Function() New ReportViewerForm(New MessageReport(New Message2)),
+            Function() New ServerSelectForm, Function() New SplashForm, Function() New SplashScreen, Function() New TitleBarForm,
+            Function() Host(New MessageListControl), Function() Host(New ReminderPanel), Function() Host(New RichTextEditor),
+            Function() Host(New SkinnedButton), Function() Host(New PhoneMessageView), Function() Host(New MenuButton),
+            Function() Host(New MenuBarPanel), Function() Host(New PortTextBox), Function() Host(New ColorComboBox)}
+
+        For Each MakeWindow As Func(Of Form) In Windows
+            Dim Window As Form = Nothing
+            Try
+                Window = MakeWindow()
+                Window.Show()
+                Application.DoEvents()
+            Catch ex As Exception
+                Failed.Add(If(Window Is Nothing, "window " & Windows.IndexOf(MakeWindow), Window.GetType().Name) & ": " & ex.ToString())
+            Finally
+                If Window IsNot Nothing Then Window.Dispose()
+            End Try
+        Next
+        Assert.True(Failed.Count = 0, String.Join(vbLf, Failed))
+    End Sub
+
+    ' A Cancel button without a Click handler closes its dialog with DialogResult.Cancel.
+    <Fact>
+    Public Sub CancelSkinnedButtonClosesItsDialog()
+        Dim Dialog As New Form
+        Dim CancelButton As New SkinnedButton With {.DialogResult = DialogResult.Cancel}
+        Dialog.Controls.Add(CancelButton)
+        AddHandler Dialog.Shown, Sub()
+                                     CancelButton.PerformClick()
+                                     If Dialog.DialogResult = DialogResult.None Then Dialog.DialogResult = DialogResult.Abort
+                                 End Sub
+        Assert.Equal(DialogResult.Cancel, Dialog.ShowDialog())
+        Dialog.Dispose()
+    End Sub
+
+    Private Shared Function Host(ByVal Item As Control) As Form
+        Dim Window As New Form
+        Window.Controls.Add(Item)
+        Return Window
+    End Function
+End Class

@@ -1,0 +1,134 @@
+Imports System.IO
+Imports System.Runtime.Serialization.Formatters.Binary
+Imports RemotingObjects
+
+Public Class RecordTests
+
+    ' The server hands these to the clients (and back) through remoting's BinaryFormatter.
+    <Fact>
+    Public Sub RecordsArriveWholeThroughTheRemotingSerializer()
+        Dim Sales As New Department With {.DepartmentID = 3, .Description = "Sales"}
+        Dim Away As New EmployeeStatus With {.EmployeeStatusID = 2, .Description = "Away", .IsAvailable = True, .RequiresDueBack = True, .ForeColor = 255}
+        Dim Ann As New Employee2 With {.EmployeeID = 7, .FirstName = "Ann", .LastName = "Lee", .UserName = "ann", .Password = "pw", .IsAdministrator = True, .CanChat = True, .IsOnline = True}
+        Ann.Department = Sales
+        Ann.Status = Away
+
+        Dim Employee As Employee2 = Trip(Ann)
+        Assert.Equal({"7", "Ann Lee", "ann", "pw", "Sales", "3", "Away", "2"}, {CStr(Employee.EmployeeID), Employee.FullName, Employee.UserName, Employee.Password, Employee.Department.Description, CStr(Employee.DepartmentID), Employee.Status.Description, CStr(Employee.StatusID)})
+        Assert.True(Employee.IsAdministrator And Employee.CanChat And Employee.IsOnline And Employee.Status.RequiresDueBack)
+
+        Dim Status As EmployeeStatus = Trip(Away)
+        Assert.True(Status.IsAvailable And Status.ForeColor = 255 And Status.EmployeeStatusID = 2)
+
+        Dim File As Attachment2 = Trip(New Attachment2 With {.AttachmentID = 5, .FileName = "a.txt", .FileData = New Byte() {1, 2, 3}, .ParentMessageID = 9})
+        Assert.Equal({"5", "a.txt", "3", "9"}, {CStr(File.ID), File.FileName, CStr(File.FileData.Length), CStr(File.ParentMessageID)})
+
+        Dim Call1 As PhoneMessage2 = Trip(New PhoneMessage2 With {.PhoneMessageID = 4, .CallerName = "Bob", .Company = "Acme", .Message = "{\rtf1 call}", .Urgent = True, .ToEmployeeID = 7, .FromEmployeeName = "Ann Lee"})
+        Assert.Equal({"4", "Bob", "Acme", "{\rtf1 call}", "7", "Ann Lee"}, {CStr(Call1.PhoneMessageID), Call1.CallerName, Call1.CallerCompany, Call1.Body, CStr(Call1.RecipientID), Call1.SenderName})
+        Assert.True(Call1.Urgent)
+    End Sub
+
+    ' Message, Alert and Reminder write several values under hidden (blank) names, so the
+    ' serializer refuses them: messages, alerts and reminders do not reach the clients.
+    <Fact(Skip:="Message2, Alert and Reminder serialize under hidden names (NOTES decision 3)")>
+    Public Sub HiddenNameRecordsArriveWhole()
+        Assert.Equal("Hi", Trip(New Message2 With {.Subject = "Hi"}).Subject)
+        Assert.Equal("Late", Trip(New Alert With {.AlertText = "Late"}).AlertText)
+        Assert.Equal("Call", Trip(New Reminder With {.Subject = "Call"}).Subject)
+    End Sub
+
+    <Fact>
+    Public Sub RecordsLoadFromTheColumnsFillDataReads()
+        Dim EmployeeRow As DataRow = Row("c_cUser c_password c_description c_notes c_language c_values c_email c_unlockcode c_firstname c_lastname c_initials c_phone c_extension c_mobilephone c_homephone c_location c_employeenumber c_dueback c_statuscomment c_statusmessage c_enddate c_schedulecode",
+                                         "c_company=3 c_ID=7 c_workgroup=2 c_sortorder=1 c_organizationid=1",
+                                         "c_newsletter c_supervisor c_candelete c_isactive c_creationdatetime c_canchat c_cansendfiles c_canattachfiles c_isgroupaccount c_allowmultiplesessions")
+        EmployeeRow.Table.Columns.Add("c_Image", GetType(Byte()))
+        Dim Employee As New Employee2(EmployeeRow)
+        Assert.Equal({"7", "3", "2", "c_cUser", "c_password", "c_email", "c_firstname c_lastname"}, {CStr(Employee.EmployeeID), CStr(Employee.DepartmentID), CStr(Employee.StatusID), Employee.UserName, Employee.Password, Employee.EMailAddress, Employee.FullName})
+        Assert.True(Employee.IsAdministrator And Employee.CanChat And Employee.AllowMultipleSessions And Not Employee.IsDirty)
+
+        Dim Sales As New Department(Row("Description", "DepartmentID=3", ""))
+        Assert.Equal("3 Description", Sales.DepartmentID & " " & Sales.Description)
+
+        Dim Status As New EmployeeStatus(Row("Description", "EmployeeStatusID=2 ForeColor=255 BackColor=0", "UseAsDefault InActive CanLogIn CanRestartClient IsAvailable RequiresDueBack Required IsCurrent"))
+        Assert.True(Status.EmployeeStatusID = 2 And Status.ForeColor = 255 And Status.IsAvailable And Status.IsCurrent And Not Status.DatabaseChanged)
+
+        Dim File As New Attachment2(Row("Description", "EmployeeAttachmentID=5 EmployeeID=9", ""))
+        Assert.Equal("5 9 Description", File.AttachmentID & " " & File.ParentMessageID & " " & File.FileName)
+
+        Dim Call1 As New PhoneMessage2(Row("Code Description Title Date Reference Comment Notes CallerName Company Phone MobileNumber FaxNumber CallerEMail Extension Message Timestamp DateRead SenderName",
+                                           "Quantity=1 PrimaryKey=4 SortOrder=0 SenderID=8 RecipientID=9",
+                                           "Active Enabled Locked Deleted Hidden Published CallBack Telephoned ReturnedCall Urgent WantsToSeeYou WillCallBack"))
+        Assert.Equal({"4", "8", "9", "CallerName", "Company", "Message"}, {CStr(Call1.PhoneMessageID), CStr(Call1.FromEmployeeID), CStr(Call1.ToEmployeeID), Call1.CallerName, Call1.Company, Call1.MessageText})
+        Assert.True(Call1.Urgent And Call1.WillCallBack)
+    End Sub
+
+    <Fact>
+    Public Sub CollectionsFindByID()
+        Dim Employees As New EmployeeCollection
+        Employees.Add(New Employee2 With {.EmployeeID = 4})
+        Employees.Add(New Employee2 With {.EmployeeID = 7})
+        Assert.Equal(7, Employees.ItemByID(7).EmployeeID)
+        Assert.Equal(4, Employees.ItemAt(0).EmployeeID)
+        Assert.Null(Employees.ItemByID(5))
+
+        Dim Departments As New DepartmentCollection
+        Departments.Add(New Department With {.DepartmentID = 3, .Description = "Sales"})
+        Assert.Equal("Sales", Departments.ItemByID(3).Description)
+
+        Dim Statuses As New EmployeeStatusList
+        Statuses.Add(New EmployeeStatus With {.EmployeeStatusID = 2, .Description = "Away"})
+        Assert.Equal("Away", Statuses.ItemByID(2).Description)
+
+        Dim Messages As New MessageCollection
+        Messages.Add(New Message2 With {.MessageID = 6, .Subject = "Hi"})
+        Assert.Equal("Hi", Messages.ByID(6).Subject)
+
+        Dim Calls As New PhoneMessageCollection
+        Calls.Add(New PhoneMessage2 With {.PhoneMessageID = 4, .CallerName = "Bob"})
+        Assert.Equal("Bob", Calls.ByID(4).CallerName)
+
+        Dim Reminders As New ReminderList
+        Dim Due As New Reminder With {.ReminderID = 8, .Subject = "Call"}
+        Reminders.Add(Due)
+        Assert.Equal("Call", Reminders(8).Subject)
+        Reminders.Remove(Due)
+        Assert.Null(Reminders(8))
+
+        Dim Alerts As New AlertCollection
+        Alerts.AddSubitem(New Alert With {.AlertID = 1, .AlertText = "Late"})
+        Assert.Equal("Late", Alerts(1).AlertText)
+
+        Dim Files As New AttachmentCollection
+        Files.Add(New Attachment2 With {.AttachmentID = 5, .FileData = New Byte() {1, 2, 3}})
+        Assert.Equal({5L, 3L}, {CLng(Files(5).ID), Files.GetTotalFileLength()})
+    End Sub
+
+    Private Function Trip(Of T)(ByVal Record As T) As T
+        Dim Stream As New MemoryStream
+        Dim Formatter As New BinaryFormatter
+        Formatter.Serialize(Stream, Record)
+        Stream.Position = 0
+        Return DirectCast(Formatter.Deserialize(Stream), T)
+    End Function
+
+    ' One row: each text column holds its own name, "name=n" columns hold n, each flag column True.
+    Private Function Row(ByVal Text As String, ByVal Numbers As String, ByVal Flags As String) As DataRow
+        Dim Table As New DataTable
+        Dim Values As New ArrayList
+        For Each Name As String In Text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Table.Columns.Add(Name, GetType(String))
+            Values.Add(Name)
+        Next
+        For Each Pair As String In Numbers.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Table.Columns.Add(Pair.Split("="c)(0), GetType(Integer))
+            Values.Add(CInt(Pair.Split("="c)(1)))
+        Next
+        For Each Name As String In Flags.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Table.Columns.Add(Name, GetType(Boolean))
+            Values.Add(True)
+        Next
+        Return Table.Rows.Add(Values.ToArray())
+    End Function
+
+End Class

@@ -1,0 +1,51 @@
+Imports System.IO
+Imports FenroDex
+Imports RemotingObjects
+Imports Xunit
+
+' The server's database through StaffDatabase itself, on a new database made from FenroDex.sql.
+Public Class StaffDatabaseTests
+    Implements IDisposable
+
+    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+
+    Public Sub New()
+        Dim ConnectionString As String = "Data Source=" & DatabaseFile
+        DatabaseSetup.EnsureDatabase(ConnectionString)
+        AppState.Repository = New StaffDatabase(ConnectionString)
+        AppState.Departments = RemotingHelper.LoadStatusCollection("")
+        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        File.Delete(DatabaseFile)
+    End Sub
+
+    <Fact>
+    Public Sub ServerListsLoadFromStarterRowsAndStarterEmployeesLogOn()
+        Assert.Equal("General", AppState.Departments.ItemByID(1).Description)
+        Assert.NotNull(AppState.EmployeeStatuses.ItemByID(AppSettings.ColumnCount))
+        Assert.NotNull(AppState.EmployeeStatuses.ItemByID(AppSettings.LineSpacing))
+        Assert.Equal(2, RemotingHelper.LoadActiveEmployees("").Count)
+
+        Assert.Equal(1, RemotingHelper.FindEmployee("1", "admin").EmployeeID)
+        Assert.Equal(2, RemotingHelper.FindEmployee("2", "staff").EmployeeID)
+        Assert.Null(RemotingHelper.FindEmployee("2", "admin"))
+    End Sub
+
+    <Fact>
+    Public Sub SavedDepartmentIsThereWhenLoadedAgain()
+        Dim Department As Department = AppState.Departments.ItemByID(1)
+        Department.Description = "Sales"
+
+        AppState.Repository.Save(Department)
+
+        Assert.Equal("Sales", RemotingHelper.LoadStatusCollection("").ItemByID(1).Description)
+    End Sub
+
+    <Fact>
+    Public Sub QueryWithHiddenSqlFindsNoTable()
+        ' LoadEmployee's filter is hidden: its SELECT is invalid, LoadRecords returns no table
+        Assert.Throws(Of IndexOutOfRangeException)(Function() RemotingHelper.LoadEmployee(1))
+    End Sub
+End Class
