@@ -13,7 +13,7 @@ Module DatabaseSetup
             Using Command As New SqliteCommand("SELECT COUNT(*) FROM sqlite_master", Connection)
                 If CInt(Command.ExecuteScalar()) > 0 Then Return
 
-                Command.CommandText = File.ReadAllText(Path.Combine(AppSettings.GetAssemblyDirectory(), SchemaFileName))
+                Command.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, SchemaFileName))
                 Command.ExecuteNonQuery()
             End Using
         End Using

@@ -875,9 +875,10 @@ Partial Public Class MainForm
 
     Private Sub EditEmployee()
 
-        If SelectedEmployee() Is Nothing Then Exit Sub
+        Dim oEmployee As Employee2 = SelectedEmployee()
+        If oEmployee Is Nothing Then Exit Sub
 
-        Dim frmEmployee As New EmployeeForm(SelectedEmployee())
+        Dim frmEmployee As New EmployeeForm(oEmployee)
         frmEmployee.ShowDialog(Me)
 
     End Sub
@@ -930,9 +931,10 @@ Partial Public Class MainForm
     Private Sub ComposeMessage() Handles MessageViewPanel.NewMessageRequested
 
         Dim frmCompose As New ComposeMessageForm
+        Dim oEmployee As Employee2 = SelectedEmployee()
 
-        If Not SelectedEmployee() Is Nothing Then
-            frmCompose.SelectEmployee(SelectedEmployee().EmployeeID)
+        If Not oEmployee Is Nothing Then
+            frmCompose.SelectEmployee(oEmployee.EmployeeID)
             frmCompose.FocusBodyOnLoad = True
         End If
 
@@ -943,7 +945,8 @@ Partial Public Class MainForm
     Private Sub ShowAssigneeDialog()
 
         Dim iEmployeeID As Integer
-        If Not SelectedEmployee() Is Nothing Then iEmployeeID = SelectedEmployee().EmployeeID
+        Dim oEmployee As Employee2 = SelectedEmployee()
+        If Not oEmployee Is Nothing Then iEmployeeID = oEmployee.EmployeeID
 
         Dim frmPhoneMessage As New PhoneMessageForm(Nothing, iEmployeeID)
         frmPhoneMessage.Show()

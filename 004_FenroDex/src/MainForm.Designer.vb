@@ -201,10 +201,10 @@ Partial Public Class MainForm
         Next
         Me.UpdateStatusButton.Location = New System.Drawing.Point(480, 420)
         Me.UpdateStatusButton.Name = "UpdateStatusButton"
-        Me.UpdateStatusButton.Text = "&Update"
+        Me.UpdateStatusButton.Text = "Update"
         Me.QuitButton.Location = New System.Drawing.Point(560, 420)
         Me.QuitButton.Name = "QuitButton"
-        Me.QuitButton.Text = "&Quit"
+        Me.QuitButton.Text = "Quit"
         For Each oButton As SkinnedButton In New SkinnedButton() {Me.UpdateStatusButton, Me.QuitButton}
             oButton.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
             oButton.BackColor = System.Drawing.Color.White
@@ -231,13 +231,12 @@ Partial Public Class MainForm
         'MainForm
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
         Me.ClientSize = New System.Drawing.Size(640, 466)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.MenuBar, Me.mainTabControl, Me.StatusLabel, Me.StatusComboBox, Me.dueBackLabel, Me.DueBackComboBox, Me.headerLabel, Me.commentTextBox, Me.UpdateStatusButton, Me.QuitButton})
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
         Me.MinimumSize = New System.Drawing.Size(560, 360)
         Me.Name = "MainForm"
         Me.SaveFlags = TitleBarForm.WindowSaveFlags.All
-        Me.Text = "FenroDex"
         Me.Caption = "FenroDex"
         Me.CloseVisible = True
         Me.MinimizeVisible = True

@@ -1,5 +1,8 @@
 Imports CBListView
 
+' The program's state (AppState) is shared, so the test classes take turns.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class ListViewTests
     ' A list on a form saves its column widths and order, and a new one loads them back.
     <Fact>

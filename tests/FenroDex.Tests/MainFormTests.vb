@@ -73,6 +73,30 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub RefreshMenuItemReloadsTheBoard()
+        Window.Show()
+        Window.PhoneMessageList.Items.Clear()
+
+        Window.RefreshMenuItem.PerformClick()
+
+        Assert.Equal(2, Window.PhoneMessageList.Items.Count)
+        Assert.Equal(1, BoardRow(1).ImageIndex)
+    End Sub
+
+    <Fact>
+    Public Sub HidesToTheTrayAndOpensFromIt()
+        Window.Show()
+
+        Window.FileHideMenu.PerformClick()
+        Assert.False(Window.Visible)
+        Assert.True(Window.SysTrayIcon.Visible)
+
+        Window.SysTrayOpenMenu.PerformClick()
+        Assert.True(Window.Visible)
+        Assert.False(Window.SysTrayIcon.Visible)
+    End Sub
+
+    <Fact>
     Public Sub DepartmentFilterKeepsTheChosenDepartmentOnly()
         Dim Chosen As New Department With {.DepartmentID = 1}
         Window.DepartmentComboBox.Items.AddRange(New Object() {"All Departments", Chosen})

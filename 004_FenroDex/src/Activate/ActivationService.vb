@@ -14,6 +14,7 @@ Namespace Activate
         Public Sub New()
             MyBase.New()
             Me.Url = "http://www.zalvalia.com/Activate/Activate.asmx"
+            If Not System.Configuration.ConfigurationManager.AppSettings("ActivationUrl") Is Nothing Then Me.Url = System.Configuration.ConfigurationManager.AppSettings("ActivationUrl")
         End Sub
 
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/zalvalia/Activate/ActivateApp", RequestNamespace:="http://tempuri.org/zalvalia/Activate", ResponseNamespace:="http://tempuri.org/zalvalia/Activate", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)> _

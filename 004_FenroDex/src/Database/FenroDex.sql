@@ -1,6 +1,6 @@
--- FenroDex database: tables, the views the server's queries read, and the starter rows.
--- Run once on a new SQLite database (DatabaseSetup.EnsureDatabase does this at start).
--- Starter log-on: employee 1 (administrator) and employee 2; their passwords are in StringHelper's stored form.
+-- FenroDex database (SQLite): the tables, the views the server's queries read, and the starter rows.
+-- DatabaseSetup.EnsureDatabase runs this once, on a new database.
+-- Each view gives the columns its record's FillData reads; FillData columns the program does not use are constants.
 
 BEGIN TRANSACTION;
 
@@ -14,35 +14,42 @@ CREATE TABLE EmployeeStatuses (
     Description TEXT NOT NULL,
     ForeColor INTEGER NOT NULL DEFAULT 0,
     BackColor INTEGER NOT NULL DEFAULT 0,
+    IsAvailable BOOLEAN NOT NULL DEFAULT 0,
+    RequiresDueBack BOOLEAN NOT NULL DEFAULT 0,
     Required BOOLEAN NOT NULL DEFAULT 0,
-    IsAvailable BOOLEAN NOT NULL DEFAULT 0
+    IsCurrent BOOLEAN NOT NULL DEFAULT 0
 );
 
 CREATE TABLE Employees (
     EmployeeID INTEGER PRIMARY KEY AUTOINCREMENT,
-    DepartmentID INTEGER NOT NULL REFERENCES Departments (DepartmentID),
-    EmployeeStatusID INTEGER NOT NULL REFERENCES EmployeeStatuses (EmployeeStatusID),
-    FirstName TEXT,
-    LastName TEXT,
-    FullName TEXT,
-    Initials TEXT,
-    SortOrder TEXT,
-    Extension TEXT,
-    EMailAddress TEXT,
-    MobilePhone TEXT,
-    HomePhone TEXT,
+    DepartmentID INTEGER NOT NULL,
+    EmployeeStatusID INTEGER NOT NULL,
     LoginName TEXT,
     Password TEXT,
+    FirstName TEXT,
+    LastName TEXT,
+    Initials TEXT,
     Title TEXT,
     Notes TEXT,
+    EMailAddress TEXT,
+    Phone TEXT,
+    Extension TEXT,
+    MobilePhone TEXT,
+    HomePhone TEXT,
     Location TEXT,
     EmployeeNumber TEXT,
+    DueBack TEXT,
     StatusComment TEXT,
+    StatusMessage TEXT,
+    SortOrder INTEGER NOT NULL DEFAULT 0,
+    OrganizationID INTEGER NOT NULL DEFAULT 0,
+    IsActive BOOLEAN NOT NULL DEFAULT 1,
     IsAdministrator BOOLEAN NOT NULL DEFAULT 0,
-    IsGroupAccount BOOLEAN NOT NULL DEFAULT 0,
-    AllowMultipleSessions BOOLEAN NOT NULL DEFAULT 0,
     ChatEnabled BOOLEAN NOT NULL DEFAULT 1,
-    IsActive BOOLEAN NOT NULL DEFAULT 1
+    CanSendFiles BOOLEAN NOT NULL DEFAULT 1,
+    CanAttachFiles BOOLEAN NOT NULL DEFAULT 1,
+    IsGroupAccount BOOLEAN NOT NULL DEFAULT 0,
+    AllowMultipleSessions BOOLEAN NOT NULL DEFAULT 0
 );
 
 CREATE TABLE Messages (
@@ -53,9 +60,9 @@ CREATE TABLE Messages (
     Timestamp TEXT,
     DueDate TEXT,
     Subject TEXT,
-    MessageText TEXT,
+    Body TEXT,
     SendEmail BOOLEAN NOT NULL DEFAULT 0,
-    ReadReceiptRequested BOOLEAN NOT NULL DEFAULT 0,
+    ReadReceipt BOOLEAN NOT NULL DEFAULT 0,
     DateRead TEXT
 );
 
@@ -73,26 +80,36 @@ CREATE TABLE PhoneMessages (
     Timestamp TEXT,
     DueDate TEXT,
     CallerName TEXT,
-    Extension TEXT,
-    CallerCompany TEXT,
-    MessageText TEXT,
-    PhoneNumber TEXT,
+    Company TEXT,
+    Phone TEXT,
     MobileNumber TEXT,
     FaxNumber TEXT,
     CallerEMail TEXT,
-    PleaseCall BOOLEAN NOT NULL DEFAULT 0,
-    TimeOfCall TEXT,
-    DateRead TEXT
+    Extension TEXT,
+    Message TEXT,
+    DateRead TEXT,
+    CallBack BOOLEAN NOT NULL DEFAULT 0,
+    Telephoned BOOLEAN NOT NULL DEFAULT 0,
+    ReturnedCall BOOLEAN NOT NULL DEFAULT 0,
+    Urgent BOOLEAN NOT NULL DEFAULT 0,
+    WantsToSeeYou BOOLEAN NOT NULL DEFAULT 0,
+    WillCallBack BOOLEAN NOT NULL DEFAULT 0
 );
 
 CREATE TABLE Reminders (
     ReminderID INTEGER PRIMARY KEY AUTOINCREMENT,
     AssignedTo INTEGER NOT NULL,
     ReminderDate TEXT,
-    Subject TEXT,
-    MessageText TEXT,
     ReminderTime TEXT,
-    Recurrence INTEGER NOT NULL DEFAULT 0,
+    Subject TEXT,
+    Body TEXT,
+    Command TEXT,
+    Arguments TEXT,
+    Category TEXT,
+    Recurrence TEXT,
+    IsImportant BOOLEAN NOT NULL DEFAULT 0,
+    IsRead BOOLEAN NOT NULL DEFAULT 0,
+    Remind BOOLEAN NOT NULL DEFAULT 1,
     Completed BOOLEAN NOT NULL DEFAULT 0,
     Notified BOOLEAN NOT NULL DEFAULT 0
 );
@@ -101,61 +118,77 @@ CREATE TABLE Alerts (
     AlertID INTEGER PRIMARY KEY AUTOINCREMENT,
     EmployeeID INTEGER NOT NULL,
     EmployeeStatusID INTEGER NOT NULL,
-    RecipientID INTEGER NOT NULL,
-    CreatedByID INTEGER NOT NULL,
+    DepartmentID INTEGER NOT NULL DEFAULT 0,
+    AlertText TEXT,
     AlertTime TEXT,
     Days INTEGER NOT NULL DEFAULT 0,
     SortOrder INTEGER NOT NULL DEFAULT 0,
-    AlertText TEXT
+    CreatedByID INTEGER NOT NULL DEFAULT 0,
+    OwnerID INTEGER NOT NULL DEFAULT 0
 );
 
--- Departments (Department.FillData)
+-- Departments (Department)
 CREATE VIEW EmployeeAlertCriteria AS
-    SELECT DepartmentID, Description FROM Departments;
+    SELECT * FROM Departments;
 
--- Employee statuses (EmployeeStatus.FillData)
+-- Employee statuses (EmployeeStatus)
 CREATE VIEW SecurityObject AS
-    SELECT EmployeeStatusID, Description, ForeColor, BackColor, Required, IsAvailable,
-        IsAvailable AS UseAsDefault, Required AS InActive, IsAvailable AS CanLogIn, Required AS CanRestartClient
+    SELECT *, 0 AS UseAsDefault, 0 AS InActive, 0 AS CanLogIn, 0 AS CanRestartClient
     FROM EmployeeStatuses;
 
--- All employees (Employee2.FillData)
+-- All employees (Employee2)
 CREATE VIEW EmployeeBasicInformationNullable AS
     SELECT *,
         DepartmentID AS c_company, EmployeeID AS c_ID, EmployeeStatusID AS c_workgroup, LoginName AS c_cUser,
-        Password AS c_password, Title AS c_description, Notes AS c_notes, NULL AS c_Image, Location AS c_language,
-        EmployeeNumber AS c_values, EMailAddress AS c_email, Initials AS c_unlockcode, ChatEnabled AS c_newsletter,
-        IsAdministrator AS c_supervisor, AllowMultipleSessions AS c_candelete, IsActive AS c_isactive, IsGroupAccount AS c_creationdatetime
+        Password AS c_password, Notes AS c_description, EMailAddress AS c_email, IsActive AS c_newsletter,
+        IsAdministrator AS c_supervisor, FirstName AS c_firstname, LastName AS c_lastname, Initials AS c_initials,
+        Phone AS c_phone, Extension AS c_extension, MobilePhone AS c_mobilephone, HomePhone AS c_homephone,
+        Location AS c_location, EmployeeNumber AS c_employeenumber, DueBack AS c_dueback, StatusComment AS c_statuscomment,
+        StatusMessage AS c_statusmessage, SortOrder AS c_sortorder, OrganizationID AS c_organizationid,
+        ChatEnabled AS c_canchat, CanSendFiles AS c_cansendfiles, CanAttachFiles AS c_canattachfiles,
+        IsGroupAccount AS c_isgroupaccount, AllowMultipleSessions AS c_allowmultiplesessions,
+        NULL AS c_notes, NULL AS c_Image, NULL AS c_language, NULL AS c_values, NULL AS c_unlockcode,
+        0 AS c_candelete, 0 AS c_isactive, 0 AS c_creationdatetime
     FROM Employees;
 
--- Active employees
+-- Active employees (Employee2)
 CREATE VIEW EmployeeBasicInformation AS
     SELECT * FROM EmployeeBasicInformationNullable WHERE IsActive;
 
+-- Messages (Message2)
 CREATE VIEW MessageNullable AS
     SELECT *, MessageID AS PhoneMessageID FROM Messages;
 
+-- Message attachments (Attachment2)
 CREATE VIEW FileAttachmentNullable AS
-    SELECT *, AttachmentID AS EmployeeAttachmentID, MessageID AS EmployeeID, FileName AS Description FROM FileAttachments;
+    SELECT *, AttachmentID AS EmployeeAttachmentID, MessageID AS EmployeeID, FileName AS Description
+    FROM FileAttachments;
 
+-- Phone messages (PhoneMessage2)
 CREATE VIEW Phone AS
-    SELECT * FROM PhoneMessages;
+    SELECT *, PhoneMessageID AS PrimaryKey, DueDate AS [Date],
+        NULL AS Code, 0 AS Active, NULL AS Description, NULL AS Title, NULL AS Reference, 0 AS Quantity,
+        NULL AS Comment, 0 AS Enabled, 0 AS Locked, 0 AS SortOrder, 0 AS Deleted, 0 AS Hidden, 0 AS Published, '' AS Notes
+    FROM PhoneMessages;
 
+-- Reminders (Reminder)
 CREATE VIEW EmployeeSecurityObjectAssignment AS
     SELECT * FROM Reminders;
 
+-- Alerts (Alert)
 CREATE VIEW EmployeeAlertNullable AS
     SELECT * FROM Alerts;
 
--- Starter rows: status 1 "In" and status 2 "Out" (AppSettings.ColumnCount and LineSpacing), one department, two employees
-INSERT INTO EmployeeStatuses (EmployeeStatusID, Description, ForeColor, BackColor, Required, IsAvailable) VALUES (1, 'In', -16744448, -1, 0, 1);
-INSERT INTO EmployeeStatuses (EmployeeStatusID, Description, ForeColor, BackColor, Required, IsAvailable) VALUES (2, 'Out', -65536, -1, 0, 0);
+-- Starter rows: the "in" and "out" statuses (AppSettings.ColumnCount = 1, LineSpacing = 2), one department,
+-- an administrator (employee 1) and an employee (employee 2); passwords in StringHelper's stored form.
+INSERT INTO EmployeeStatuses (EmployeeStatusID, Description, ForeColor, BackColor, IsAvailable) VALUES (1, 'In', -16744448, -1, 1);
+INSERT INTO EmployeeStatuses (EmployeeStatusID, Description, ForeColor, BackColor, IsAvailable) VALUES (2, 'Out', -65536, -1, 0);
 
 INSERT INTO Departments (DepartmentID, Description) VALUES (1, 'General');
 
-INSERT INTO Employees (EmployeeID, DepartmentID, EmployeeStatusID, FirstName, LastName, FullName, Initials, SortOrder, LoginName, Password, IsAdministrator)
-    VALUES (1, 1, 2, 'System', 'Administrator', 'System Administrator', 'SA', 'Administrator', 'admin', 'FHFqC1w8BYWNPe91sY3JO9l9fG60bOdKaqI0ZoSRIXd3zCI7Gy4P9rffSuTDyIet', 1);
-INSERT INTO Employees (EmployeeID, DepartmentID, EmployeeStatusID, FirstName, LastName, FullName, Initials, SortOrder, LoginName, Password, IsAdministrator)
-    VALUES (2, 1, 2, 'First', 'Employee', 'First Employee', 'FE', 'Employee', 'staff', 'UPjwR/4dsmg3o8FhB3GiepZ7d4klqmuVha+s2NZvK0r7cgUQCxfOZLrq7+M0qf17', 0);
+INSERT INTO Employees (EmployeeID, DepartmentID, EmployeeStatusID, LoginName, Password, FirstName, LastName, Initials, SortOrder, IsAdministrator)
+    VALUES (1, 1, 2, 'admin', 'FHFqC1w8BYWNPe91sY3JO9l9fG60bOdKaqI0ZoSRIXd3zCI7Gy4P9rffSuTDyIet', 'System', 'Administrator', 'SA', 1, 1);
+INSERT INTO Employees (EmployeeID, DepartmentID, EmployeeStatusID, LoginName, Password, FirstName, LastName, Initials, SortOrder, IsAdministrator)
+    VALUES (2, 1, 2, 'staff', 'UPjwR/4dsmg3o8FhB3GiepZ7d4klqmuVha+s2NZvK0r7cgUQCxfOZLrq7+M0qf17', 'First', 'Employee', 'FE', 2, 0);
 
 COMMIT;

@@ -72,7 +72,7 @@ Namespace My
             Loop
             AppState.CurrentEmployee = Employee
             CallContext.SetData("SessionObject", New SessionContext(Employee.EmployeeID, UserName, Callback))
-            MainForm.Client = Callback
+            My.Forms.MainForm.Client = Callback
             Return True
         End Function
 
@@ -84,14 +84,5 @@ Namespace My
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.Info.Title)
             End Try
         End Function
-
-        Private Sub MyApplication_Shutdown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shutdown
-            If AppState.CurrentEmployee Is Nothing Then Return
-            Try
-                AppState.EmployeeService.LogOff(AppState.CurrentEmployee.UserName)
-            Catch ex As Exception
-                Console.WriteLine(ex.Message)
-            End Try
-        End Sub
     End Class
 End Namespace
