@@ -30,13 +30,6 @@ Public Class RecordTests
 
     ' Message, Alert and Reminder write several values under hidden (blank) names, so the
     ' serializer refuses them: messages, alerts and reminders do not reach the clients.
-    <Fact(Skip:="Message2, Alert and Reminder serialize under hidden names (NOTES decision 3)")>
-    Public Sub HiddenNameRecordsArriveWhole()
-        Assert.Equal("Hi", Trip(New Message2 With {.Subject = "Hi"}).Subject)
-        Assert.Equal("Late", Trip(New Alert With {.AlertText = "Late"}).AlertText)
-        Assert.Equal("Call", Trip(New Reminder With {.Subject = "Call"}).Subject)
-    End Sub
-
     <Fact>
     Public Sub RecordsLoadFromTheColumnsFillDataReads()
         Dim EmployeeRow As DataRow = Row("c_cUser c_password c_description c_notes c_language c_values c_email c_unlockcode c_firstname c_lastname c_initials c_phone c_extension c_mobilephone c_homephone c_location c_employeenumber c_dueback c_statuscomment c_statusmessage c_enddate c_schedulecode",
