@@ -28,8 +28,6 @@ Public Class RecordTests
         Assert.True(Call1.Urgent)
     End Sub
 
-    ' Message, Alert and Reminder write several values under hidden (blank) names, so the
-    ' serializer refuses them: messages, alerts and reminders do not reach the clients.
     <Fact>
     Public Sub RecordsLoadFromTheColumnsFillDataReads()
         Dim EmployeeRow As DataRow = Row("c_cUser c_password c_description c_notes c_language c_values c_email c_unlockcode c_firstname c_lastname c_initials c_phone c_extension c_mobilephone c_homephone c_location c_employeenumber c_dueback c_statuscomment c_statusmessage c_enddate c_schedulecode",
