@@ -11,10 +11,13 @@ Namespace Activate
     Public Class ActivationService
         Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
 
+        ' Read before the base class is made: under Mono it swaps the configuration for the web one.
+        Private Shared ReadOnly ActivationUrl As String = System.Configuration.ConfigurationManager.AppSettings("ActivationUrl")
+
         Public Sub New()
             MyBase.New()
             Me.Url = "http://www.zalvalia.com/Activate/Activate.asmx"
-            If Not System.Configuration.ConfigurationManager.AppSettings("ActivationUrl") Is Nothing Then Me.Url = System.Configuration.ConfigurationManager.AppSettings("ActivationUrl")
+            If Not ActivationUrl Is Nothing Then Me.Url = ActivationUrl
         End Sub
 
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/zalvalia/Activate/ActivateApp", RequestNamespace:="http://tempuri.org/zalvalia/Activate", ResponseNamespace:="http://tempuri.org/zalvalia/Activate", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)> _
