@@ -459,26 +459,26 @@ Imports System.Data
     End Property
     Public Property ShowPopup() As Boolean
         Get
-            Return IsActive
+            Return IsEnabled
         End Get
         Set(ByVal Value As Boolean)
-            IsActive = Value
+            IsEnabled = Value
         End Set
     End Property
     Public Property __n4f19008c488c3d66a70a321d() As Boolean
-        Get
-            Return IsActive
-        End Get
-        Set(ByVal Value As Boolean)
-            IsActive = Value
-        End Set
-    End Property
-    Public Property __n2314da29d88e3c2d2f005944() As Boolean
         Get
             Return IsEnabled
         End Get
         Set(ByVal Value As Boolean)
             IsEnabled = Value
+        End Set
+    End Property
+    Public Property __n2314da29d88e3c2d2f005944() As Boolean
+        Get
+            Return IsActive
+        End Get
+        Set(ByVal Value As Boolean)
+            IsActive = Value
         End Set
     End Property
     Public Property Message() As String

@@ -65,7 +65,7 @@ Public Class AlertForm
             If Me._currentIndex > Me._alerts.Count - 1 Then Me._currentIndex = 0
 
             Me.AlertLabel.Text = String.Empty
-            Dim oAlert As Alert = Me._alerts.Item(Me._currentIndex)
+            Dim oAlert As Alert = Me._alerts.ItemAt(Me._currentIndex)
             If Not oAlert Is Nothing Then
                 Me.AlertLabel.Text &= Me._currentIndex + 1 & ". " & oAlert.AlertText
             End If
@@ -85,7 +85,7 @@ Public Class AlertForm
 
     End Sub
 
-    Private Sub StartFading(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StartFading(ByVal sender As Object, ByVal e As System.EventArgs) Handles PauseTimer.Tick
 
         Me.PauseTimer.Enabled = False
         Me.OpacityTimer.Enabled = True
@@ -93,6 +93,20 @@ Public Class AlertForm
 
     End Sub
     Private _isFading As Boolean
+
+    ' Each tick of the fade takes the window a step nearer clear; once clear it goes away.
+    Private Sub OpacityTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpacityTimer.Tick
+
+        Me._opacity -= 0.05
+        If Me._opacity > 0 Then
+            Me.Opacity = Me._opacity
+        Else
+            Me.OpacityTimer.Enabled = False
+            Me._isFading = False
+            Me.Hide()
+        End If
+
+    End Sub
     Private _opacity As Double
     Private _currentIndex As Integer
 
@@ -144,7 +158,8 @@ Public Class AlertForm
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
 
-        Dim oAlert As Alert = Me.Alerts.Item(Me._currentIndex)
+        Dim oAlert As Alert = Nothing
+        If Me._currentIndex < Me.Alerts.Count Then oAlert = Me.Alerts.ItemAt(Me._currentIndex)
         If Not oAlert Is Nothing Then
 
             AppState.EmployeeService.DeleteObject(oAlert)

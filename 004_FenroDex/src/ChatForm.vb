@@ -87,7 +87,7 @@ Partial Class ChatForm
 #End Region
 
 
-    Private Sub ChatForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChatForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'our chat forms are a resource we need to listen to
         SyncLock AppState.FormHash
             AppState.FormHash.Add(_Key, Me)
@@ -114,7 +114,7 @@ Partial Class ChatForm
         End With
     End Sub
 
-    Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
         Try
             AppState.AuditTimeOut()
 
@@ -171,7 +171,7 @@ Partial Class ChatForm
         Return False
     End Function
 
-    Private Sub ChatForm_Closing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChatForm_Closing(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closing
         If m_bUserTyping Then UserNoLongerTyping()
         'theyre closing, we no longer need to listen
         SyncLock AppState.FormHash
@@ -197,7 +197,7 @@ Partial Class ChatForm
         Me.Close()
     End Sub
 
-    Private Sub OutgoingTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OutgoingTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles OutgoingTextBox.KeyPressed
         If Not m_bUserTyping Then
             UserIsTyping()
         Else
@@ -207,7 +207,7 @@ Partial Class ChatForm
 
     End Sub
 
-    Private Sub TypingTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TypingTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TypingTimer.Tick
         UserNoLongerTyping()
     End Sub
 

@@ -116,7 +116,7 @@ Public Class ComposeMessageForm
 
 #Region " SendButton_Click "
 
-	Private Sub SendButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SendButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendButton.Click, CloseButton3.Click
 		Dim EmployeeIDs As ArrayList = GetCheckedEmployeeIDs(New ArrayList, DirectCast(UsersTree.Nodes.Item(0), DirectoryNode))
 		Dim ErrorText As String = String.Empty
 		Dim Limit As Long
@@ -181,11 +181,11 @@ Public Class ComposeMessageForm
 		Me.BeginInvoke(New ProgressCallback(AddressOf SetProgressBar), New Object() {BytesSent, BytesTotal})
 	End Sub
 
-	Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles BodyBox.Enter
 		AcceptButton = Nothing
 	End Sub
 
-	Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles BodyBox.Leave
 		AcceptButton = SendButton
 	End Sub
 

@@ -235,7 +235,7 @@ Partial Class ConnectionSettingsForm
         Me.LocateServersButton.BackColor = System.Drawing.Color.MidnightBlue
         Me.LocateServersButton.BackgroundImage = CType(resources.GetObject(TextDecoder.DecodeText("", 1524934329)), System.Drawing.Image)
         Me.LocateServersButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.LocateServersButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.LocateServersButton.DialogResult = System.Windows.Forms.DialogResult.None
         Me.LocateServersButton.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.LocateServersButton.ForeColor = System.Drawing.Color.White
         Me.ContextHelp.SetHelpKeyword(Me.LocateServersButton, "46194")

@@ -50,11 +50,11 @@ Public Class DepartmentForm
         sele = False
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Me.Close()
     End Sub
 
-    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewButton.Click
         Me.currentDept = New RemotingObjects.Department()
         Me.DepartmentComboBox.SelectedIndex = -1
         Call LoadData()
@@ -86,7 +86,7 @@ Public Class DepartmentForm
         End Select
     End Function
 
-    Private Sub cboDepartment_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboDepartment_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DepartmentComboBox.SelectedIndexChanged
         If Me.sele = True Then
             Return
         End If
@@ -140,8 +140,7 @@ Public Class DepartmentForm
         If Not Me.DepartmentComboBox.SelectedItem Is Nothing Then
             dpt = Me.DepartmentComboBox.SelectedItem
             Try
-                AppState.EmployeeService.DeleteObject(dpt)
-                StaffHelpers.RemoveItemFromList(Me.DepartmentComboBox, dpt)
+                If AppState.EmployeeService.DeleteObject(dpt) Then StaffHelpers.RemoveItemFromList(Me.DepartmentComboBox, dpt)
             Catch ERR As Exception
                 MsgBox(ERR.Message)
             End Try

@@ -301,7 +301,7 @@ Partial Public Class EmployeeForm
         Me.UserNameLabel.Name = "UserNameLabel"
         Me.UserNameLabel.Size = New System.Drawing.Size(155, 17)
         Me.UserNameLabel.TabIndex = 11
-        Me.UserNameLabel.Text = "Employee Status"
+        Me.UserNameLabel.Text = "User Name"
         '
         'EmployeeStatusComboBox
         '
@@ -378,7 +378,7 @@ Partial Public Class EmployeeForm
         Me.ChangeButton.PressedImage = CType(resources.GetObject("ChangeButton.PressedImage"), System.Drawing.Bitmap)
         Me.ChangeButton.Size = New System.Drawing.Size(196, 38)
         Me.ChangeButton.TabIndex = 20
-        Me.ChangeButton.Text = "Password"
+        Me.ChangeButton.Text = "Picture"
         Me.ChangeButton.Alignment = SkinnedButton.TextAlignment.Center
         Me.ChangeButton.DisabledColor = System.Drawing.Color.DimGray
         Me.ChangeButton.FocusColor = System.Drawing.Color.Red
@@ -393,7 +393,7 @@ Partial Public Class EmployeeForm
         Me.NewButton.BackColor = System.Drawing.Color.White
         Me.NewButton.BackgroundImage = CType(resources.GetObject("NewButton.BackgroundImage"), System.Drawing.Image)
         Me.NewButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.NewButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.NewButton.DialogResult = System.Windows.Forms.DialogResult.None
         Me.NewButton.ForeColor = System.Drawing.Color.Yellow
         Me.NewButton.Location = New System.Drawing.Point(332, 428)
         Me.NewButton.Name = "NewButton"
@@ -401,7 +401,7 @@ Partial Public Class EmployeeForm
         Me.NewButton.PressedImage = CType(resources.GetObject("NewButton.PressedImage"), System.Drawing.Bitmap)
         Me.NewButton.Size = New System.Drawing.Size(196, 38)
         Me.NewButton.TabIndex = 24
-        Me.NewButton.Text = "Picture"
+        Me.NewButton.Text = "New"
         Me.NewButton.Alignment = SkinnedButton.TextAlignment.Center
         Me.NewButton.DisabledColor = System.Drawing.Color.DimGray
         Me.NewButton.FocusColor = System.Drawing.Color.Red
@@ -419,7 +419,7 @@ Partial Public Class EmployeeForm
         Me.AdministratorCheckBox.Name = "AdministratorCheckBox"
         Me.AdministratorCheckBox.Size = New System.Drawing.Size(124, 20)
         Me.AdministratorCheckBox.TabIndex = 0
-        Me.AdministratorCheckBox.Text = "Locked Out"
+        Me.AdministratorCheckBox.Text = "Administrator"
         '
         'SetPasswordButton
         '
@@ -484,7 +484,7 @@ Partial Public Class EmployeeForm
         Me.DueBackLabel.Name = "DueBackLabel"
         Me.DueBackLabel.Size = New System.Drawing.Size(90, 17)
         Me.DueBackLabel.TabIndex = 18
-        Me.DueBackLabel.Text = "Current Status"
+        Me.DueBackLabel.Text = "Due Back"
         '
         'OptionsGroupBox
         '
@@ -521,7 +521,7 @@ Partial Public Class EmployeeForm
         Me.AttachFilesCheckBox.Name = "AttachFilesCheckBox"
         Me.AttachFilesCheckBox.Size = New System.Drawing.Size(124, 20)
         Me.AttachFilesCheckBox.TabIndex = 4
-        Me.AttachFilesCheckBox.Text = "User Status Messenger"
+        Me.AttachFilesCheckBox.Text = "Attach Files"
         '
         'SendFilesCheckBox
         '
@@ -532,7 +532,7 @@ Partial Public Class EmployeeForm
         Me.SendFilesCheckBox.Name = "SendFilesCheckBox"
         Me.SendFilesCheckBox.Size = New System.Drawing.Size(124, 20)
         Me.SendFilesCheckBox.TabIndex = 3
-        Me.SendFilesCheckBox.Text = "Administrator"
+        Me.SendFilesCheckBox.Text = "Send Files"
         '
         'ChatCheckBox
         '
@@ -543,7 +543,7 @@ Partial Public Class EmployeeForm
         Me.ChatCheckBox.Name = "ChatCheckBox"
         Me.ChatCheckBox.Size = New System.Drawing.Size(124, 20)
         Me.ChatCheckBox.TabIndex = 2
-        Me.ChatCheckBox.Text = "Help Employee"
+        Me.ChatCheckBox.Text = "Chat"
         '
         'EmployeeHelpProvider
         '

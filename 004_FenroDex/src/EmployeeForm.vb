@@ -219,7 +219,7 @@ Public Class EmployeeForm
 
     End Sub
 
-    Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
 
         Try
 
@@ -235,7 +235,7 @@ Public Class EmployeeForm
 
     End Sub
 
-    Private Sub PicModeCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PicModeCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicModeCheckBox.CheckedChanged
 
         If PicModeCheckBox.Checked Then
             EmployeePictureBox.SizeMode = PictureBoxSizeMode.StretchImage
@@ -267,7 +267,7 @@ Public Class EmployeeForm
 
     End Sub
 
-    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
 
         If mEmployee Is Nothing Then
 
@@ -301,7 +301,7 @@ Public Class EmployeeForm
 
     End Sub
 
-    Private Sub NewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub NewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewButton.Click
 
         NewEmployee()
 
@@ -372,7 +372,7 @@ Public Class EmployeeForm
 
     End Sub
 
-    Private Sub EmployeeStatusButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EmployeeStatusButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmployeeStatusButton.Click
 
         EditEmployeeStatuses()
 

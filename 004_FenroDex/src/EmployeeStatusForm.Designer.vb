@@ -75,7 +75,7 @@ Partial Class EmployeeStatusForm
         Me.NewButton.BackColor = System.Drawing.Color.White
         Me.NewButton.BackgroundImage = CType(resources.GetObject("btnNew.BackgroundImage"), System.Drawing.Image)
         Me.NewButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.NewButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.NewButton.DialogResult = System.Windows.Forms.DialogResult.None
         Me.NewButton.ForeColor = System.Drawing.Color.Yellow
         Me.NewButton.Location = New System.Drawing.Point(88, 273)
         Me.NewButton.Name = "btnNew"

@@ -42,11 +42,11 @@ Public Class EmployeeStatusForm
         _loading = False
     End Sub
 
-    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Me.Close()
     End Sub
 
-    Private Sub NewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub NewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewButton.Click
         _employeeStatus = New RemotingObjects.EmployeeStatus
         EmployeeStatusComboBox.SelectedIndex = -1
         LoadObjectValues()

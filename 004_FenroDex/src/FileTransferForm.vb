@@ -31,7 +31,7 @@ Public Class FileTransferForm
         thXferThread.Start()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         'on a cancel, if bFinished     =    true, play nice and leave, otherwise
         'pop a message box asking the user if they really want to cancel this xfer
         Static bFinished As Boolean = False

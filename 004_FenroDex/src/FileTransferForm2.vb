@@ -91,7 +91,7 @@ Public Class FileTransferForm2
 
     End Sub
 
-    Private Sub WriteBytes(ByVal BytesTransferred As Integer, ByVal ChunkLength As Long, ByVal FileSize As Long, ByVal FileData As Byte(), ByRef Cancel As Boolean)
+    Private Sub WriteBytes(ByVal BytesTransferred As Integer, ByVal ChunkLength As Long, ByVal FileSize As Long, ByVal FileData As Byte(), ByRef Cancel As Boolean) Handles _FileTransfer.SendAttachmentEvent
 
         Dim outStream As New FileStream(_LocalFileName, FileMode.OpenOrCreate, FileAccess.Write)
 
@@ -129,7 +129,7 @@ Public Class FileTransferForm2
 
     End Sub
 
-    Private Sub OpenButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenButton.Click
         Try
             System.Diagnostics.Process.Start(_LocalFileName)
         Catch ex As Exception

@@ -47,6 +47,8 @@ Public Class IconMenuItem
     End Sub
 
     Protected Overrides Sub OnDrawItem(ByVal e As System.Windows.Forms.DrawItemEventArgs)
+        ' Mono also draws hidden items, with no height: there is nothing to draw
+        If e.Bounds.Height <= 0 Then Exit Sub
         'Get the correct colors
         Dim menuFont As New Font(FontFamily.GenericSansSerif, 8.0F, FontStyle.Regular)
         Dim iconHPad As Integer = 0

@@ -40,6 +40,9 @@ Partial Public Class MainForm
 		TimeSheetMenuItem = New IconMenuItem(TextDecoder.DecodeText("", 425097065), ResourceHelper.LoadIcon(TextDecoder.DecodeText("", 755926487)))
 		mSettingsMenuItem = New IconMenuItem(TextDecoder.DecodeText("", 2141395182), ResourceHelper.LoadIcon(TextDecoder.DecodeText("", 1914891221)))
 		AddHandler mSettingsMenuItem.Click, AddressOf ShowSettingsDialog
+		ChatMenuItem.Enabled = AppState.EmployeeService.IsChatEnabled()
+		ChatMenuItem2.Enabled = ChatMenuItem.Enabled
+		SendFileMenuItem.Enabled = AppState.EmployeeService.IsTransfersEnabled()
 
 		UsersContextMenu.MenuItems.Clear()
 		UsersContextMenu.MenuItems.AddRange(New MenuItem() {ChatMenuItem, RefreshMenuItem, SendPhoneMessageMenuItem, SendFileMenuItem, UserSep1MenuItem, NewUserMenuItem, EditUserMenuItem, UserSep2MenuItem, ChatMenuItem2})

@@ -107,7 +107,7 @@ Partial Public Class MainForm
 
         Dim iCount As Integer = MessageViewPanel.CountUnread()
 
-        MessageTab.Text = "Phone Messsages"
+        MessageTab.Text = "Messages"
 
         If iCount > 0 Then
             MessageTab.Text &= String.Format(" ({0})", iCount)
@@ -304,7 +304,7 @@ Partial Public Class MainForm
         If MsgBox("Do you wish to delete the selected reminder?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
 
         ' Iterate delete
-        For Each lvr In ReminderViewPanel.Reminders.SelectedItems
+        For Each lvr In New ArrayList(ReminderViewPanel.Reminders.SelectedItems)
 
             AppState.EmployeeService.DeleteObject(lvr.Reminder)
 
@@ -494,6 +494,15 @@ Partial Public Class MainForm
 
     End Sub
 
+    Private Sub OnRegisterClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpRegisterMenuItem.Click
+        Try
+            Dim frmNew As New RegistrationForm
+            frmNew.ShowDialog(Me)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
 #End Region
 
 #Region " Event Handlers - Menus "
@@ -502,7 +511,7 @@ Partial Public Class MainForm
         DeleteAllAlerts()
     End Sub
 
-    Private Sub OnPrintMenuClick()
+    Private Sub OnPrintMenuClick() Handles AlertList.DoubleClick
         ShowSelectedAlert()
     End Sub
 
@@ -554,7 +563,7 @@ Partial Public Class MainForm
         OpenEmployeeEditor()
     End Sub
 
-    Private Sub OnDeleteEmployeeClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDeleteEmployeeClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditAlertMenuItem.Click
         ShowSelectedAlertDialog()
     End Sub
 
@@ -562,8 +571,34 @@ Partial Public Class MainForm
         ShowAssigneeDialog()
     End Sub
 
-    Private Sub OnSendMessageMenu(ByVal sender As Object, ByVal e As EventArgs) Handles ChatMenuItem2.Click
+    Private Sub OnSendMessageMenu(ByVal sender As Object, ByVal e As EventArgs)
         ComposeMessage()
+    End Sub
+
+    Private Sub OnChatClick(ByVal sender As Object, ByVal e As EventArgs) Handles ChatMenuItem.Click, ChatMenuItem2.Click
+        OpenChat()
+    End Sub
+
+    Private Sub OnSendFileClick(ByVal sender As Object, ByVal e As EventArgs) Handles SendFileMenuItem.Click
+        SendFile()
+    End Sub
+
+    Private Sub OnCancelTransferClick(ByVal sender As Object, ByVal e As EventArgs) Handles CancelTransferMenuItem.Click
+        For Each oItem As UploadListItem In New ArrayList(UserListView.SelectedItems)
+            Client.CancelTransfer(New Guid(oItem.Guid))
+        Next
+    End Sub
+
+    Private Sub OnTimeSheetClick(ByVal sender As Object, ByVal e As EventArgs) Handles TimeSheetMenuItem.Click
+        Dim frmReport As New ReportForm
+        frmReport.Show()
+    End Sub
+
+    Private Sub OnQuotaReportClick(ByVal sender As Object, ByVal e As EventArgs) Handles ReportMessageQuotaMenuItem.Click, ReportPhoneMessageQuotaMenuItem.Click
+        Dim quotaReport As New DepartmentReport
+        quotaReport.DataSource = AppState.EmployeeService.GetReportDataSet(ReportService.ReportKind.DepartmentReport).Tables(0)
+        Dim reportViewer As New ReportViewerForm(quotaReport)
+        reportViewer.Show()
     End Sub
 
     Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles AddMenuItem.Click, QuitButton.Click
@@ -863,6 +898,37 @@ Partial Public Class MainForm
 
     End Sub
 
+    ' A chat window with the board's selected colleagues checked
+    Private Sub OpenChat()
+        Dim oChatForm As New ChatForm
+        For Each oItem As EmployeeListItem In PhoneMessageList.SelectedItems
+            If oItem.Staff.EmployeeID <> AppState.CurrentEmployee.EmployeeID Then oChatForm.CheckedEmployeeIds.Add(oItem.Staff.EmployeeID)
+        Next
+        oChatForm.Show()
+    End Sub
+
+    ' Offer a file to the board's selected colleagues; Client serves each one's copy under its own GUID
+    Private Sub SendFile()
+
+        If PhoneMessageList.SelectedItems.Count <= 0 Then Exit Sub
+        If SendFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+
+        Dim oFile As New IO.FileInfo(SendFileDialog.FileName)
+        Dim oOffers As New Hashtable
+        For Each oItem As EmployeeListItem In PhoneMessageList.SelectedItems
+            Dim oGUID As Guid = Guid.NewGuid()
+            CType(Client, ClientCallback).OfferFile(oGUID, oFile.FullName, oItem.Staff.FullName)
+            oOffers.Add(oGUID, oItem.Staff.EmployeeID)
+        Next
+
+        Try
+            AppState.EmployeeService.SendFileOffer(New FileMetadata(oFile.Name, oFile.FullName, oFile.Length), oOffers)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+
+    End Sub
+
 #End Region
 
 #Region " Actions - Board "
@@ -881,6 +947,11 @@ Partial Public Class MainForm
         Dim frmEmployee As New EmployeeForm(oEmployee)
         frmEmployee.ShowDialog(Me)
 
+    End Sub
+
+    Private Sub OnNewUserClick(ByVal sender As Object, ByVal e As EventArgs) Handles NewUserMenuItem.Click
+        Dim frmEmployee As New EmployeeForm(New Employee2)
+        frmEmployee.ShowDialog(Me)
     End Sub
 
     Private Sub RemoveEmployee()
@@ -939,6 +1010,28 @@ Partial Public Class MainForm
         End If
 
         frmCompose.Show()
+
+    End Sub
+
+    ' A reply goes to the sender of the selected message
+    Private Sub ReplyToMessage() Handles MessageViewPanel.ReplyRequested
+
+        Dim oItem As MessageListItem = MessageViewPanel.GetSelectedMessage()
+        If oItem Is Nothing Then Exit Sub
+
+        Dim frmCompose As New ComposeMessageForm
+        frmCompose.SelectEmployee(oItem.Message.SenderID)
+        frmCompose.FocusBodyOnLoad = True
+        frmCompose.Show()
+
+    End Sub
+
+    Private Sub DeleteMessages() Handles MessageViewPanel.DeleteRequested
+
+        For Each oItem As MessageListItem In New ArrayList(MessageViewPanel.GetSelectedItems())
+            If AppState.EmployeeService.DeleteObject(oItem.Message) Then oItem.Remove()
+        Next
+        UpdateEmployeeTabTitle()
 
     End Sub
 

@@ -96,9 +96,9 @@ Public Class MessageListControl
         Me.MessageContextMenu.MenuItems.Clear()
 
         With Me
-            .ReplyMenuItem = New IconMenuItem("New Message", ResourceHelper.LoadIcon("NewMessage"))
+            .ReplyMenuItem = New IconMenuItem("Reply", ResourceHelper.LoadIcon("Reply"))
             .DeleteMenuItem = New IconMenuItem("Delete Message", ResourceHelper.LoadIcon("DeleteMessage"))
-            .NewMessageMenuItem = New IconMenuItem("Reply", ResourceHelper.LoadIcon("Reply"))
+            .NewMessageMenuItem = New IconMenuItem("New Message", ResourceHelper.LoadIcon("NewMessage"))
             .SeparatorMenuItem1 = New IconMenuItem("Open Message", Nothing)
             .SeparatorMenuItem2 = New IconMenuItem("-", Nothing)
             .AttachmentsMenuItem = New IconMenuItem("Attachments", Nothing)
@@ -215,7 +215,7 @@ Public Class MessageListControl
 
     End Sub
 
-    Private Sub ShowMessageText(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowMessageText(ByVal sender As Object, ByVal e As EventArgs) Handles MessageList.SelectedIndexChanged
         'exit if more than one message is selected
         Dim iMessage As MessageListItem = Me.GetSelectedMessage
 
@@ -299,11 +299,11 @@ Public Class MessageListControl
         RaiseEvent DeleteRequested()
     End Sub
 
-    Private Sub tbi_Click2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tbi_Click2(ByVal sender As Object, ByVal e As EventArgs) Handles NewMessageMenuItem.Click
         RaiseEvent NewMessageRequested()
     End Sub
 
-    Private Sub MessageContextMenu_Popup(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MessageContextMenu_Popup(ByVal sender As Object, ByVal e As EventArgs) Handles MessageContextMenu.Popup
         With Me.MessageContextMenu.MenuItems
             .Clear()
             .Add(Me.ReplyMenuItem)
@@ -349,7 +349,7 @@ Public Class MessageListControl
 
 #End Region
 
-    Private Sub MessageList_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub MessageList_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles MessageList.ColumnClick
         Dim sorter As New ColumnSorter(e.Column)
         Static lastColumn As Integer = -1
 
@@ -385,7 +385,7 @@ Public Class MessageListControl
         End Try
     End Sub
 
-    Private Sub MessageList_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub MessageList_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MessageList.KeyUp
         Dim kecKey As Keys = e.KeyCode
 
         Select Case kecKey

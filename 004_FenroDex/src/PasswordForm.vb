@@ -22,13 +22,13 @@ Public Class PasswordForm
     End Sub
 
 
-    Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetFormButton.Click
         If PasswordBox.Text.Length > 0 Then
 
             If PasswordBox.Text = VerifyPasswordBox.Text Then
                 mstrPassword = StaffHelpers.CleanText(PasswordBox.Text)
 
-                Me.Hide()
+                Me.Close()
 
             Else
                 MsgBox("Passwords do not match.  Please try again.", MsgBoxStyle.Information, "Password")
@@ -42,6 +42,6 @@ Public Class PasswordForm
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelFormButton.Click
         mstrPassword = String.Empty
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class

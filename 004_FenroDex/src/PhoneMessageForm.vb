@@ -101,7 +101,7 @@ Public Class PhoneMessageForm
     Private Sub Save( _
         ByVal sender As System.Object, _
         ByVal e As System.EventArgs) _
-        Handles OkActionButton.Click
+        Handles OkActionButton.Click, CancelActionButton.Click
 
         Dim ok As Boolean = True
 
@@ -162,14 +162,16 @@ Public Class PhoneMessageForm
 
     Private Sub txtNotes_Enter( _
         ByVal sender As Object, _
-        ByVal e As System.EventArgs)
+        ByVal e As System.EventArgs) _
+        Handles RichEditor.Enter
 
         Me.AcceptButton = Nothing
     End Sub
 
     Private Sub txtNotes_Leave( _
         ByVal sender As Object, _
-        ByVal e As System.EventArgs)
+        ByVal e As System.EventArgs) _
+        Handles RichEditor.Leave
 
         Me.AcceptButton = Me.OkActionButton
     End Sub

@@ -3,7 +3,7 @@ Imports RemotingObjects
 ''' <summary>
 ''' The list of the user's phone messages, shaped like MessageListControl: a row per message,
 ''' opened by a double click or Enter (which marks it read), deleted with the Delete key, and a
-''' context menu for a new message or deleting the selected ones.
+''' context menu for a new message, deleting the selected ones or printing one (PhoneMessageReport).
 ''' </summary>
 Public Class PhoneMessageView
     Inherits System.Windows.Forms.UserControl
@@ -22,6 +22,7 @@ Public Class PhoneMessageView
     Friend WithEvents MessageContextMenu As System.Windows.Forms.ContextMenu
     Friend WithEvents NewMenuItem As System.Windows.Forms.MenuItem
     Friend WithEvents DeleteMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents PrintMenuItem As System.Windows.Forms.MenuItem
 
     Public Sub New()
         MyBase.New()
@@ -32,7 +33,8 @@ Public Class PhoneMessageView
         Me.MessageList = New System.Windows.Forms.ListView
         Me.NewMenuItem = New System.Windows.Forms.MenuItem("New Phone Message...")
         Me.DeleteMenuItem = New System.Windows.Forms.MenuItem("Delete")
-        Me.MessageContextMenu = New System.Windows.Forms.ContextMenu(New System.Windows.Forms.MenuItem() {Me.NewMenuItem, Me.DeleteMenuItem})
+        Me.PrintMenuItem = New System.Windows.Forms.MenuItem("Print")
+        Me.MessageContextMenu = New System.Windows.Forms.ContextMenu(New System.Windows.Forms.MenuItem() {Me.NewMenuItem, Me.DeleteMenuItem, Me.PrintMenuItem})
         With Me.MessageList
             .Dock = System.Windows.Forms.DockStyle.Fill
             .View = System.Windows.Forms.View.Details
@@ -109,6 +111,7 @@ Public Class PhoneMessageView
 
     Private Sub MessageContextMenu_Popup(ByVal sender As Object, ByVal e As EventArgs) Handles MessageContextMenu.Popup
         Me.DeleteMenuItem.Enabled = Me.MessageList.SelectedItems.Count > 0
+        Me.PrintMenuItem.Enabled = Me.MessageList.SelectedItems.Count = 1
     End Sub
 
     Private Sub NewMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewMenuItem.Click
@@ -117,6 +120,12 @@ Public Class PhoneMessageView
 
     Private Sub DeleteMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
         RaiseEvent DeleteRequested()
+    End Sub
+
+    Private Sub PrintMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenuItem.Click
+        If Me.MessageList.SelectedItems.Count <> 1 Then Exit Sub
+        Dim Viewer As New ReportViewerForm(New PhoneMessageReport(CType(Me.MessageList.SelectedItems(0), DetailListItem).PhoneMessage))
+        Viewer.Show()
     End Sub
 
 End Class

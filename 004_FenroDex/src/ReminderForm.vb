@@ -24,7 +24,7 @@ Public Class ReminderForm
         LblReminderDate.Text = "Reminder Date: " & reminder.ReminderDate
     End Sub
 
-    Private Sub BtnOk_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnOk.Click
         Dim SelectedIntervalTimeSpan As SnoozeOption
 
         'Retrieve the selected time span

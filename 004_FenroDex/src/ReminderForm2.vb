@@ -125,11 +125,11 @@ Public Class ReminderForm2
 
     End Sub
 
-    Private Sub btnSave_Enter(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnSave_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles OkButton.Enter
         Me.AcceptButton = OkButton
     End Sub
 
-    Private Sub btnSave_Leave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnSave_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles OkButton.Leave
         Me.AcceptButton = Nothing
     End Sub
 

@@ -19,6 +19,8 @@ Public Class ReminderPanel
 
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
+		InstantiateColumns()
+		CreateMenuItems()
 	End Sub
 
 #Region " Events "
@@ -43,8 +45,6 @@ Public Class ReminderPanel
 	End Sub
 
 	Private Sub ReminderPanel_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
-		Me.InstantiateColumns()
-
 		With Me.Reminders
 			.Height = CInt(GetSetting(Application.ProductName, "RemindersContainer", "Height", Me.Reminders.Height.ToString))
 
@@ -54,8 +54,6 @@ Public Class ReminderPanel
 		End With
 
 		Me.Reminders.RestoreSortSettings()
-
-		Me.CreateMenuItems()
 	End Sub
 
 	Private Sub CreateMenuItems()
@@ -128,12 +126,12 @@ Public Class ReminderPanel
 
 	Private Sub InstantiateColumns()
 		With Me.Reminders.Columns
-			.Add("Subject", 150, HorizontalAlignment.Left)
-			.Add("Body", 250, HorizontalAlignment.Left)
-			.Add("Send Reminder To", 100, HorizontalAlignment.Left)
-			.Add("Reminder Date", 200, HorizontalAlignment.Left)
-			.Add("Created", 200, HorizontalAlignment.Left)
-			.Add("Dismiss Reminder", 100, HorizontalAlignment.Left)
+			.Add("From", 150, HorizontalAlignment.Left)
+			.Add("Subject", 250, HorizontalAlignment.Left)
+			.Add("Important", 100, HorizontalAlignment.Left)
+			.Add("Category", 200, HorizontalAlignment.Left)
+			.Add("Message", 200, HorizontalAlignment.Left)
+			.Add("Read", 100, HorizontalAlignment.Left)
 		End With
 	End Sub
 

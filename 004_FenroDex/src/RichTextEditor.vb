@@ -141,7 +141,7 @@ Partial Public Class RichTextEditor
     End Sub
 
     'underlying RichTextBox KeyPress event
-    Private Sub Editor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Editor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Editor.KeyPress
         'raise custom KeyPress event
         RaiseEvent KeyPressed(sender, e)
     End Sub

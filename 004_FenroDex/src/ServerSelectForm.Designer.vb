@@ -160,7 +160,7 @@ Partial Class ServerSelectForm
 		Me.RefreshButton.BackColor = System.Drawing.Color.White
 		Me.RefreshButton.BackgroundImage = CType(resources.GetObject("btnRefresh.BackgroundImage"), System.Drawing.Image)
 		Me.RefreshButton.Cursor = System.Windows.Forms.Cursors.Hand
-		Me.RefreshButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+		Me.RefreshButton.DialogResult = System.Windows.Forms.DialogResult.None
 		Me.RefreshButton.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.RefreshButton.ForeColor = System.Drawing.Color.Yellow
 		Me.RefreshButton.Location = New System.Drawing.Point(257, 339)

@@ -36,12 +36,12 @@ Public Class ServerSelectForm
 	Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
 		_ServerInfo = Nothing
 		_Listener.StopRetrieveServerInfo()
-		Hide()
+		Close()
 	End Sub
 	Private Sub btnSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectButton.Click
 		If ServerList.SelectedItem IsNot Nothing Then _ServerInfo = CType(ServerList.SelectedItem, ServerInfo)
 		_Listener.StopRetrieveServerInfo()
-		Hide()
+		Close()
 	End Sub
 	Private Sub lstServers_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ServerList.SelectedIndexChanged
 		If ServerList.SelectedItem Is Nothing Then

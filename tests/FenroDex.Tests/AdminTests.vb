@@ -1,0 +1,140 @@
+Imports System.IO
+Imports System.Runtime.Remoting.Messaging
+Imports FenroDex
+Imports RemotingObjects
+
+' Administration against the server's own StaffService on a new database: the starter administrator
+' (employee 1) edits, and Window is the board of a second client, employee 2, called back through Other.
+Public Class AdminTests
+    Implements IDisposable
+
+    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly Other As New ClientCallback
+    Private ReadOnly Window As MainForm
+
+    Public Sub New()
+        Dim ConnectionString As String = "Data Source=" & DatabaseFile
+        DatabaseSetup.EnsureDatabase(ConnectionString)
+        AppState.Repository = New StaffDatabase(ConnectionString)
+        AppState.Departments = RemotingHelper.LoadStatusCollection("")
+        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
+        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
+        AppState.EmployeeService = New StaffService
+        Dim Callback As New ClientCallback
+        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Callback)
+        AppState.EmployeeService.Logon("2", "staff", Other)
+        CallContext.SetData("SessionObject", New SessionContext(1, "1", Callback))
+        Window = New MainForm With {.Client = Other}
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Window.Dispose()
+        AppState.ConnectedClients.Clear()
+        CallContext.FreeNamedDataSlot("SessionObject")
+        File.Delete(DatabaseFile)
+    End Sub
+
+    ' Runs Action and closes the message box it shows; True when one was shown
+    Private Function ShowsAMessage(ByVal Action As Action) As Boolean
+        Dim Shown As Boolean
+        Dim Closer As New Timer With {.Interval = 200}
+        AddHandler Closer.Tick, Sub()
+                                    For Each Open As Form In Application.OpenForms
+                                        If Open.Modal Then
+                                            Shown = True
+                                            Open.Close()
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        Closer.Start()
+        Action()
+        Closer.Dispose()
+        Return Shown
+    End Function
+
+    ' A new department reaches the database, then reading its new key (hidden SQL) fails with a
+    ' message. Picking the second entry edits that one, and the other client's filter hears of it.
+    <Fact>
+    Public Sub DepartmentFormEditsThePickedDepartmentForEveryClient()
+        Window.Show()
+        Using Editor As New DepartmentForm
+            Editor.Show()
+            Editor.NewButton.PerformClick()
+            Editor.DescriptionTextBox.Text = "Sales"
+            Assert.True(ShowsAMessage(AddressOf Editor.SaveButton.PerformClick))
+        End Using
+        Using Editor As New DepartmentForm
+            Editor.Show()
+            Editor.DepartmentComboBox.SelectedIndex = 1
+            Editor.DescriptionTextBox.Text = "Sales Team"
+            Editor.SaveButton.PerformClick()
+        End Using
+        Application.DoEvents()
+
+        Dim Departments As DepartmentCollection = RemotingHelper.LoadStatusCollection("")
+        Assert.Equal({"General", "Sales Team"}, {Departments.ItemByID(1).Description, Departments.ItemByID(2).Description})
+        Assert.Contains(Window.DepartmentComboBox.Items.Cast(Of Object)(), Function(Item) Item.ToString() = "Sales Team")
+    End Sub
+
+    ' The server refuses an employee without the fields it needs; the form shows why and stays open.
+    <Fact>
+    Public Sub IncompleteEmployeeIsRefusedWithTheServersReasons()
+        Dim Refusal As ApplicationException = Assert.Throws(Of ApplicationException)(Function() AppState.EmployeeService.SaveObject(New Employee2 With {.FirstName = "Ann"}))
+        Assert.Contains("Must enter a last name.", Refusal.Message)
+
+        Using Editor As New EmployeeForm(New Employee2)
+            Editor.Show()
+            Editor.FirstNameTextBox.Text = "Ann"
+            Assert.True(ShowsAMessage(AddressOf Editor.SaveButton.PerformClick))
+            Assert.True(Editor.Visible)
+        End Using
+        Assert.Equal(2, RemotingHelper.LoadActiveEmployees("").Count)
+    End Sub
+
+    ' The server's answering side (UDP, as RegisterServer starts it) is found by a broadcast from
+    ' ServerSelectForm; picking it hands back its port and description.
+    <Fact>
+    Public Sub ServerSelectFormFindsTheServerThatAnswers()
+        AppSettings.StartupEnabled = True
+        AppSettings.TimeFormat = "Head office"
+        RemotingBootstrap.ReloadConnection()
+        AppSettings.StartupEnabled = False
+        Try
+            Using Finder As New ServerSelectForm
+                Finder.Show()
+                For Waited As Integer = 0 To 100
+                    If Finder.ServerList.Items.Count > 0 Then Exit For
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                Next
+                Finder.SelectButton.PerformClick()
+                Assert.Equal(AppSettings.SessionTimeout, Finder.SelectedServer.Port)
+                Assert.Equal("Head office", Finder.SelectedServer.ServerDescription)
+            End Using
+        Finally
+            AppSettings.TimeFormat = ""
+            AppState.Connection.Close()
+            AppState.Connection = Nothing
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionSettingsRefuseAnEmptyServerNameAndAnEmptyPort()
+        Using Settings As New ConnectionSettingsForm
+            Settings.Show()
+            Settings.ServerNameBox.Text = ""
+            Assert.True(ShowsAMessage(AddressOf Settings.OkButton.PerformClick))
+            Settings.ServerNameBox.Text = "127.0.0.1"
+            Settings.ServerPortBox.Text = ""
+            Assert.True(ShowsAMessage(AddressOf Settings.OkButton.PerformClick))
+            Assert.True(Settings.Visible)
+
+            Settings.ServerPortBox.Text = "6000"
+            Settings.OkButton.PerformClick()
+            Assert.False(Settings.Visible)
+            Assert.False(Settings.Cancelled)
+        End Using
+    End Sub
+
+End Class
