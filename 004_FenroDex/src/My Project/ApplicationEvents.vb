@@ -84,5 +84,11 @@ Namespace My
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.Info.Title)
             End Try
         End Function
+
+        ' A call that fails (a hidden string, a lost server) is shown, and the program goes on, as Windows Forms does.
+        Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
+            MsgBox(e.Exception.Message, MsgBoxStyle.Exclamation, Application.Info.Title)
+            e.ExitApplication = False
+        End Sub
     End Class
 End Namespace
