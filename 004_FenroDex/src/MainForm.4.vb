@@ -495,12 +495,8 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnRegisterClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpRegisterMenuItem.Click
-        Try
-            Dim frmNew As New RegistrationForm
-            frmNew.ShowDialog(Me)
-        Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
-        End Try
+        Dim frmNew As New RegistrationForm
+        frmNew.ShowDialog(Me)
     End Sub
 
 #End Region

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Runtime.Remoting.Messaging
 Imports FenroDex
 Imports RemotingObjects
 
@@ -8,30 +6,19 @@ Imports RemotingObjects
 Public Class AdminTests
     Implements IDisposable
 
-    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly DatabaseFile As String = StartServer()
     Private ReadOnly Other As New ClientCallback
     Private ReadOnly Window As MainForm
 
     Public Sub New()
-        Dim ConnectionString As String = "Data Source=" & DatabaseFile
-        DatabaseSetup.EnsureDatabase(ConnectionString)
-        AppState.Repository = New StaffDatabase(ConnectionString)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
-        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
-        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
-        AppState.EmployeeService = New StaffService
-        Dim Callback As New ClientCallback
-        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Callback)
+        LogOnAdministrator(New ClientCallback)
         AppState.EmployeeService.Logon("2", "staff", Other)
-        CallContext.SetData("SessionObject", New SessionContext(1, "1", Callback))
         Window = New MainForm With {.Client = Other}
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Window.Dispose()
-        AppState.ConnectedClients.Clear()
-        CallContext.FreeNamedDataSlot("SessionObject")
-        File.Delete(DatabaseFile)
+        StopServer(DatabaseFile)
     End Sub
 
     ' Runs Action and closes the message box it shows; True when one was shown

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Runtime.Remoting.Messaging
 Imports FenroDex
 Imports RemotingObjects
 
@@ -10,26 +9,18 @@ Imports RemotingObjects
 Public Class ChatTests
     Implements IDisposable
 
-    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly DatabaseFile As String = StartServer()
     Private ReadOnly Sender As New ClientCallback
     Private ReadOnly Receiver As New ClientCallback
     Private ReadOnly ReceiverWindow As MainForm
 
     Public Sub New()
-        Dim ConnectionString As String = "Data Source=" & DatabaseFile
-        DatabaseSetup.EnsureDatabase(ConnectionString)
-        AppState.Repository = New StaffDatabase(ConnectionString)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
-        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
-        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
         For Each Employee As Employee2 In AppState.Employees
             Employee.Status = AppState.EmployeeStatuses.ItemByID(1)
         Next
         AppState.ChatForms.Clear()
-        AppState.EmployeeService = New StaffService
         AppState.EmployeeService.Logon("2", "staff", Receiver)
-        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Sender)
-        CallContext.SetData("SessionObject", New SessionContext(1, "1", Sender))
+        LogOnAdministrator(Sender)
         ReceiverWindow = New MainForm With {.Client = Receiver}
         ReceiverWindow.Show()
     End Sub
@@ -39,9 +30,7 @@ Public Class ChatTests
             Open.Close()
         Next
         ReceiverWindow.Dispose()
-        AppState.ConnectedClients.Clear()
-        CallContext.FreeNamedDataSlot("SessionObject")
-        File.Delete(DatabaseFile)
+        StopServer(DatabaseFile)
     End Sub
 
     Private Shared Function OpenChat(ByVal WithEmployeeID As Integer) As ChatForm

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Runtime.Remoting.Messaging
 Imports FenroDex
 Imports RemotingObjects
 
@@ -8,24 +7,10 @@ Imports RemotingObjects
 Public Class FormsTests
     Implements IDisposable
 
-    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
-
-    Private Sub StartServerAndLogOn()
-        Dim ConnectionString As String = "Data Source=" & DatabaseFile
-        DatabaseSetup.EnsureDatabase(ConnectionString)
-        AppState.Repository = New StaffDatabase(ConnectionString)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
-        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
-        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
-        AppState.EmployeeService = New StaffService
-        Dim Callback As New ClientCallback
-        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Callback)
-        CallContext.SetData("SessionObject", New SessionContext(1, "1", Callback))
-    End Sub
+    Private DatabaseFile As String
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        CallContext.FreeNamedDataSlot("SessionObject")
-        If File.Exists(DatabaseFile) Then File.Delete(DatabaseFile)
+        If DatabaseFile IsNot Nothing Then StopServer(DatabaseFile)
     End Sub
 
     ' RegistrationForm is left out: its constructor stops in the licence code (LicenseValidator.New
@@ -34,7 +19,8 @@ Public Class FormsTests
     ' GetDepartments("Full"), given SQL that SQLite refuses (FULL is a keyword there).
     <Fact>
     Public Sub EveryFormAndControlOpens()
-        StartServerAndLogOn()
+        DatabaseFile = StartServer()
+        LogOnAdministrator(New ClientCallback)
         Dim Failed As New List(Of String)
         ' Mono hands an exception thrown in a Load handler to Application.ThreadException.
         Dim LoadFailed As Threading.ThreadExceptionEventHandler = Sub(sender, e) Failed.Add("Load: " & e.Exception.ToString())

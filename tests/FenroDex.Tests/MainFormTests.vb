@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Runtime.Remoting.Messaging
 Imports FenroDex
 Imports RemotingObjects
 
@@ -8,28 +6,18 @@ Imports RemotingObjects
 Public Class MainFormTests
     Implements IDisposable
 
-    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly DatabaseFile As String = StartServer()
     Private ReadOnly Callback As New ClientCallback
     Private ReadOnly Window As MainForm
 
     Public Sub New()
-        Dim ConnectionString As String = "Data Source=" & DatabaseFile
-        DatabaseSetup.EnsureDatabase(ConnectionString)
-        AppState.Repository = New StaffDatabase(ConnectionString)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
-        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
-        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
-        AppState.EmployeeService = New StaffService
-        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Callback)
-        CallContext.SetData("SessionObject", New SessionContext(1, "1", Callback))
+        LogOnAdministrator(Callback)
         Window = New MainForm With {.Client = Callback}
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Window.Dispose()
-        AppState.ConnectedClients.Clear()
-        CallContext.FreeNamedDataSlot("SessionObject")
-        File.Delete(DatabaseFile)
+        StopServer(DatabaseFile)
     End Sub
 
     Private Function BoardRow(ByVal EmployeeID As Integer) As EmployeeListItem

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Linq
 Imports System.Reflection
-Imports System.Runtime.Remoting.Messaging
 Imports System.Runtime.Serialization
 Imports FenroDex
 Imports RemotingObjects
@@ -12,28 +11,19 @@ Imports RemotingObjects
 Public Class MessageTests
     Implements IDisposable
 
-    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+    Private ReadOnly DatabaseFile As String = StartServer()
     Private ReadOnly ConnectionString As String = "Data Source=" & DatabaseFile
     Private ReadOnly Callback As New ClientCallback
     Private ReadOnly CacheSize As Integer = AppSettings.MaxCacheSize
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     Public Sub New()
-        DatabaseSetup.EnsureDatabase(ConnectionString)
-        AppState.Repository = New StaffDatabase(ConnectionString)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
-        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
-        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
-        AppState.EmployeeService = New StaffService
-        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Callback)
-        CallContext.SetData("SessionObject", New SessionContext(1, "1", Callback))
+        LogOnAdministrator(Callback)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         AppSettings.MaxCacheSize = CacheSize
-        AppState.ConnectedClients.Clear()
-        CallContext.FreeNamedDataSlot("SessionObject")
-        File.Delete(DatabaseFile)
+        StopServer(DatabaseFile)
     End Sub
 
     ' The server's database without its hidden INSERT/UPDATE: it keeps each record it is given.

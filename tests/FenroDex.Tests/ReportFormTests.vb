@@ -1,6 +1,4 @@
-Imports System.IO
 Imports System.Reflection
-Imports System.Runtime.Remoting.Messaging
 Imports FenroDex
 Imports RemotingObjects
 
@@ -10,16 +8,9 @@ Public Class ReportFormTests
 
     <Fact>
     Public Sub TimeSheetMenuOpensReportFormListingTheServersDepartmentsAndEmployees()
-        Dim DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
-        DatabaseSetup.EnsureDatabase("Data Source=" & DatabaseFile)
-        AppState.Repository = New StaffDatabase("Data Source=" & DatabaseFile)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
-        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
-        AppState.Employees = RemotingHelper.LoadActiveEmployees("")
-        AppState.EmployeeService = New StaffService
+        Dim DatabaseFile As String = StartServer()
         Dim Callback As New ClientCallback
-        AppState.CurrentEmployee = AppState.EmployeeService.Logon("1", "admin", Callback)
-        CallContext.SetData("SessionObject", New SessionContext(1, "1", Callback))
+        LogOnAdministrator(Callback)
         Using Window As New MainForm With {.Client = Callback}
             Window.Show()
             Application.DoEvents()
@@ -30,9 +21,7 @@ Public Class ReportFormTests
             Assert.Equal(2, Form.EmployeeList.Items.Count)
             Form.Close()
         End Using
-        AppState.ConnectedClients.Clear()
-        CallContext.FreeNamedDataSlot("SessionObject")
-        File.Delete(DatabaseFile)
+        StopServer(DatabaseFile)
     End Sub
 
     <Fact>

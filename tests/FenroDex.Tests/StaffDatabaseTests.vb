@@ -7,15 +7,7 @@ Imports Xunit
 Public Class StaffDatabaseTests
     Implements IDisposable
 
-    Private ReadOnly DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
-
-    Public Sub New()
-        Dim ConnectionString As String = "Data Source=" & DatabaseFile
-        DatabaseSetup.EnsureDatabase(ConnectionString)
-        AppState.Repository = New StaffDatabase(ConnectionString)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
-        AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
-    End Sub
+    Private ReadOnly DatabaseFile As String = StartDatabase()
 
     Public Sub Dispose() Implements IDisposable.Dispose
         File.Delete(DatabaseFile)
