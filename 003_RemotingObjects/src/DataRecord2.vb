@@ -109,7 +109,6 @@ Imports System.IO
     _StatusComment = record.StatusComment
     _StatusMessage = record.StatusMessage
     _SortOrder = record.SortOrder
-    _OrganizationID = record.OrganizationID
     _CanChat = record.CanChat
     _CanSendFiles = record.CanSendFiles
     _CanAttachFiles = record.CanAttachFiles
@@ -438,7 +437,6 @@ Imports System.IO
         _StatusComment = CStr(DataHelper.ReplaceDbNull(drRecord("c_statuscomment"), Nothing))
         _StatusMessage = CStr(DataHelper.ReplaceDbNull(drRecord("c_statusmessage"), Nothing))
         _SortOrder = CInt(DataHelper.ReplaceDbNull(drRecord("c_sortorder"), 0))
-        _OrganizationID = CInt(DataHelper.ReplaceDbNull(drRecord("c_organizationid"), 0))
         _CanChat = CBool(DataHelper.ReplaceDbNull(drRecord("c_canchat"), False))
         _CanSendFiles = CBool(DataHelper.ReplaceDbNull(drRecord("c_cansendfiles"), False))
         _CanAttachFiles = CBool(DataHelper.ReplaceDbNull(drRecord("c_canattachfiles"), False))
@@ -548,7 +546,6 @@ Imports System.IO
     info.AddValue("_StatusComment", _StatusComment)
     info.AddValue("_StatusMessage", _StatusMessage)
     info.AddValue("_SortOrder", _SortOrder)
-    info.AddValue("_OrganizationID", _OrganizationID)
     info.AddValue("_CanChat", _CanChat)
     info.AddValue("_CanSendFiles", _CanSendFiles)
     info.AddValue("_CanAttachFiles", _CanAttachFiles)
@@ -594,7 +591,6 @@ Imports System.IO
     _StatusComment = CStr(info.GetValue("_StatusComment", GetType(String)))
     _StatusMessage = CStr(info.GetValue("_StatusMessage", GetType(String)))
     _SortOrder = CInt(info.GetValue("_SortOrder", GetType(Integer)))
-    _OrganizationID = CInt(info.GetValue("_OrganizationID", GetType(Integer)))
     _CanChat = CBool(info.GetValue("_CanChat", GetType(Boolean)))
     _CanSendFiles = CBool(info.GetValue("_CanSendFiles", GetType(Boolean)))
     _CanAttachFiles = CBool(info.GetValue("_CanAttachFiles", GetType(Boolean)))
@@ -616,6 +612,14 @@ Imports System.IO
         End Set
     End Property
     Public Property DepartmentID() As Integer
+        Get
+            Return ParentId
+        End Get
+        Set(ByVal Value As Integer)
+            ParentId = Value
+        End Set
+    End Property
+    Public Property OrganizationID() As Integer
         Get
             Return ParentId
         End Get
@@ -784,7 +788,6 @@ Imports System.IO
         End Set
     End Property
     Public Property SortOrder As Integer = 0
-    Public Property OrganizationID As Integer = 0
     Public Property CanChat As Boolean = False
     Public Property CanSendFiles As Boolean = False
     Public Property CanAttachFiles As Boolean = False

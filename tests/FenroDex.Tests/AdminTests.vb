@@ -65,10 +65,12 @@ Public Class AdminTests
     End Sub
 
     ' The server refuses an employee without the fields it needs; the form shows why and stays open.
+    ' A complete employee passes: its organization is the company its department gives it.
     <Fact>
-    Public Sub IncompleteEmployeeIsRefusedWithTheServersReasons()
+    Public Sub EmployeeValidationRefusesMissingFieldsAndPassesACompleteEmployee()
         Dim Refusal As ApplicationException = Assert.Throws(Of ApplicationException)(Function() AppState.EmployeeService.SaveObject(New Employee2 With {.FirstName = "Ann"}))
         Assert.Contains("Must enter a last name.", Refusal.Message)
+        Assert.Contains("Must select an organization.", Refusal.Message)
 
         Using Editor As New EmployeeForm(New Employee2)
             Editor.Show()
@@ -77,6 +79,10 @@ Public Class AdminTests
             Assert.True(Editor.Visible)
         End Using
         Assert.Equal(2, RemotingHelper.LoadActiveEmployees("").Count)
+
+        Dim Complete As New Employee2 With {.FirstName = "Ann", .LastName = "Lee", .UserName = "3", .Password = "secret",
+                                            .Department = AppState.EmployeeService.GetDepartments("").ItemByID(1)}
+        Assert.Equal("", StaffHelpers.GetValidationErrors(Complete))
     End Sub
 
     ' The server's answering side (UDP, as RegisterServer starts it) is found by a broadcast from

@@ -31,7 +31,7 @@ Public Class RecordTests
     <Fact>
     Public Sub RecordsLoadFromTheColumnsFillDataReads()
         Dim EmployeeRow As DataRow = Row("c_cUser c_password c_description c_notes c_language c_values c_email c_unlockcode c_firstname c_lastname c_initials c_phone c_extension c_mobilephone c_homephone c_location c_employeenumber c_dueback c_statuscomment c_statusmessage c_enddate c_schedulecode",
-                                         "c_company=3 c_ID=7 c_workgroup=2 c_sortorder=1 c_organizationid=1",
+                                         "c_company=3 c_ID=7 c_workgroup=2 c_sortorder=1",
                                          "c_newsletter c_supervisor c_candelete c_isactive c_creationdatetime c_canchat c_cansendfiles c_canattachfiles c_isgroupaccount c_allowmultiplesessions")
         EmployeeRow.Table.Columns.Add("c_Image", GetType(Byte()))
         Dim Employee As New Employee2(EmployeeRow)
