@@ -110,7 +110,7 @@ Public Class ReportForm
             Return String.Empty
         End If
 
-        filtString = filtString + strCat
+        filtString = Replace(filtString, "%IDS%", strCat)
         filtString = filtString + String.Format("' AND TimeEntry.EntryDate >= '{0}' AND TimeEntry.EntryDate <= '{1}", dtBeg, dtEnd)
         filtString = filtString + "'"
 

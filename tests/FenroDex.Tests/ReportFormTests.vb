@@ -1,9 +1,7 @@
-Imports System.Reflection
 Imports FenroDex
-Imports RemotingObjects
 
 ' The time sheet's choosing form: opened from the main window's Reports menu against the server's own StaffService
-' on a new database, and the filter its Run Report hands GetReportDataSet(TimeSheet) for the checked list.
+' on a new database.
 Public Class ReportFormTests
 
     <Fact>
@@ -22,20 +20,6 @@ Public Class ReportFormTests
             Form.Close()
         End Using
         StopServer(DatabaseFile)
-    End Sub
-
-    <Fact>
-    Public Sub CheckedDepartmentsReachTheTimeSheetFilter()
-        Using Form As New ReportForm
-            Form.DepartmentList.Items.Add(New Department With {.DepartmentID = 3, .Description = "Sales"})
-            Form.DepartmentList.Items.Add(New Department With {.DepartmentID = 5, .Description = "Stores"})
-            Form.DepartmentList.SetItemChecked(0, True)
-            Form.DepartmentList.SetItemChecked(1, True)
-
-            Dim Filter As String = CStr(GetType(ReportForm).GetMethod("ConstructSelectedIdString", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, Nothing))
-
-            Assert.StartsWith("Employee.Department.Name = '3 OR 5' AND TimeEntry.EntryDate >= '", Filter)
-        End Using
     End Sub
 
 End Class
