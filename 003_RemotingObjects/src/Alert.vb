@@ -141,11 +141,6 @@ Public Class Alert
         Me._employeeStatusID = CInt(drRecord(""))
         Me._departmentID = CInt(drRecord(""))
         Me._description = CStr(DataHelper.ReplaceDbNull(drRecord(""), Nothing))
-        _AlertTime = CStr(DataHelper.ReplaceDbNull(drRecord("AlertTime"), Nothing))
-        _Days = CInt(DataHelper.ReplaceDbNull(drRecord("Days"), 0))
-        _SortOrder = CInt(DataHelper.ReplaceDbNull(drRecord("SortOrder"), 0))
-        _CreatedByID = CInt(DataHelper.ReplaceDbNull(drRecord("CreatedByID"), 0))
-        _OwnerID = CInt(DataHelper.ReplaceDbNull(drRecord("OwnerID"), 0))
         Me.IsDirty = False
     End Sub
 
@@ -191,11 +186,6 @@ Public Class Alert
             Me._employee = DirectCast(info.GetValue("", GetType(Employee2)), Employee2)
             Me._employeeStatus = DirectCast(info.GetValue("", GetType(EmployeeStatus)), EmployeeStatus)
             Me._isDirty = CBool(info.GetValue("", GetType(Boolean)))
-            _AlertTime = CStr(info.GetValue("AlertTime", GetType(String)))
-            _Days = CInt(info.GetValue("Days", GetType(Integer)))
-            _SortOrder = CInt(info.GetValue("SortOrder", GetType(Integer)))
-            _CreatedByID = CInt(info.GetValue("CreatedByID", GetType(Integer)))
-            _OwnerID = CInt(info.GetValue("OwnerID", GetType(Integer)))
         Catch ex As Exception
         End Try
     End Sub
@@ -209,11 +199,6 @@ Public Class Alert
         info.AddValue("", Me._employee)
         info.AddValue("", Me._employeeStatus)
         info.AddValue("", Me._isDirty)
-        info.AddValue("AlertTime", _AlertTime)
-        info.AddValue("Days", _Days)
-        info.AddValue("SortOrder", _SortOrder)
-        info.AddValue("CreatedByID", _CreatedByID)
-        info.AddValue("OwnerID", _OwnerID)
     End Sub
 
     Public Sub Initialize(ByVal DataRow As System.Data.DataRow) Implements FenroDexObject.Initialize

@@ -251,15 +251,6 @@ Public Class Message2
         _Children = objClassObject.Children
         _arrItems = objClassObject.Items
         _bChanged = objClassObject.IsDirty
-        _Subject = objClassObject.Subject
-        _Body = objClassObject.Body
-        _SenderName = objClassObject.SenderName
-        _Timestamp = objClassObject.Timestamp
-        _DateRead = objClassObject.DateRead
-        _SenderID = objClassObject.SenderID
-        _RecipientID = objClassObject.RecipientID
-        _ReadReceipt = objClassObject.ReadReceipt
-        _SendEmail = objClassObject.SendEmail
     End Sub
 
     Public Function ExistsInDB() As Boolean Implements FenroDexObject.ExistsInDB
@@ -280,15 +271,6 @@ Public Class Message2
         _iLevel = drRecord(TextLookup.d52e02d81cdf024a("", 518449710))
         _bIsActive = drRecord(TextLookup.d52e02d81cdf024a("", 1865559395))
         _sReference = drRecord(TextLookup.d52e02d81cdf024a("", 153455469))
-        _Subject = CStr(DataHelper.ReplaceDbNull(drRecord("Subject"), Nothing))
-        _Body = CStr(DataHelper.ReplaceDbNull(drRecord("Body"), Nothing))
-        _SenderName = CStr(DataHelper.ReplaceDbNull(drRecord("SenderName"), Nothing))
-        _Timestamp = CStr(DataHelper.ReplaceDbNull(drRecord("Timestamp"), Nothing))
-        _DateRead = CStr(DataHelper.ReplaceDbNull(drRecord("DateRead"), Nothing))
-        _SenderID = CInt(DataHelper.ReplaceDbNull(drRecord("SenderID"), 0))
-        _RecipientID = CInt(DataHelper.ReplaceDbNull(drRecord("RecipientID"), 0))
-        _ReadReceipt = CBool(DataHelper.ReplaceDbNull(drRecord("ReadReceipt"), False))
-        _SendEmail = CBool(DataHelper.ReplaceDbNull(drRecord("SendEmail"), False))
 
         IsDirty = False
     End Sub
@@ -362,15 +344,6 @@ Public Class Message2
             _arrItems = info.GetValue(TextLookup.d52e02d81cdf024a("", 1968090294), GetType(System.Collections.ArrayList))
 
             _bChanged = info.GetValue("bChanged", GetType(System.Boolean))
-            _Subject = CStr(info.GetValue("Subject", GetType(String)))
-            _Body = CStr(info.GetValue("Body", GetType(String)))
-            _SenderName = CStr(info.GetValue("SenderName", GetType(String)))
-            _Timestamp = CStr(info.GetValue("Timestamp", GetType(String)))
-            _DateRead = CStr(info.GetValue("DateRead", GetType(String)))
-            _SenderID = CInt(info.GetValue("SenderID", GetType(Integer)))
-            _RecipientID = CInt(info.GetValue("RecipientID", GetType(Integer)))
-            _ReadReceipt = CBool(info.GetValue("ReadReceipt", GetType(Boolean)))
-            _SendEmail = CBool(info.GetValue("SendEmail", GetType(Boolean)))
 
         Catch ex As Exception
         End Try
@@ -396,15 +369,6 @@ Public Class Message2
         info.AddValue(TextLookup.d52e02d81cdf024a("", 2069166613), Items)
 
         info.AddValue("bChanged", _bChanged)
-        info.AddValue("Subject", _Subject)
-        info.AddValue("Body", _Body)
-        info.AddValue("SenderName", _SenderName)
-        info.AddValue("Timestamp", _Timestamp)
-        info.AddValue("DateRead", _DateRead)
-        info.AddValue("SenderID", _SenderID)
-        info.AddValue("RecipientID", _RecipientID)
-        info.AddValue("ReadReceipt", _ReadReceipt)
-        info.AddValue("SendEmail", _SendEmail)
 
     End Sub
 #End Region

@@ -53,16 +53,7 @@ CREATE TABLE Employees (
 
 CREATE TABLE Messages (
     MessageID INTEGER PRIMARY KEY AUTOINCREMENT,
-    RecipientID INTEGER NOT NULL,
-    SenderID INTEGER NOT NULL,
-    SenderName TEXT,
-    Timestamp TEXT,
-    DueDate TEXT,
-    Subject TEXT,
-    Body TEXT,
-    SendEmail BOOLEAN NOT NULL DEFAULT 0,
-    ReadReceipt BOOLEAN NOT NULL DEFAULT 0,
-    DateRead TEXT
+    DueDate TEXT
 );
 
 CREATE TABLE FileAttachments (
@@ -97,20 +88,8 @@ CREATE TABLE PhoneMessages (
 
 CREATE TABLE Reminders (
     ReminderID INTEGER PRIMARY KEY AUTOINCREMENT,
-    AssignedTo INTEGER NOT NULL,
     ReminderDate TEXT,
-    ReminderTime TEXT,
-    Subject TEXT,
-    Body TEXT,
-    Command TEXT,
-    Arguments TEXT,
-    Category TEXT,
-    Recurrence TEXT,
-    IsImportant BOOLEAN NOT NULL DEFAULT 0,
-    IsRead BOOLEAN NOT NULL DEFAULT 0,
-    Remind BOOLEAN NOT NULL DEFAULT 1,
-    Completed BOOLEAN NOT NULL DEFAULT 0,
-    Notified BOOLEAN NOT NULL DEFAULT 0
+    ReminderTime TEXT
 );
 
 CREATE TABLE Alerts (
@@ -118,12 +97,7 @@ CREATE TABLE Alerts (
     EmployeeID INTEGER NOT NULL,
     EmployeeStatusID INTEGER NOT NULL,
     DepartmentID INTEGER NOT NULL DEFAULT 0,
-    AlertText TEXT,
-    AlertTime TEXT,
-    Days INTEGER NOT NULL DEFAULT 0,
-    SortOrder INTEGER NOT NULL DEFAULT 0,
-    CreatedByID INTEGER NOT NULL DEFAULT 0,
-    OwnerID INTEGER NOT NULL DEFAULT 0
+    AlertText TEXT
 );
 
 -- Departments (Department)
