@@ -489,246 +489,246 @@ Public Class PhoneMessage2
 #End Region	'FenroDexObject methods
 
 #Region " Names the FenroDex callers use "
-    Public Property PhoneMessageID() As Integer
-        Get
-            Return PrimaryKey
-        End Get
-        Set(ByVal Value As Integer)
-            PrimaryKey = Value
-        End Set
-    End Property
-    Public Property DueDate() As String
-        Get
-            Return [Date]
-        End Get
-        Set(ByVal Value As String)
-            [Date] = Value
-        End Set
-    End Property
-    Public Function HasDueDate() As Boolean
-        Return HasValidDate()
-    End Function
-    Public Property DatabaseChanged() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
-    Public Property CallerCompany() As String
-        Get
-            Return Company
-        End Get
-        Set(ByVal Value As String)
-            Company = Value
-        End Set
-    End Property
-    Public Property CallerPhone() As String
-        Get
-            Return Phone
-        End Get
-        Set(ByVal Value As String)
-            Phone = Value
-        End Set
-    End Property
-    Public Property PhoneNumber() As String
-        Get
-            Return Phone
-        End Get
-        Set(ByVal Value As String)
-            Phone = Value
-        End Set
-    End Property
-    Public Property MessageText() As String
-        Get
-            Return Message
-        End Get
-        Set(ByVal Value As String)
-            Message = Value
-        End Set
-    End Property
-    Public Property Body() As String
-        Get
-            Return Message
-        End Get
-        Set(ByVal Value As String)
-            Message = Value
-        End Set
-    End Property
-    Public Property TimeOfCall() As String
-        Get
-            Return Timestamp
-        End Get
-        Set(ByVal Value As String)
-            Timestamp = Value
-        End Set
-    End Property
-    Public Property DateSent() As String
-        Get
-            Return Timestamp
-        End Get
-        Set(ByVal Value As String)
-            Timestamp = Value
-        End Set
-    End Property
-    Public Property FromEmployeeID() As Integer
-        Get
-            Return SenderID
-        End Get
-        Set(ByVal Value As Integer)
-            SenderID = Value
-        End Set
-    End Property
-    Public Property FromEmployeeName() As String
-        Get
-            Return SenderName
-        End Get
-        Set(ByVal Value As String)
-            SenderName = Value
-        End Set
-    End Property
-    Public Property ToEmployeeID() As Integer
-        Get
-            Return RecipientID
-        End Get
-        Set(ByVal Value As Integer)
-            RecipientID = Value
-        End Set
-    End Property
-    Public Property PleaseCall() As Boolean
-        Get
-            Return CallBack
-        End Get
-        Set(ByVal Value As Boolean)
-            CallBack = Value
-        End Set
-    End Property
+	Public Property PhoneMessageID() As Integer
+		Get
+			Return PrimaryKey
+		End Get
+		Set(ByVal Value As Integer)
+			PrimaryKey = Value
+		End Set
+	End Property
+	Public Property DueDate() As String
+		Get
+			Return [Date]
+		End Get
+		Set(ByVal Value As String)
+			[Date] = Value
+		End Set
+	End Property
+	Public Function HasDueDate() As Boolean
+		Return HasValidDate()
+	End Function
+	Public Property DatabaseChanged() As Boolean
+		Get
+			Return IsDirty
+		End Get
+		Set(ByVal Value As Boolean)
+			IsDirty = Value
+		End Set
+	End Property
+	Public Property CallerCompany() As String
+		Get
+			Return Company
+		End Get
+		Set(ByVal Value As String)
+			Company = Value
+		End Set
+	End Property
+	Public Property CallerPhone() As String
+		Get
+			Return Phone
+		End Get
+		Set(ByVal Value As String)
+			Phone = Value
+		End Set
+	End Property
+	Public Property PhoneNumber() As String
+		Get
+			Return Phone
+		End Get
+		Set(ByVal Value As String)
+			Phone = Value
+		End Set
+	End Property
+	Public Property MessageText() As String
+		Get
+			Return Message
+		End Get
+		Set(ByVal Value As String)
+			Message = Value
+		End Set
+	End Property
+	Public Property Body() As String
+		Get
+			Return Message
+		End Get
+		Set(ByVal Value As String)
+			Message = Value
+		End Set
+	End Property
+	Public Property TimeOfCall() As String
+		Get
+			Return Timestamp
+		End Get
+		Set(ByVal Value As String)
+			Timestamp = Value
+		End Set
+	End Property
+	Public Property DateSent() As String
+		Get
+			Return Timestamp
+		End Get
+		Set(ByVal Value As String)
+			Timestamp = Value
+		End Set
+	End Property
+	Public Property FromEmployeeID() As Integer
+		Get
+			Return SenderID
+		End Get
+		Set(ByVal Value As Integer)
+			SenderID = Value
+		End Set
+	End Property
+	Public Property FromEmployeeName() As String
+		Get
+			Return SenderName
+		End Get
+		Set(ByVal Value As String)
+			SenderName = Value
+		End Set
+	End Property
+	Public Property ToEmployeeID() As Integer
+		Get
+			Return RecipientID
+		End Get
+		Set(ByVal Value As Integer)
+			RecipientID = Value
+		End Set
+	End Property
+	Public Property PleaseCall() As Boolean
+		Get
+			Return CallBack
+		End Get
+		Set(ByVal Value As Boolean)
+			CallBack = Value
+		End Set
+	End Property
 	' the report's names, paired by the order of the form's fields
-    Public Property __n2e8ec93dd4ddf38d477b49be() As String
-        Get
-            Return Message
-        End Get
-        Set(ByVal Value As String)
-            Message = Value
-        End Set
-    End Property
-    Public Property __nb3951a35073c55719ef637ed() As String
-        Get
-            Return Extension
-        End Get
-        Set(ByVal Value As String)
-            Extension = Value
-        End Set
-    End Property
-    Public Property __n841714f523256d6e73080978() As String
-        Get
-            Return Timestamp
-        End Get
-        Set(ByVal Value As String)
-            Timestamp = Value
-        End Set
-    End Property
-    Public Property __nc22e670568ca66663f28a0e8() As String
-        Get
-            Return CallerName
-        End Get
-        Set(ByVal Value As String)
-            CallerName = Value
-        End Set
-    End Property
-    Public Property ce03a68b7791b52e() As String
-        Get
-            Return Company
-        End Get
-        Set(ByVal Value As String)
-            Company = Value
-        End Set
-    End Property
-    Public Property d460d233c169dfd2() As String
-        Get
-            Return Phone
-        End Get
-        Set(ByVal Value As String)
-            Phone = Value
-        End Set
-    End Property
-    Public Property eda1836bd3c02ea9() As String
-        Get
-            Return MobileNumber
-        End Get
-        Set(ByVal Value As String)
-            MobileNumber = Value
-        End Set
-    End Property
-    Public Property __n8522630c3fe622a2ca6be1cf() As Boolean
-        Get
-            Return CallBack
-        End Get
-        Set(ByVal Value As Boolean)
-            CallBack = Value
-        End Set
-    End Property
-    Public Property ef17d5dadc1fe0ff() As Boolean
-        Get
-            Return Telephoned
-        End Get
-        Set(ByVal Value As Boolean)
-            Telephoned = Value
-        End Set
-    End Property
-    Public Property fa4c55f4de5e49fc() As Boolean
-        Get
-            Return ReturnedCall
-        End Get
-        Set(ByVal Value As Boolean)
-            ReturnedCall = Value
-        End Set
-    End Property
-    Public Property d3a039e5c8f1a815() As Boolean
-        Get
-            Return Urgent
-        End Get
-        Set(ByVal Value As Boolean)
-            Urgent = Value
-        End Set
-    End Property
-    Public Property db3b284c4cb5f861() As Boolean
-        Get
-            Return WantsToSeeYou
-        End Get
-        Set(ByVal Value As Boolean)
-            WantsToSeeYou = Value
-        End Set
-    End Property
-    Public Property __n03e31d1d519de6794b20dc0a() As Boolean
-        Get
-            Return WillCallBack
-        End Get
-        Set(ByVal Value As Boolean)
-            WillCallBack = Value
-        End Set
-    End Property
+	Public Property __n2e8ec93dd4ddf38d477b49be() As String
+		Get
+			Return Message
+		End Get
+		Set(ByVal Value As String)
+			Message = Value
+		End Set
+	End Property
+	Public Property __nb3951a35073c55719ef637ed() As String
+		Get
+			Return Extension
+		End Get
+		Set(ByVal Value As String)
+			Extension = Value
+		End Set
+	End Property
+	Public Property __n841714f523256d6e73080978() As String
+		Get
+			Return Timestamp
+		End Get
+		Set(ByVal Value As String)
+			Timestamp = Value
+		End Set
+	End Property
+	Public Property __nc22e670568ca66663f28a0e8() As String
+		Get
+			Return CallerName
+		End Get
+		Set(ByVal Value As String)
+			CallerName = Value
+		End Set
+	End Property
+	Public Property ce03a68b7791b52e() As String
+		Get
+			Return Company
+		End Get
+		Set(ByVal Value As String)
+			Company = Value
+		End Set
+	End Property
+	Public Property d460d233c169dfd2() As String
+		Get
+			Return Phone
+		End Get
+		Set(ByVal Value As String)
+			Phone = Value
+		End Set
+	End Property
+	Public Property eda1836bd3c02ea9() As String
+		Get
+			Return MobileNumber
+		End Get
+		Set(ByVal Value As String)
+			MobileNumber = Value
+		End Set
+	End Property
+	Public Property __n8522630c3fe622a2ca6be1cf() As Boolean
+		Get
+			Return CallBack
+		End Get
+		Set(ByVal Value As Boolean)
+			CallBack = Value
+		End Set
+	End Property
+	Public Property ef17d5dadc1fe0ff() As Boolean
+		Get
+			Return Telephoned
+		End Get
+		Set(ByVal Value As Boolean)
+			Telephoned = Value
+		End Set
+	End Property
+	Public Property fa4c55f4de5e49fc() As Boolean
+		Get
+			Return ReturnedCall
+		End Get
+		Set(ByVal Value As Boolean)
+			ReturnedCall = Value
+		End Set
+	End Property
+	Public Property d3a039e5c8f1a815() As Boolean
+		Get
+			Return Urgent
+		End Get
+		Set(ByVal Value As Boolean)
+			Urgent = Value
+		End Set
+	End Property
+	Public Property db3b284c4cb5f861() As Boolean
+		Get
+			Return WantsToSeeYou
+		End Get
+		Set(ByVal Value As Boolean)
+			WantsToSeeYou = Value
+		End Set
+	End Property
+	Public Property __n03e31d1d519de6794b20dc0a() As Boolean
+		Get
+			Return WillCallBack
+		End Get
+		Set(ByVal Value As Boolean)
+			WillCallBack = Value
+		End Set
+	End Property
 
-    Public Property CallerName As String = String.Empty
-    Public Property Company As String = String.Empty
-    Public Property Phone As String = String.Empty
-    Public Property MobileNumber As String = String.Empty
-    Public Property FaxNumber As String = String.Empty
-    Public Property CallerEMail As String = String.Empty
-    Public Property Extension As String = String.Empty
-    Public Property Message As String = String.Empty
-    Public Property Timestamp As String = String.Empty
-    Public Property DateRead As String = String.Empty
-    Public Property SenderName As String = String.Empty
-    Public Property SenderID As Integer = 0
-    Public Property RecipientID As Integer = 0
-    Public Property CallBack As Boolean = False
-    Public Property Telephoned As Boolean = False
-    Public Property ReturnedCall As Boolean = False
-    Public Property Urgent As Boolean = False
-    Public Property WantsToSeeYou As Boolean = False
-    Public Property WillCallBack As Boolean = False
+	Public Property CallerName As String = String.Empty
+	Public Property Company As String = String.Empty
+	Public Property Phone As String = String.Empty
+	Public Property MobileNumber As String = String.Empty
+	Public Property FaxNumber As String = String.Empty
+	Public Property CallerEMail As String = String.Empty
+	Public Property Extension As String = String.Empty
+	Public Property Message As String = String.Empty
+	Public Property Timestamp As String = String.Empty
+	Public Property DateRead As String = String.Empty
+	Public Property SenderName As String = String.Empty
+	Public Property SenderID As Integer = 0
+	Public Property RecipientID As Integer = 0
+	Public Property CallBack As Boolean = False
+	Public Property Telephoned As Boolean = False
+	Public Property ReturnedCall As Boolean = False
+	Public Property Urgent As Boolean = False
+	Public Property WantsToSeeYou As Boolean = False
+	Public Property WillCallBack As Boolean = False
 #End Region
 
 End Class 'PhoneMessage2
