@@ -86,24 +86,28 @@ Public Class AdminTests
     End Sub
 
     ' The server's answering side (UDP, as RegisterServer starts it) is found by a broadcast from
-    ' ServerSelectForm; picking it hands back its port and description.
+    ' ServerSelectForm; picking it (other servers on the machine may answer too) hands back its port and description.
     <Fact>
     Public Sub ServerSelectFormFindsTheServerThatAnswers()
+        Dim Own As String = "Head office " & Guid.NewGuid().ToString("N")
         AppSettings.StartupEnabled = True
-        AppSettings.TimeFormat = "Head office"
+        AppSettings.TimeFormat = Own
         RemotingBootstrap.ReloadConnection()
         AppSettings.StartupEnabled = False
         Try
             Using Finder As New ServerSelectForm
                 Finder.Show()
+                Dim Found As ServerInfo = Nothing
                 For Waited As Integer = 0 To 100
-                    If Finder.ServerList.Items.Count > 0 Then Exit For
+                    Found = Finder.ServerList.Items.OfType(Of ServerInfo)().FirstOrDefault(Function(Server) Server.ServerDescription = Own)
+                    If Found IsNot Nothing Then Exit For
                     Application.DoEvents()
                     Threading.Thread.Sleep(50)
                 Next
+                Finder.ServerList.SelectedItem = Found
                 Finder.SelectButton.PerformClick()
                 Assert.Equal(AppSettings.SessionTimeout, Finder.SelectedServer.Port)
-                Assert.Equal("Head office", Finder.SelectedServer.ServerDescription)
+                Assert.Equal(Own, Finder.SelectedServer.ServerDescription)
             End Using
         Finally
             AppSettings.TimeFormat = ""

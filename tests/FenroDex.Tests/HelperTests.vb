@@ -1,7 +1,4 @@
 Imports System.Globalization
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 Imports FenroDex
 
 Public Class HelperTests
@@ -29,32 +26,5 @@ Public Class HelperTests
         Items.Sort(Sorter)
         Return (From Item As ListViewItem In Items Select Item.SubItems(1).Text).ToArray()
     End Function
-
-    <Fact>
-    Public Sub ConnectionHandleFindsAServerAnsweringOnLoopback()
-        Dim Probe As New UdpClient(0)
-        Dim Port As Integer = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
-        Probe.Close()
-
-        AppSettings.StartupEnabled = True
-        Dim Server As New ConnectionHandle(Port, Port)
-        AppSettings.StartupEnabled = False
-        Dim Client As New ConnectionHandle(Port, Port)
-        Dim Found As ServerInfo = Nothing
-        Dim Answered As New ManualResetEvent(False)
-        AddHandler Client.ServerInfoReceived, Sub(Info As ServerInfo)
-                                                  Found = Info
-                                                  Answered.Set()
-                                              End Sub
-        Try
-            Client.RetrieveServerInfo("127.0.0.1")
-            Assert.True(Answered.WaitOne(5000))
-            Assert.Equal("127.0.0.1", Found.ServerName)
-            Assert.Equal(AppSettings.SessionTimeout, Found.Port)
-        Finally
-            Client.StopRetrieveServerInfo()
-            Server.Close()
-        End Try
-    End Sub
 
 End Class

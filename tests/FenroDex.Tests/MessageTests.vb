@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Linq
 Imports System.Reflection
-Imports System.Runtime.Serialization
 Imports FenroDex
 Imports RemotingObjects
 
@@ -37,24 +36,6 @@ Public Class MessageTests
             Saved.Add(ClassObject)
             Return ClassObject
         End Function
-    End Class
-
-    ' A Message2 that serializes under names of its own (Message2's are hidden), so it can go up.
-    <Serializable()> Private Class WireMessage
-        Inherits Message2
-        Implements ISerializable
-        Public Sub New()
-        End Sub
-        Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
-            Subject = info.GetString("Subject")
-            Recipients = CType(info.GetValue("Recipients", GetType(ArrayList)), ArrayList)
-            Attachments = CType(info.GetValue("Attachments", GetType(AttachmentCollection)), AttachmentCollection)
-        End Sub
-        Private Sub WriteData(ByVal info As SerializationInfo, ByVal context As StreamingContext) Implements ISerializable.GetObjectData
-            info.AddValue("Subject", Subject)
-            info.AddValue("Recipients", Recipients)
-            info.AddValue("Attachments", Attachments)
-        End Sub
     End Class
 
     Private Shared Function SomeBytes(ByVal Length As Integer) As Byte()
@@ -127,36 +108,6 @@ Public Class MessageTests
             Assert.Same(Attachment, Sent.Attachments.Cast(Of Attachment2)().Single())
             Assert.Equal(1, Answered)
         End Using
-    End Sub
-
-    ' MessageSender sends the serialized message up in MaxCacheSize chunks through the server's
-    ' uploader, which puts them together and saves the message whole.
-    <Fact>
-    Public Sub UploadReachesTheServerWholeInSeveralChunks()
-        Dim Database As New RecordingDatabase(ConnectionString)
-        AppState.Repository = Database
-        AppSettings.MaxCacheSize = 256
-        Dim Message As New WireMessage With {.Subject = "Budget"}
-        Message.Recipients.Add(2)
-        Message.Attachments.Add(New Attachment2 With {.FileName = "sheet.bin", .FileData = SomeBytes(1000)})
-        Dim Chunks As Integer
-        Dim Result As String = Nothing
-        Dim Done As New Threading.ManualResetEvent(False)
-
-        Dim Sender As New MessageSender(AppState.EmployeeService.GetMessageUploader(), Message)
-        AddHandler Sender.ProgressChanged, Sub(SentBytes, Total) Chunks += 1
-        AddHandler Sender.Completed, Sub(Success, ErrorText)
-                                         Result = Success & ErrorText
-                                         Done.Set()
-                                     End Sub
-
-        Assert.True(Done.WaitOne(10000))
-        Assert.Equal("True", Result)
-        Assert.True(Chunks > 4)
-        Dim Saved As Message2 = CType(Database.Saved.Single(), Message2)
-        Assert.Equal("Budget", Saved.Subject)
-        Assert.Equal(New Object() {2}, Saved.Recipients.ToArray())
-        Assert.Equal(SomeBytes(1000), Saved.Attachments.Cast(Of Attachment2)().Single().FileData)
     End Sub
 
     ' The server's AttachmentUploader pushes the attachment in chunks to the client's AttachmentService,

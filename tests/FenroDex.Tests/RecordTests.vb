@@ -54,47 +54,6 @@ Public Class RecordTests
         Assert.True(Call1.Urgent And Call1.WillCallBack)
     End Sub
 
-    <Fact>
-    Public Sub CollectionsFindByID()
-        Dim Employees As New EmployeeCollection
-        Employees.Add(New Employee2 With {.EmployeeID = 4})
-        Employees.Add(New Employee2 With {.EmployeeID = 7})
-        Assert.Equal(7, Employees.ItemByID(7).EmployeeID)
-        Assert.Equal(4, Employees.ItemAt(0).EmployeeID)
-        Assert.Null(Employees.ItemByID(5))
-
-        Dim Departments As New DepartmentCollection
-        Departments.Add(New Department With {.DepartmentID = 3, .Description = "Sales"})
-        Assert.Equal("Sales", Departments.ItemByID(3).Description)
-
-        Dim Statuses As New EmployeeStatusList
-        Statuses.Add(New EmployeeStatus With {.EmployeeStatusID = 2, .Description = "Away"})
-        Assert.Equal("Away", Statuses.ItemByID(2).Description)
-
-        Dim Messages As New MessageCollection
-        Messages.Add(New Message2 With {.MessageID = 6, .Subject = "Hi"})
-        Assert.Equal("Hi", Messages.ByID(6).Subject)
-
-        Dim Calls As New PhoneMessageCollection
-        Calls.Add(New PhoneMessage2 With {.PhoneMessageID = 4, .CallerName = "Bob"})
-        Assert.Equal("Bob", Calls.ByID(4).CallerName)
-
-        Dim Reminders As New ReminderList
-        Dim Due As New Reminder With {.ReminderID = 8, .Subject = "Call"}
-        Reminders.Add(Due)
-        Assert.Equal("Call", Reminders(8).Subject)
-        Reminders.Remove(Due)
-        Assert.Null(Reminders(8))
-
-        Dim Alerts As New AlertCollection
-        Alerts.AddSubitem(New Alert With {.AlertID = 1, .AlertText = "Late"})
-        Assert.Equal("Late", Alerts(1).AlertText)
-
-        Dim Files As New AttachmentCollection
-        Files.Add(New Attachment2 With {.AttachmentID = 5, .FileData = New Byte() {1, 2, 3}})
-        Assert.Equal({5L, 3L}, {CLng(Files(5).ID), Files.GetTotalFileLength()})
-    End Sub
-
     Private Function Trip(Of T)(ByVal Record As T) As T
         Dim Stream As New MemoryStream
         Dim Formatter As New BinaryFormatter

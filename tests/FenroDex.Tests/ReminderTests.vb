@@ -17,14 +17,16 @@ Public Class ReminderTests
         StopServer(DatabaseFile)
     End Sub
 
-    ' Closes the first modal window (a message box) that opens while Action runs; says whether one did.
-    Private Function AnswersMessageBox(ByVal Action As Action) As Boolean
-        Dim Shown As Boolean
+    ' Closes the first modal window (a message box) that opens while Action runs; hands back its message (Nothing when none opened).
+    Private Function AnswersMessageBox(ByVal Action As Action) As String
+        Dim Shown As String = Nothing
         Dim Closer As New Timer With {.Interval = 200}
         AddHandler Closer.Tick, Sub()
                                     For Each Open As Form In Application.OpenForms
                                         If Open.Modal Then
-                                            Shown = True
+                                            ' Mono's message box keeps its message in msgbox_text
+                                            Dim Message As Reflection.FieldInfo = Open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                            Shown = If(Message Is Nothing, Open.Text, CStr(Message.GetValue(Open)))
                                             Open.Close()
                                             Exit For
                                         End If
@@ -88,7 +90,7 @@ Public Class ReminderTests
         Window.Dispose()
     End Sub
 
-    ' Edit on the alert list's menu shows the selected alert (no alert editor form exists: a message box).
+    ' Edit on the alert list's menu shows the selected alert's text (no alert editor form exists: a message box).
     <Fact>
     Public Sub EditAlertMenuShowsTheSelectedAlert()
         Dim Window As New MainForm With {.Client = Callback}
@@ -98,7 +100,7 @@ Public Class ReminderTests
         Window.AlertList.Items.Add(Row)
         Row.Selected = True
 
-        Assert.True(AnswersMessageBox(Sub() Window.EditAlertMenuItem.PerformClick()))
+        Assert.Equal("Tell me when Ann is in", AnswersMessageBox(Sub() Window.EditAlertMenuItem.PerformClick()))
         Window.Dispose()
     End Sub
 

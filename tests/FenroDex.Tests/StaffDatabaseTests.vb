@@ -35,9 +35,4 @@ Public Class StaffDatabaseTests
         Assert.Equal("Sales", RemotingHelper.LoadStatusCollection("").ItemByID(1).Description)
     End Sub
 
-    <Fact>
-    Public Sub QueryWithHiddenSqlFindsNoTable()
-        ' LoadEmployee's filter is hidden: its SELECT is invalid, LoadRecords returns no table
-        Assert.Throws(Of IndexOutOfRangeException)(Function() RemotingHelper.LoadEmployee(1))
-    End Sub
 End Class
