@@ -187,6 +187,7 @@ Public Class Alert
             Me._employeeStatus = DirectCast(info.GetValue("", GetType(EmployeeStatus)), EmployeeStatus)
             Me._isDirty = CBool(info.GetValue("", GetType(Boolean)))
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

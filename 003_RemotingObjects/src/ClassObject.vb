@@ -270,7 +270,7 @@ Public Class Message2
         _sDescription = ReplaceDbNull(drRecord(TextLookup.d52e02d81cdf024a("", 285672708)), "")
         _iLevel = drRecord(TextLookup.d52e02d81cdf024a("", 518449710))
         _bIsActive = drRecord(TextLookup.d52e02d81cdf024a("", 1865559395))
-        _sReference = drRecord(TextLookup.d52e02d81cdf024a("", 153455469))
+        _sReference = ReplaceDbNull(drRecord(TextLookup.d52e02d81cdf024a("", 153455469)), "")
 
         IsDirty = False
     End Sub
@@ -346,6 +346,7 @@ Public Class Message2
             _bChanged = info.GetValue("bChanged", GetType(System.Boolean))
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub

@@ -344,7 +344,7 @@ Public Class PhoneMessage2
 		_Deleted = CBool(drRecord("Deleted"))
 		_Hidden = CBool(drRecord("Hidden"))
 		_Published = CBool(drRecord("Published"))
-		_Notes = CStr(drRecord("Notes"))
+		_Notes = CStr(DataHelper.ReplaceDbNull(drRecord("Notes"), Nothing))
 		_CallerName = CStr(DataHelper.ReplaceDbNull(drRecord("CallerName"), Nothing))
 		_Company = CStr(DataHelper.ReplaceDbNull(drRecord("Company"), Nothing))
 		_Phone = CStr(DataHelper.ReplaceDbNull(drRecord("Phone"), Nothing))

@@ -234,11 +234,13 @@ Imports System.IO
                 IsModified = True
                 Dim m As System.IO.MemoryStream = New System.IO.MemoryStream
                 Value.Save(m, Value.RawFormat)
-                _Picture = m.GetBuffer()
+                _Picture = m.ToArray()
                 RaiseEvent PictureChanged(Me, New EventArgs)
             Else
                 ReDim _Picture(0)
                 _Picture(0) = 0
+                IsModified = True
+                RaiseEvent PictureChanged(Me, New EventArgs)
             End If
         End Set
     End Property
@@ -391,7 +393,7 @@ Imports System.IO
 
     Public Property Description() As String
         Get
-            Return Title & " - " & Notes
+            Return FullName & " - " & Notes
         End Get
         Set(ByVal Value As String)
         End Set
@@ -418,11 +420,11 @@ Imports System.IO
         _Alias = CStr(DataHelper.ReplaceDbNull(drRecord("c_email"), Nothing))
         _Category = CStr(DataHelper.ReplaceDbNull(drRecord("c_unlockcode"), Nothing))
 
-        _IsActive = CBool(DataHelper.ReplaceDbNull(drRecord("c_newsletter"), Nothing))
-        _IsDeleted = CBool(DataHelper.ReplaceDbNull(drRecord("c_supervisor"), Nothing))
-        _IsVisible = CBool(DataHelper.ReplaceDbNull(drRecord("c_candelete"), Nothing))
-        _IsDefault = CBool(DataHelper.ReplaceDbNull(drRecord("c_isactive"), Nothing))
-        _IsEnabled = CBool(DataHelper.ReplaceDbNull(drRecord("c_creationdatetime"), Nothing))
+        _IsActive = CBool(DataHelper.ReplaceDbNull(drRecord("c_newsletter"), False))
+        _IsDeleted = CBool(DataHelper.ReplaceDbNull(drRecord("c_supervisor"), False))
+        _IsVisible = CBool(DataHelper.ReplaceDbNull(drRecord("c_candelete"), False))
+        _IsDefault = CBool(DataHelper.ReplaceDbNull(drRecord("c_isactive"), False))
+        _IsEnabled = IsDate(drRecord("c_creationdatetime"))
 
         _FirstName = CStr(DataHelper.ReplaceDbNull(drRecord("c_firstname"), Nothing))
         _LastName = CStr(DataHelper.ReplaceDbNull(drRecord("c_lastname"), Nothing))
@@ -758,17 +760,72 @@ Imports System.IO
         End Get
     End Property
 
-    Public Property FirstName As String = String.Empty
-    Public Property LastName As String = String.Empty
+    ' A change to a field the employee form edits marks the record changed
+    Private _FirstName As String = String.Empty
+    Public Property FirstName() As String
+        Get
+            Return _FirstName
+        End Get
+        Set(ByVal Value As String)
+            If _FirstName <> Value Then IsModified = True
+            _FirstName = Value
+        End Set
+    End Property
+    Private _LastName As String = String.Empty
+    Public Property LastName() As String
+        Get
+            Return _LastName
+        End Get
+        Set(ByVal Value As String)
+            If _LastName <> Value Then IsModified = True
+            _LastName = Value
+        End Set
+    End Property
     Public Property Initials As String = String.Empty
-    Public Property Phone As String = String.Empty
-    Public Property Extension As String = String.Empty
+    Private _Phone As String = String.Empty
+    Public Property Phone() As String
+        Get
+            Return _Phone
+        End Get
+        Set(ByVal Value As String)
+            If _Phone <> Value Then IsModified = True
+            _Phone = Value
+        End Set
+    End Property
+    Private _Extension As String = String.Empty
+    Public Property Extension() As String
+        Get
+            Return _Extension
+        End Get
+        Set(ByVal Value As String)
+            If _Extension <> Value Then IsModified = True
+            _Extension = Value
+        End Set
+    End Property
     Public Property MobilePhone As String = String.Empty
     Public Property HomePhone As String = String.Empty
     Public Property Location As String = String.Empty
     Public Property EmployeeNumber As String = String.Empty
-    Public Property DueBack As String = String.Empty
-    Public Property StatusComment As String = String.Empty
+    Private _DueBack As String = String.Empty
+    Public Property DueBack() As String
+        Get
+            Return _DueBack
+        End Get
+        Set(ByVal Value As String)
+            If _DueBack <> Value Then IsModified = True
+            _DueBack = Value
+        End Set
+    End Property
+    Private _StatusComment As String = String.Empty
+    Public Property StatusComment() As String
+        Get
+            Return _StatusComment
+        End Get
+        Set(ByVal Value As String)
+            If _StatusComment <> Value Then IsModified = True
+            _StatusComment = Value
+        End Set
+    End Property
     Public Property StatusMessage As String = String.Empty
     ' The board shows the due-back time and the status comment under these names
     Public Property EndDate() As String

@@ -154,10 +154,10 @@ Public Class EmployeeStatus
 
         With drRecord
 
-            _IsActive = CType(.Item("UseAsDefault"), Boolean)
+            _IsActive = Not CType(.Item("InActive"), Boolean)
             _Description = CType(DataHelper.ReplaceDbNull(.Item("Description"), Nothing), String)
             _PrimaryKey = CType(.Item("EmployeeStatusID"), Integer)
-            _IsDefault = CType(.Item("InActive"), Boolean)
+            _IsDefault = CType(.Item("UseAsDefault"), Boolean)
             _IsVisible = CType(.Item("CanLogIn"), Boolean)
             _IsLocked = CType(.Item("CanRestartClient"), Boolean)
             _ForeColor = CInt(DataHelper.ReplaceDbNull(drRecord("ForeColor"), 0))
