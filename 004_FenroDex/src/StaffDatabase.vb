@@ -107,6 +107,7 @@ Public Class StaffDatabase
             Catch ex As Exception
                 Exception = ex
                 System.Console.WriteLine(Exception.Message)
+                Throw
             Finally
                 DataAdapter.Dispose()
             End Try
@@ -261,6 +262,8 @@ Public Class StaffDatabase
             Catch ex As Exception
                 Exception = ex
                 Console.WriteLine(Exception.Message)
+                ' a new message that was not stored has no key of its own to be routed with
+                If Not PhoneMessage.ExistsInDB Then Throw
             End Try
 
             If Not PhoneMessage.ExistsInDB Then
@@ -487,10 +490,15 @@ Public Class StaffDatabase
         Dim JetEngine As JRO.JetEngine
         Dim IOException As Exception
 
-        TempFile = Path.GetTempFileName & "FenroDex.mdb"
+        ' GetTempFileName makes an empty file; only its name is used
+        TempFile = Path.GetTempFileName
+        File.Delete(TempFile)
+        TempFile &= "FenroDex.mdb"
         NormalFile = Replace(TextDecoder.DecodeText("", 1922279371), TextDecoder.DecodeText("", 356472911), TempFile)
 
         Try
+            ' compacting needs the database to itself
+            Me.connection.Close()
             JetEngine = New JRO.JetEngineClass
             JetEngine.CompactDatabase(Me.connectionString, NormalFile)
             File.Copy(TempFile, AppSettings.GetAssemblyDirectory() & "fenrodex.mdb", True)
@@ -520,6 +528,7 @@ Public Class StaffDatabase
             Catch ex As Exception
                 Exception = ex
                 System.Console.WriteLine(Exception.Message)
+                Throw
             End Try
 
         End SyncLock

@@ -20,6 +20,10 @@ Namespace Global.System.Data.OleDb
         Public Sub Open()
             Sqlite.Open()
         End Sub
+
+        Public Sub Close()
+            Sqlite.Close()
+        End Sub
     End Class
 
 End Namespace
