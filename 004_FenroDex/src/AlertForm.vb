@@ -44,7 +44,8 @@ Public Class AlertForm
         Set(ByVal value As AlertCollection)
 
             Me._alerts = value
-            Me._currentIndex = 0
+            ' DisplayAlerts steps on before it shows, so the first alert shown is the first
+            Me._currentIndex = -1
             Me.ResetFade()
             Me.DisplayAlerts()
 
@@ -58,7 +59,10 @@ Public Class AlertForm
         If Not Me._alerts Is Nothing Then
 
             If Me._alerts.Count <= 0 Then Exit Sub
+            Dim shownIndex As Integer = Me._currentIndex
             Me.Show()
+            ' the first Show loads the form, and its Load has already stepped on and shown the alert
+            If Me._currentIndex <> shownIndex Then Exit Sub
             Me._currentIndex += 1
             'make sure hide sign is shown if more than one item in queue
             Me.SkinButtonUp.Visible = Me._alerts.Count > 1
@@ -165,6 +169,12 @@ Public Class AlertForm
             AppState.EmployeeService.DeleteObject(oAlert)
             Me.Alerts.RemoveAt(Me._currentIndex)
             If Me.Alerts.Count = 0 Then Me.SkinButtonUp.Visible = False
+            ' show the alert that takes its place (DisplayAlerts steps on to it), or none
+            Me.AlertLabel.Text = String.Empty
+            If Me.Alerts.Count > 0 Then
+                Me._currentIndex -= 1
+                Me.DisplayAlerts()
+            End If
 
         End If
 

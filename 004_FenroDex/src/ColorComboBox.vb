@@ -18,8 +18,12 @@ Public Class ColorComboBox : Inherits ComboBox
         Dim c As Color = Color.FromName(cci.ColorName)
         e.DrawBackground()
         e.DrawFocusRectangle()
-        e.Graphics.DrawRectangle(New Pen(c), e.Bounds)
-        e.Graphics.FillRectangle(New SolidBrush(c), e.Bounds)
+        Using p As New Pen(c)
+            e.Graphics.DrawRectangle(p, e.Bounds)
+        End Using
+        Using b As New SolidBrush(c)
+            e.Graphics.FillRectangle(b, e.Bounds)
+        End Using
     End Sub
     Private Sub ColorComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim cci As ColorItem = CType(Me.SelectedItem, ColorItem)

@@ -156,8 +156,10 @@ Public Class ComposeMessageForm
 					End If
 				Catch ex As ApplicationException
 					MsgBox(ex.Message)
+					SendButton.Enabled = True
 				Catch ex As Exception
 					MsgBox(ex.Message)
+					SendButton.Enabled = True
 				End Try
 			End With
 		Else

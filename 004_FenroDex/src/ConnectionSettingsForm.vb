@@ -114,6 +114,7 @@ Public Class ConnectionSettingsForm
                 Me.ServerPortBox.Text = .SelectedServer.Port.ToString
             End If
             .Close()
+            .Dispose()
         End With
     End Sub
 

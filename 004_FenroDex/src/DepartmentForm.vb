@@ -91,10 +91,19 @@ Public Class DepartmentForm
             Return
         End If
         If Not Me.DepartmentComboBox.SelectedItem Is Nothing Then
+            Dim chosen As Object = Me.DepartmentComboBox.SelectedItem
             If Not CheckChanges() Then
+                ' the list goes back to the department still being edited
+                Me.sele = True
+                Me.DepartmentComboBox.SelectedItem = Me.currentDept
+                Me.sele = False
                 Return
             End If
-            Me.currentDept = Me.DepartmentComboBox.SelectedItem
+            ' saving selects the saved department: the one picked is shown again
+            Me.sele = True
+            Me.DepartmentComboBox.SelectedItem = chosen
+            Me.sele = False
+            Me.currentDept = chosen
             Call LoadData()
         End If
     End Sub

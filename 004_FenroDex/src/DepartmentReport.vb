@@ -70,7 +70,7 @@ Public Class DepartmentReport
             .Margins.Bottom = 0.5
         End With
     End Sub
-    Private Sub Detail_Format(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Detail_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles Detail.Format
         Static bAlternate As Boolean = True
         bAlternate = Not bAlternate
         If bAlternate Then
@@ -88,7 +88,7 @@ Public Class DepartmentReport
     Private Sub PageHeader_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageHeader.Format
     End Sub
 #Region " Group Footer "
-    Private Sub gfDepartment_Format(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gfDepartment_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles gfDepartment.Format
         Me.lnTotal.X1 = 0
         Me.lnTotal.X2 = Me.PrintWidth
         Dim d12 As Int64 = CType(Me.txtTotal.Text, Int64)

@@ -190,7 +190,7 @@ Partial Public Class EmployeeForm
         Me.CancelButton.BackColor = System.Drawing.Color.White
         Me.CancelButton.BackgroundImage = CType(resources.GetObject("CancelButton.BackgroundImage"), System.Drawing.Image)
         Me.CancelButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.CancelButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.CancelButton.DialogResult = System.Windows.Forms.DialogResult.None
         Me.CancelButton.ForeColor = System.Drawing.Color.Yellow
         Me.CancelButton.Location = New System.Drawing.Point(332, 472)
         Me.CancelButton.Name = "CancelButton"

@@ -275,6 +275,8 @@ Public Class EmployeeForm
 
         Else
 
+            CollectEmployee()
+
             If mEmployee.IsDirty Then
 
                 Select Case MsgBox("You have unsaved data.  Save before exiting?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "FenroDex")
@@ -327,6 +329,7 @@ Public Class EmployeeForm
         End If
 
         frmSetPassword.Close()
+        frmSetPassword.Dispose()
 
     End Sub
 

@@ -77,11 +77,22 @@ Public Class EmployeeStatusForm
 
     Private Sub EmployeeStatusComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles EmployeeStatusComboBox.SelectedIndexChanged
         If _loading = True Then Return
-        If EmployeeStatusComboBox.SelectedItem Is Nothing OrElse _
+        Dim Chosen As Object = EmployeeStatusComboBox.SelectedItem
+        If Chosen Is Nothing OrElse _
           ConfirmSaveChanges() = False Then
+            ' the list goes back to the status still being edited
+            If Not Chosen Is Nothing Then
+                _loading = True
+                EmployeeStatusComboBox.SelectedItem = _employeeStatus
+                _loading = False
+            End If
             Exit Sub
         Else
-            _employeeStatus = CType(EmployeeStatusComboBox.SelectedItem, RemotingObjects.EmployeeStatus)
+            ' saving selects the saved status: the one picked is shown again
+            _loading = True
+            EmployeeStatusComboBox.SelectedItem = Chosen
+            _loading = False
+            _employeeStatus = CType(Chosen, RemotingObjects.EmployeeStatus)
             LoadObjectValues()
         End If
     End Sub

@@ -117,6 +117,7 @@ Public Class FileDownloader
         Catch ex As Exception
 
             MsgBox(ex.Message & Chr(10) & Chr(13) & ex.ToString, MsgBoxStyle.Information, "Unexpected Error")
+            Me._hasFailed = True
 
         Finally
 

@@ -73,8 +73,8 @@ Public Class FileTransferForm
         End If
         With (Me.TransferProgressBar)
             .Minimum = 0         'Min number to transfer
-            .Maximum = CInt(FileSize)  'Max number
-            .Value = CInt(BytesSent)   'Current value
+            .Maximum = 100  'Max number (percent, as a file may be larger than an Integer)
+            .Value = CInt(BytesSent * 100 \ FileSize)   'Current value
         End With
     End Sub
 
@@ -99,7 +99,7 @@ Public Class FileTransferForm
                 fixedMins = 0
                 fixedSeconds = 0
                 If (totalSeconds > 60) Then
-                    If (totalSeconds > 3600) Then fixedHours = CInt(Fix(totalSeconds / 3600))
+                    If (totalSeconds >= 3600) Then fixedHours = CInt(Fix(totalSeconds / 3600))
                     fixedMins = CInt(Fix((totalSeconds Mod 3600) / 60))
                 End If
 

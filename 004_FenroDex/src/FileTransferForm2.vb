@@ -110,7 +110,12 @@ Public Class FileTransferForm2
 
             MsgBox(Exception.Message, MsgBoxStyle.Exclamation, "")
             _Cancelled = True
-            Me.Close()
+            ' closed on the form's thread
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+
+        Finally
+
+            outStream.Close()
 
         End Try
 
@@ -133,6 +138,7 @@ Public Class FileTransferForm2
         Try
             System.Diagnostics.Process.Start(_LocalFileName)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "")
         End Try
     End Sub
 

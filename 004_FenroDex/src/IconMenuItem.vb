@@ -74,7 +74,7 @@ Public Class IconMenuItem
 
         If Me.Text = String.Intern(TextDecoder.DecodeText("", 1233433093)) Then
             Dim DrawPen As New Pen(AppSettings.CaptionColor)
-            e.Graphics.DrawLine(DrawPen, e.Bounds.X, e.Bounds.Y + e.Bounds.Height \ 2, e.Bounds.Width, e.Bounds.Y + e.Bounds.Height \ 2)
+            e.Graphics.DrawLine(DrawPen, e.Bounds.X, e.Bounds.Y + e.Bounds.Height \ 2, e.Bounds.Right, e.Bounds.Y + e.Bounds.Height \ 2)
             DrawPen.Dispose()
         Else
             e.Graphics.DrawString(m_Text, menuFont, textBrush, e.Bounds.X + IconSize, e.Bounds.Y + iconHPad)

@@ -146,7 +146,8 @@ Partial Public Class MainForm
         ' Show the reminders in the view
         ReminderViewPanel.LoadReminders(_clientState.Reminders)
 
-        ' Hook up to the instance event
+        ' Hook up to the instance event (once, also when the monitor is started again)
+        RemoveHandler _clientState.ReminderDue, AddressOf OnReminderReceived
         AddHandler _clientState.ReminderDue, _
                    AddressOf OnReminderReceived
 

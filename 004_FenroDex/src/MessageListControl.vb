@@ -99,7 +99,7 @@ Public Class MessageListControl
             .ReplyMenuItem = New IconMenuItem("Reply", ResourceHelper.LoadIcon("Reply"))
             .DeleteMenuItem = New IconMenuItem("Delete Message", ResourceHelper.LoadIcon("DeleteMessage"))
             .NewMessageMenuItem = New IconMenuItem("New Message", ResourceHelper.LoadIcon("NewMessage"))
-            .SeparatorMenuItem1 = New IconMenuItem("Open Message", Nothing)
+            .SeparatorMenuItem1 = New IconMenuItem("-", Nothing)
             .SeparatorMenuItem2 = New IconMenuItem("-", Nothing)
             .AttachmentsMenuItem = New IconMenuItem("Attachments", Nothing)
             .SeparatorMenuItem3 = New IconMenuItem("-", Nothing)
@@ -240,8 +240,11 @@ Public Class MessageListControl
             Dim readMessage As RemotingObjects.Message2 = iMessage.Message
             Dim attachments As RemotingObjects.AttachmentCollection = readMessage.MessageAttachments
             readMessage.MessageAttachments = New RemotingObjects.AttachmentCollection
-            readMessage = AppState.EmployeeService.MessageRead(readMessage)
-            readMessage.MessageAttachments = attachments
+            Try
+                readMessage = AppState.EmployeeService.MessageRead(readMessage)
+            Finally
+                readMessage.MessageAttachments = attachments
+            End Try
             iMessage.Message = readMessage
 
             RaiseEvent MessageSelected(iMessage.Message)

@@ -53,26 +53,44 @@ Public Class MessageUploader
         _lastActivity = Now()
 
 
-        oStream.Seek(Position, SeekOrigin.Begin)
-        oStream.Write(MessageBytes, 0, MessageBytes.Length)
+        Try
+            oStream.Seek(Position, SeekOrigin.Begin)
+            oStream.Write(MessageBytes, 0, MessageBytes.Length)
 
-        If oStream.Length >= TotalSize Then
+            If oStream.Length >= TotalSize Then
 
-            oFormatter = New BinaryFormatter()
-            oFormatter.FilterLevel = TypeFilterLevel.Low
-            oStream.Position = 0
-            oTempMessage = CType(oFormatter.Deserialize(oStream), Message2)
+                oFormatter = New BinaryFormatter()
+                oFormatter.FilterLevel = TypeFilterLevel.Low
+                oFormatter.Binder = New MessageBinder()
+                oStream.Position = 0
+                oTempMessage = CType(oFormatter.Deserialize(oStream), Message2)
+                oStream.Close()
+                IO.File.Delete(_tempFile)
+                savedObject = AppState.EmployeeService.SaveObject(oTempMessage)
+                oTempMessage = DirectCast(savedObject, Message2)
+                MessageID = oTempMessage.MessageID
+                _thread.Abort()
+            Else
+                oStream.Close()
+            End If
+        Catch
             oStream.Close()
             IO.File.Delete(_tempFile)
-            savedObject = AppState.EmployeeService.SaveObject(oTempMessage)
-            oTempMessage = DirectCast(savedObject, Message2)
-            MessageID = oTempMessage.MessageID
-            _thread.Abort()
-        Else
-            oStream.Close()
-        End If
+            Throw
+        End Try
 
     End Sub
+
+    ' The uploaded bytes may only build a message: the record types of RemotingObjects and the lists they keep.
+    Private Class MessageBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(ByVal AssemblyName As String, ByVal TypeName As String) As Type
+            If AssemblyName = GetType(Message2).Assembly.FullName Then Return GetType(Message2).Assembly.GetType(TypeName, True)
+            If TypeName = GetType(ArrayList).FullName Then Return GetType(ArrayList)
+            Throw New System.Runtime.Serialization.SerializationException(TypeName & " is not part of a message")
+        End Function
+    End Class
     Private Sub OnMessageFinished() Handles myChannel.MessageFinishedEvent
         _finished = True
         Console.WriteLine("MessageFinished - ListenMessageThread Finished at:" + Now.ToString())

@@ -103,7 +103,7 @@ Partial Public Class PhoneMessageForm
         Me.CancelActionButton.PressedImage = CType(resources.GetObject("btnCancel.PressedImage"), System.Drawing.Bitmap)
         Me.CancelActionButton.Size = New System.Drawing.Size(103, 38)
         Me.CancelActionButton.TabIndex = 18
-        Me.CancelActionButton.Text = "O&k"
+        Me.CancelActionButton.Text = "&Cancel"
         Me.CancelActionButton.Alignment = FenroDex.SkinnedButton.TextAlignment.Center
         Me.CancelActionButton.DisabledColor = System.Drawing.Color.DimGray
         Me.CancelActionButton.FocusColor = System.Drawing.Color.Red

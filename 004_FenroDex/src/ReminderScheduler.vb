@@ -14,6 +14,8 @@ Public Class ReminderScheduler
 
 	Public Sub Start()
 		stop_variable = False
+		' a scan still running goes on: a second one would raise each reminder twice
+		If Not main_thread Is Nothing AndAlso main_thread.IsAlive Then Return
 		main_thread = New Threading.Thread(AddressOf CheckReminders)
 		main_thread.IsBackground = True
 		main_thread.Start()
@@ -28,7 +30,7 @@ Public Class ReminderScheduler
 			Return reminder_list
 		End Get
 		Set(ByVal Value As ReminderList)
-			SyncLock reminder_list
+			SyncLock Me
 				reminder_list = Value
 			End SyncLock
 		End Set

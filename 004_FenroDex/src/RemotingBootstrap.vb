@@ -42,7 +42,7 @@ Public Class RemotingBootstrap
         Try
             Dim obj As ReportService = CType(Activator.GetObject( _
                     GetType(ReportService), _
-                    String.Format("tcp://{0}:{1}/AdminServer.tpc", AppSettings.RegistryRoot, AppSettings.SessionTimeout)), ReportService)
+                    String.Format("tcp://{0}:{1}/AdminServer.tpc", ServerName, ServerPort)), ReportService)
             If obj.IsActive() Then
                 Return True
             End If

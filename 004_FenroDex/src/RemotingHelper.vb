@@ -237,7 +237,7 @@ Partial Module RemotingHelper
         For Each oRow As DataRow In dsMessages.Tables(0).Rows
             oMessage = New Message2(oRow)
             With oMessage
-                .Attachments = LoadAttachments(String.Intern(" AND FileAttachmentNullable.MessageID = ") & .MessageID)
+                .Attachments = LoadAttachments(String.Intern(" WHERE FileAttachmentNullable.MessageID = ") & .MessageID)
             End With
             LoadMessages.Add(oMessage)
         Next
@@ -359,6 +359,10 @@ Partial Module RemotingHelper
                         aFailed.Add(CInt(oEntry.Key))
                     End Try
                 End If
+            Next
+            ' a client that can no longer be reached is let go
+            For Each iKey In aFailed
+                AppState.ConnectedClients.Remove(iKey)
             Next
         End SyncLock
     End Sub

@@ -86,10 +86,10 @@ Public Class ReportForm
 
         If Me.DepartmentOption.Checked Then
             selectiveList = DepartmentList
-            filtString = "Employee.Department.Name = '"
+            filtString = "Employee.Department.Name = '%IDS%"
         Else
             selectiveList = EmployeeList
-            filtString = "Employee.UserName = '"
+            filtString = "Employee.UserName = '%IDS%"
         End If
 
         Dim i As Int32

@@ -40,6 +40,7 @@ Public Class ReportViewerForm
                     Dim pdf As New DataDynamics.ActiveReports.Export.Pdf.PdfExport
                     pdf.Export(Viewer.Document, dbExport.FileName)
                 End If
+                dbExport.Dispose()
         End Select
     End Sub
 End Class

@@ -57,7 +57,7 @@ Partial Public Class RichTextEditor
                 Try
                     Editor.AppendText(Value)
                 Catch ex As Exception
-                    MsgBox(e.Message)
+                    MsgBox(ex.Message)
                 End Try
             End Try
         End Set

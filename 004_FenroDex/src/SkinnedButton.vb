@@ -74,7 +74,7 @@ Partial Public Class SkinnedButton
         End Set
     End Property
 
-    <System.ComponentModel.Category("Skins"), DefaultValue(GetType(Integer), "10")> _
+    <System.ComponentModel.Category("Skins"), DefaultValue(GetType(Integer), "20")> _
     Public Property LeftWidth() As Integer
         Get
             Return m_LeftWidth
@@ -84,7 +84,7 @@ Partial Public Class SkinnedButton
         End Set
     End Property
 
-    <System.ComponentModel.Category("Skins"), DefaultValue(GetType(Integer), "10")> _
+    <System.ComponentModel.Category("Skins"), DefaultValue(GetType(Integer), "60")> _
     Public Property MiddleWidth() As Integer
         Get
             Return m_MiddleWidth
@@ -94,7 +94,7 @@ Partial Public Class SkinnedButton
         End Set
     End Property
 
-    <System.ComponentModel.Category("Skins"), DefaultValue(GetType(Integer), "10")> _
+    <System.ComponentModel.Category("Skins"), DefaultValue(GetType(Integer), "20")> _
     Public Property RightWidth() As Integer
         Get
             Return m_RightWidth
@@ -226,6 +226,7 @@ Partial Public Class SkinnedButton
                 g.DrawImage(m_buttonImage, destRect, srcRect, GraphicsUnit.Pixel)
 
                 Dim destBmp As New Bitmap(Me.Width, Me.Height)
+                g.Dispose()
                 g = Graphics.FromImage(destBmp)
                 g.CompositingQuality = CompositingQuality.HighQuality
 
@@ -271,7 +272,9 @@ Partial Public Class SkinnedButton
                     textBrush.Dispose()
                 End If
 
+                Dim oldImage As Image = BackgroundImage
                 BackgroundImage = destBmp
+                If Not oldImage Is Nothing Then oldImage.Dispose()
                 Me.Region = ImageHelper.CreateRegion(destBmp, Color.Magenta)
                 first = True
 
@@ -410,7 +413,7 @@ Partial Public Class SkinnedButton
     Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
 
         SetButton()
-        MyBase.OnResize(e)
+        MyBase.OnSizeChanged(e)
 
     End Sub
 

@@ -15,11 +15,11 @@ Partial Public Class SplashScreen
 		
 	End Sub
 	
-	Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CloseButton2.Click
 		Me.End_Application()
 	End Sub
 	
-	Private Sub tmrShutDown_Tick(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub tmrShutDown_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ShutdownTimer.Tick
 		Me.End_Application()
 	End Sub
 	

@@ -180,6 +180,7 @@ Public Class StaffService
     Public Function GetEmployees(ByVal ExcludeMe As Boolean) As EmployeeCollection Implements ReportService.getemployees
 
         Dim MyEmployeeID As Integer
+        If Not ExcludeMe Then Return GetTinyEmployees()
         MyEmployeeID = RemotingHelper.GetCurrentSession().EmployeeID
         Return GetTinyEmployees(TextDecoder.DecodeText("", 1478507095) & MyEmployeeID)
 
@@ -210,7 +211,7 @@ Public Class StaffService
     Sub NotifyEmployeeChanged(ByVal Employee As Employee2)
 
         Dim FileTransfer As ChatClient
-        For Each E As DictionaryEntry In AppState.ConnectedClients
+        For Each E As DictionaryEntry In CType(AppState.ConnectedClients.Clone, Hashtable)
             FileTransfer = AppState.ConnectedClients(E.Key)
             Try
                 If Not FileTransfer Is Nothing Then FileTransfer.EmployeeChanged(Employee)
@@ -222,7 +223,7 @@ Public Class StaffService
 
     Sub NotifyDepartmentChanged(ByVal Department As Department, ByVal ByCascadingChanges As Boolean)
         Dim FileTransfer As ChatClient
-        For Each D As DictionaryEntry In AppState.ConnectedClients
+        For Each D As DictionaryEntry In CType(AppState.ConnectedClients.Clone, Hashtable)
             FileTransfer = AppState.ConnectedClients(D.Key)
             Try
                 If Not FileTransfer Is Nothing Then FileTransfer.DepartmentChanged(Department, ByCascadingChanges)
@@ -240,7 +241,7 @@ Public Class StaffService
     ''' <remarks></remarks>
     Sub NotifyEmployeeStatusChanged(ByVal EmployeeStatus As EmployeeStatus, ByVal ByCascadingChanges As Boolean)
         Dim FileTransfer As ChatClient
-        For Each T As DictionaryEntry In AppState.ConnectedClients
+        For Each T As DictionaryEntry In CType(AppState.ConnectedClients.Clone, Hashtable)
             FileTransfer = AppState.ConnectedClients(T.Key)
             Try
                 If Not FileTransfer Is Nothing Then _
@@ -265,7 +266,7 @@ Public Class StaffService
     Function GetLoggedOnEmployees() As ArrayList Implements ReportService.getloggedonemployees
 
         Dim Keys As New ArrayList
-        For Each LoggedOn As DictionaryEntry In AppState.ConnectedClients
+        For Each LoggedOn As DictionaryEntry In CType(AppState.ConnectedClients.Clone, Hashtable)
             Keys.Add(LoggedOn.Key)
         Next
         Return Keys

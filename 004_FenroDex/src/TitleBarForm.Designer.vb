@@ -6,6 +6,7 @@ Partial Public Class TitleBarForm
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            RemoveHandler AppSettings.SettingsChanged, AddressOf OnThemeChanged
         End If
 
         MyBase.Dispose(disposing)

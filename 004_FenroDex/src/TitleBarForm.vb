@@ -222,7 +222,7 @@ Partial Public Class TitleBarForm
         If m_enuSaveFlags <> WindowSaveFlags.None Then
             Dim typState As System.Type = GetType(FormWindowState)
             Dim strApplication As String = Application.ProductName
-            SaveSetting(strApplication, frm.Name, "WindowState", CStr([Enum].Parse(typState, frm.WindowState.ToString())))
+            If frm.WindowState <> FormWindowState.Minimized Then SaveSetting(strApplication, frm.Name, "WindowState", CStr([Enum].Parse(typState, frm.WindowState.ToString())))
             If frm.WindowState = FormWindowState.Normal Then
                 If m_enuSaveFlags = (m_enuSaveFlags Or WindowSaveFlags.State) Then
                     SaveSetting(Application.ProductName, frm.Name, "LEFT", frm.Left.ToString())
@@ -266,11 +266,14 @@ Partial Public Class TitleBarForm
 
     Private Sub ApplyThemeData()
         Dialogs.InitDecideEngine()
+        Dim oldImage As Image = Me.BackgroundImage
         If System.IO.File.Exists(AppSettings.FontName) Then
-            Me.BackgroundImage = System.Drawing.Image.FromFile(AppSettings.FontName)
+            ' read from a copy, so the file is not kept locked
+            Me.BackgroundImage = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(AppSettings.FontName)))
         Else
             Me.BackgroundImage = Nothing
         End If
+        If Not oldImage Is Nothing Then oldImage.Dispose()
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
