@@ -21,25 +21,6 @@ Public Class AdminTests
         StopServer(DatabaseFile)
     End Sub
 
-    ' Runs Action and closes the message box it shows; True when one was shown
-    Private Function ShowsAMessage(ByVal Action As Action) As Boolean
-        Dim Shown As Boolean
-        Dim Closer As New Timer With {.Interval = 200}
-        AddHandler Closer.Tick, Sub()
-                                    For Each Open As Form In Application.OpenForms
-                                        If Open.Modal Then
-                                            Shown = True
-                                            Open.Close()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        Closer.Start()
-        Action()
-        Closer.Dispose()
-        Return Shown
-    End Function
-
     ' A new department reaches the database, then reading its new key (hidden SQL) fails with a
     ' message. Picking the second entry edits that one, and the other client's filter hears of it.
     <Fact>
@@ -49,7 +30,7 @@ Public Class AdminTests
             Editor.Show()
             Editor.NewButton.PerformClick()
             Editor.DescriptionTextBox.Text = "Sales"
-            Assert.True(ShowsAMessage(AddressOf Editor.SaveButton.PerformClick))
+            Assert.NotNull(AnswersMessageBox(AddressOf Editor.SaveButton.PerformClick))
         End Using
         Using Editor As New DepartmentForm
             Editor.Show()
@@ -62,6 +43,55 @@ Public Class AdminTests
         Dim Departments As DepartmentCollection = RemotingHelper.LoadStatusCollection("")
         Assert.Equal({"General", "Sales Team"}, {Departments.ItemByID(1).Description, Departments.ItemByID(2).Description})
         Assert.Contains(Window.DepartmentComboBox.Items.Cast(Of Object)(), Function(Item) Item.ToString() = "Sales Team")
+
+        ' With an edit unsaved, picking another department asks; Yes saves the edit and shows the one picked
+        Using Editor As New DepartmentForm
+            Editor.Show()
+            Editor.DescriptionTextBox.Text = "General Office"
+            Assert.NotNull(AnswersMessageBox(Sub() Editor.DepartmentComboBox.SelectedIndex = 1, "Yes"))
+            Assert.Equal({"Sales Team", "Sales Team"}, {Editor.DepartmentComboBox.SelectedItem.ToString(), Editor.DescriptionTextBox.Text})
+        End Using
+        Assert.Equal("General Office", RemotingHelper.LoadStatusCollection("").ItemByID(1).Description)
+    End Sub
+
+    ' With an edit unsaved, picking another status asks; Cancel keeps the edited status picked. New
+    ' starts a status inside its dialog, and Refresh looks for servers again inside theirs.
+    <Fact>
+    Public Sub StatusEditorKeepsItsEditOnCancelAndNewAndRefreshKeepTheirDialogs()
+        Using Editor As New EmployeeStatusForm
+            Editor.Show()
+            Editor.DescriptionTextBox.Text = "In the office"
+            Assert.NotNull(AnswersMessageBox(Sub() Editor.EmployeeStatusComboBox.SelectedIndex = 1, "Cancel"))
+            Assert.Equal(0, Editor.EmployeeStatusComboBox.SelectedIndex)
+            Assert.Equal("In the office", Editor.DescriptionTextBox.Text)
+        End Using
+
+        For Each Dialog As Form In New Form() {New EmployeeStatusForm, New ServerSelectForm}
+            Dim Button As SkinnedButton = If(TypeOf Dialog Is ServerSelectForm, DirectCast(Dialog, ServerSelectForm).RefreshButton, DirectCast(Dialog, EmployeeStatusForm).NewButton)
+            AddHandler Dialog.Shown, Sub()
+                                         Button.PerformClick()
+                                         If Dialog.DialogResult = DialogResult.None Then Dialog.DialogResult = DialogResult.OK
+                                     End Sub
+            Assert.Equal(DialogResult.OK, Dialog.ShowDialog())
+            Dialog.Dispose()
+        Next
+    End Sub
+
+    ' Cancel with edits unsaved asks first, and Cancel there keeps the form; with none it just closes.
+    <Fact>
+    Public Sub EmployeeFormAsksBeforeDroppingUnsavedEdits()
+        Using Editor As New EmployeeForm(AppState.Employees.ItemByID(2))
+            Editor.Show()
+            Assert.Null(AnswersMessageBox(AddressOf Editor.CancelButton.PerformClick))
+            Assert.False(Editor.Visible)
+        End Using
+        Using Editor As New EmployeeForm(AppState.Employees.ItemByID(2))
+            Editor.Show()
+            Editor.FirstNameTextBox.Text = "Fiona"
+            Assert.NotNull(AnswersMessageBox(AddressOf Editor.CancelButton.PerformClick, "Cancel"))
+            Assert.True(Editor.Visible)
+            Assert.Equal(DialogResult.None, Editor.DialogResult)
+        End Using
     End Sub
 
     ' The server refuses an employee without the fields it needs; the form shows why and stays open.
@@ -75,7 +105,7 @@ Public Class AdminTests
         Using Editor As New EmployeeForm(New Employee2)
             Editor.Show()
             Editor.FirstNameTextBox.Text = "Ann"
-            Assert.True(ShowsAMessage(AddressOf Editor.SaveButton.PerformClick))
+            Assert.NotNull(AnswersMessageBox(AddressOf Editor.SaveButton.PerformClick))
             Assert.True(Editor.Visible)
         End Using
         Assert.Equal(2, RemotingHelper.LoadActiveEmployees("").Count)
@@ -121,10 +151,10 @@ Public Class AdminTests
         Using Settings As New ConnectionSettingsForm
             Settings.Show()
             Settings.ServerNameBox.Text = ""
-            Assert.True(ShowsAMessage(AddressOf Settings.OkButton.PerformClick))
+            Assert.NotNull(AnswersMessageBox(AddressOf Settings.OkButton.PerformClick))
             Settings.ServerNameBox.Text = "127.0.0.1"
             Settings.ServerPortBox.Text = ""
-            Assert.True(ShowsAMessage(AddressOf Settings.OkButton.PerformClick))
+            Assert.NotNull(AnswersMessageBox(AddressOf Settings.OkButton.PerformClick))
             Assert.True(Settings.Visible)
 
             Settings.ServerPortBox.Text = "6000"

@@ -124,6 +124,14 @@ Public Class ChatTests
         Try
             Call New FileDownloader(Transfer, New FileMetadata("data.bin", Source, Data.Length), Sender, Target).Download()
             Assert.Equal(Data, File.ReadAllBytes(Target))
+
+            ' A file that cannot be written ends the download as failed, not as a success
+            Dim Unwritable As New FileDownloader(Transfer, New FileMetadata("data.bin", Source, Data.Length), Sender, Path.Combine(Target & ".none", "data.bin"))
+            Dim Ended As String = ""
+            AddHandler Unwritable.DownloadSucceeded, Sub(Metadata) Ended = "succeeded"
+            AddHandler Unwritable.DownloadFinished, Sub() Ended = "failed"
+            Assert.NotNull(AnswersMessageBox(AddressOf Unwritable.Download))
+            Assert.Equal("failed", Ended)
         Finally
             AppSettings.MaxCacheSize = ChunkSize
             File.Delete(Source)

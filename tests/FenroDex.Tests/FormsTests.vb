@@ -68,6 +68,47 @@ Public Class FormsTests
         Dialog.Dispose()
     End Sub
 
+    ' The install screen closes on Close, and by itself once its timer runs out.
+    <Fact>
+    Public Sub InstallScreenClosesOnCloseAndOnItsTimer()
+        Dim Install As New SplashScreen
+        Install.Show()
+        Install.CloseButton2.PerformClick()
+        Assert.True(Install.IsDisposed)
+
+        Install = New SplashScreen
+        Install.Show()
+        Install.ShutdownTimer.Interval = 100
+        Dim Until As Date = Now.AddSeconds(10)
+        While Not Install.IsDisposed AndAlso Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(Install.IsDisposed)
+    End Sub
+
+    ' OK confirms the log-on, Cancel does not.
+    <Fact>
+    Public Sub LoginFormConfirmsOnOkOnly()
+        For Each Confirm As Boolean In {True, False}
+            Using Login As New LoginForm
+                Login.Show()
+                If Confirm Then Login.OkButton.PerformClick() Else Login.CancelButton.PerformClick()
+                Assert.Equal(Confirm, Login.IsConfirmed)
+            End Using
+        Next
+    End Sub
+
+    ' A window that is gone no longer listens for settings changes.
+    <Fact>
+    Public Sub DisposedWindowStopsListeningForSettings()
+        Dim Window As New TitleBarForm
+        Window.Show()
+        Window.Dispose()
+        Dim Listeners As [Delegate] = GetType(AppSettings).GetField("SettingsChangedEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        If Listeners IsNot Nothing Then Assert.DoesNotContain(Window, Listeners.GetInvocationList().Select(Function(Listener) Listener.Target))
+    End Sub
+
     Private Shared Function Host(ByVal Item As Control) As Form
         Dim Window As New Form
         Window.Controls.Add(Item)

@@ -25,19 +25,6 @@ Public Class MessageTests
         StopServer(DatabaseFile)
     End Sub
 
-    ' The server's database without its hidden INSERT/UPDATE: it keeps each record it is given.
-    Private Class RecordingDatabase
-        Inherits StaffDatabase
-        Public ReadOnly Saved As New List(Of FenroDexObject)
-        Public Sub New(ByVal ConnectionString As String)
-            MyBase.New(ConnectionString)
-        End Sub
-        Public Overrides Function Save(ByVal ClassObject As FenroDexObject) As FenroDexObject
-            Saved.Add(ClassObject)
-            Return ClassObject
-        End Function
-    End Class
-
     Private Shared Function SomeBytes(ByVal Length As Integer) As Byte()
         Dim Data(Length - 1) As Byte
         For i As Integer = 0 To Length - 1
@@ -131,6 +118,23 @@ Public Class MessageTests
             Assert.Equal(SomeBytes(2500), File.ReadAllBytes(SaveAs))
         End Using
         File.Delete(SaveAs)
+    End Sub
+
+    ' The message list's menu entries ask for what their captions say.
+    <Fact>
+    Public Sub MessageMenuEntriesAskForWhatTheirCaptionsSay()
+        Using Window As New Form
+            Dim List As New MessageListControl
+            Window.Controls.Add(List)
+            Window.Show()
+            Dim Asked As New List(Of String)
+            AddHandler List.ReplyRequested, Sub() Asked.Add("Reply")
+            AddHandler List.NewMessageRequested, Sub() Asked.Add("New Message")
+            For Each Entry As MenuItem In List.MessageContextMenu.MenuItems
+                If Entry.Text = "Reply" OrElse Entry.Text = "New Message" Then Entry.PerformClick()
+            Next
+            Assert.Equal({"Reply", "New Message"}, Asked.ToArray())
+        End Using
     End Sub
 
     <Fact>

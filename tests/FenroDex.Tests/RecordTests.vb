@@ -37,21 +37,32 @@ Public Class RecordTests
         Dim Employee As New Employee2(EmployeeRow)
         Assert.Equal({"7", "3", "2", "c_cUser", "c_password", "c_email", "c_firstname c_lastname"}, {CStr(Employee.EmployeeID), CStr(Employee.DepartmentID), CStr(Employee.StatusID), Employee.UserName, Employee.Password, Employee.EMailAddress, Employee.FullName})
         Assert.True(Employee.IsAdministrator And Employee.CanChat And Employee.AllowMultipleSessions And Not Employee.IsDirty)
+        Assert.DoesNotContain("c_password", Employee.ToString())
+        ' A null flag and a creation date in its date column load too
+        EmployeeRow("c_newsletter") = DBNull.Value
+        EmployeeRow.Table.Columns.Remove("c_creationdatetime")
+        EmployeeRow.Table.Columns.Add("c_creationdatetime", GetType(Date))
+        EmployeeRow("c_creationdatetime") = Now
+        Assert.False(New Employee2(EmployeeRow).IsActive)
 
         Dim Sales As New Department(Row("Description", "DepartmentID=3", ""))
         Assert.Equal("3 Description", Sales.DepartmentID & " " & Sales.Description)
 
         Dim Status As New EmployeeStatus(Row("Description", "EmployeeStatusID=2 ForeColor=255 BackColor=0", "UseAsDefault InActive CanLogIn CanRestartClient IsAvailable RequiresDueBack Required IsCurrent"))
         Assert.True(Status.EmployeeStatusID = 2 And Status.ForeColor = 255 And Status.IsAvailable And Status.IsCurrent And Not Status.DatabaseChanged)
+        Assert.True(Status.IsDefault And Not Status.IsActive)
 
         Dim File As New Attachment2(Row("Description", "EmployeeAttachmentID=5 EmployeeID=9", ""))
         Assert.Equal("5 9 Description", File.AttachmentID & " " & File.ParentMessageID & " " & File.FileName)
 
-        Dim Call1 As New PhoneMessage2(Row("Code Description Title Date Reference Comment Notes CallerName Company Phone MobileNumber FaxNumber CallerEMail Extension Message Timestamp DateRead SenderName",
+        Dim CallRow As DataRow = Row("Code Description Title Date Reference Comment Notes CallerName Company Phone MobileNumber FaxNumber CallerEMail Extension Message Timestamp DateRead SenderName",
                                            "Quantity=1 PrimaryKey=4 SortOrder=0 SenderID=8 RecipientID=9",
-                                           "Active Enabled Locked Deleted Hidden Published CallBack Telephoned ReturnedCall Urgent WantsToSeeYou WillCallBack"))
+                                           "Active Enabled Locked Deleted Hidden Published CallBack Telephoned ReturnedCall Urgent WantsToSeeYou WillCallBack")
+        Dim Call1 As New PhoneMessage2(CallRow)
         Assert.Equal({"4", "8", "9", "CallerName", "Company", "Message"}, {CStr(Call1.PhoneMessageID), CStr(Call1.FromEmployeeID), CStr(Call1.ToEmployeeID), Call1.CallerName, Call1.Company, Call1.MessageText})
         Assert.True(Call1.Urgent And Call1.WillCallBack)
+        CallRow("Notes") = DBNull.Value
+        Assert.Equal(4, New PhoneMessage2(CallRow).PhoneMessageID)
     End Sub
 
     Private Function Trip(Of T)(ByVal Record As T) As T

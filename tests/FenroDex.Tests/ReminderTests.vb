@@ -17,27 +17,6 @@ Public Class ReminderTests
         StopServer(DatabaseFile)
     End Sub
 
-    ' Closes the first modal window (a message box) that opens while Action runs; hands back its message (Nothing when none opened).
-    Private Function AnswersMessageBox(ByVal Action As Action) As String
-        Dim Shown As String = Nothing
-        Dim Closer As New Timer With {.Interval = 200}
-        AddHandler Closer.Tick, Sub()
-                                    For Each Open As Form In Application.OpenForms
-                                        If Open.Modal Then
-                                            ' Mono's message box keeps its message in msgbox_text
-                                            Dim Message As Reflection.FieldInfo = Open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                            Shown = If(Message Is Nothing, Open.Text, CStr(Message.GetValue(Open)))
-                                            Open.Close()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        Closer.Start()
-        Action()
-        Closer.Stop()
-        Return Shown
-    End Function
-
     ' Due and enabled is what counts: a reminder shown without a popup is raised too (its command runs).
     <Fact>
     Public Sub SchedulerRaisesReminderDueForTheDueReminderOnly()
@@ -102,6 +81,28 @@ Public Class ReminderTests
 
         Assert.Equal("Tell me when Ann is in", AnswersMessageBox(Sub() Window.EditAlertMenuItem.PerformClick()))
         Window.Dispose()
+    End Sub
+
+    ' A list of alerts shows from its first; closing one deletes it and shows the one after, and
+    ' closing the last leaves none shown.
+    <Fact>
+    Public Sub AlertFormShowsTheFirstAlertAndTheNextOnceOneIsClosed()
+        Dim Database As New RecordingDatabase("Data Source=" & DatabaseFile)
+        AppState.Repository = Database
+        Dim Shown As New AlertCollection
+        Shown.Add(New Alert With {.AlertID = 1, .AlertText = "Ann is in"})
+        Shown.Add(New Alert With {.AlertID = 2, .AlertText = "Bob is in"})
+        Using Viewer As New AlertForm
+            Viewer.Alerts = Shown
+            Assert.Equal("1. Ann is in", Viewer.AlertLabel.Text)
+
+            Viewer.CloseButton.PerformClick()
+            Assert.Equal("1. Bob is in", Viewer.AlertLabel.Text)
+            Viewer.CloseButton.PerformClick()
+            Viewer.CloseButton.PerformClick()
+            Assert.Equal("", Viewer.AlertLabel.Text)
+        End Using
+        Assert.Equal(2, Database.Deleted.Count)
     End Sub
 
     ' The pause timer starts the fade, and the fade ends with the window hidden.

@@ -17,6 +17,12 @@ Public Class ReportFormTests
 
             Assert.Equal(1, Form.DepartmentList.Items.Count)
             Assert.Equal(2, Form.EmployeeList.Items.Count)
+
+            ' The checked department's key goes into the time sheet's filter
+            Form.DepartmentOption.Checked = True
+            Form.DepartmentList.SetItemChecked(0, True)
+            Dim Filter As String = GetType(ReportForm).GetMethod("ConstructSelectedIdString", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form, Nothing)
+            Assert.Contains("'1'", Filter)
             Form.Close()
         End Using
         StopServer(DatabaseFile)

@@ -35,4 +35,11 @@ Public Class StaffDatabaseTests
         Assert.Equal("Sales", RemotingHelper.LoadStatusCollection("").ItemByID(1).Description)
     End Sub
 
+    ' A query or a statement that fails is reported, not taken for an empty result or a success.
+    <Fact>
+    Public Sub FailingQueryAndStatementAreReported()
+        Assert.ThrowsAny(Of Exception)(Function() AppState.Repository.LoadRecords("SELECT * FROM NoSuchTable"))
+        Assert.ThrowsAny(Of Exception)(Sub() AppState.Repository.ExecuteSQL("DELETE FROM NoSuchTable"))
+    End Sub
+
 End Class

@@ -18,6 +18,10 @@ Public Class StartTests
             RemotingBootstrap.RegisterServer()
             RemotingBootstrap.RegisterClient()
             Assert.True(RemotingBootstrap.IsServerActive(AppSettings.RegistryRoot, AppSettings.SessionTimeout))
+            ' A port no server listens on is not taken for the configured one
+            Dim OtherPortActive As Boolean = True
+            Assert.NotNull(AnswersMessageBox(Sub() OtherPortActive = RemotingBootstrap.IsServerActive(AppSettings.RegistryRoot, AppSettings.SessionTimeout + 1)))
+            Assert.False(OtherPortActive)
 
             Dim Staff As New ClientCallback
             Dim LoggedOn As Integer
