@@ -101,27 +101,12 @@ Public Class MainFormTests
     <Fact>
     Public Sub StatusNeedingDueBackIsRefusedWithoutOne()
         Dim Before As EmployeeStatus = AppState.CurrentEmployee.EmployeeStatus
-        Dim MessageShown As Boolean
-        Dim Closer As New Timer With {.Interval = 200}
-        AddHandler Closer.Tick, Sub()
-                                    For Each Open As Form In Application.OpenForms
-                                        If Open.Modal Then
-                                            MessageShown = True
-                                            Open.Close()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
         Window.Show()
         Window.StatusComboBox.Items.Add(New EmployeeStatus With {.EmployeeStatusID = 9, .RequiresDueBack = True})
         Window.StatusComboBox.SelectedIndex = Window.StatusComboBox.Items.Count - 1
         Window.DueBackComboBox.Text = ""
 
-        Closer.Start()
-        Window.UpdateStatusButton.PerformClick()
-        Closer.Stop()
-
-        Assert.True(MessageShown)
+        Assert.NotNull(AnswersMessageBox(AddressOf Window.UpdateStatusButton.PerformClick))
         Assert.Same(Before, AppState.CurrentEmployee.EmployeeStatus)
     End Sub
 End Class
