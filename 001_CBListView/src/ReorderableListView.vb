@@ -8,11 +8,9 @@ Public Class ReorderableListView
         AllowColumnReorder = True
     End Sub
 
-    Private Sub SaveListState_old()
+    Private Sub SaveColumnWidths()
         'Grab the container and add the tag to it
-        Dim sMyKey, sSNE1 As String
-        sSNE1 = CType(GetContainerControl(), Control).Name & "." & Me.Name
-        sMyKey = sSNE1 & Me.Tag
+        Dim sMyKey As String = CType(GetContainerControl(), Control).Name & "." & Me.Name & Me.Tag
         Dim v As AssemblyTitleAttribute = Attribute.GetCustomAttribute(Assembly.GetExecutingAssembly, GetType(AssemblyTitleAttribute))
         Dim clm As System.Windows.Forms.ColumnHeader
         For Each clm In Me.Columns
@@ -20,14 +18,12 @@ Public Class ReorderableListView
         Next
     End Sub
     ''' <summary>
-    ''' Deprecated LoadListState
+    ''' Loads each column's saved width
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub LoadListState_old()
+    Private Sub LoadColumnWidths()
         'Grab the container and add the tag to it
-        Dim sMyKey, sSNE2 As String
-        sSNE2 = CType(GetContainerControl(), Control).Name & "." & Me.Name
-        sMyKey = sSNE2 & Me.Tag
+        Dim sMyKey As String = CType(GetContainerControl(), Control).Name & "." & Me.Name & Me.Tag
         Dim v As AssemblyTitleAttribute = Attribute.GetCustomAttribute(Assembly.GetExecutingAssembly, GetType(AssemblyTitleAttribute))
         Dim clm As System.Windows.Forms.ColumnHeader
         For Each clm In Me.Columns
@@ -52,7 +48,7 @@ Public Class ReorderableListView
         Dim sMyKey As String = CType(GetContainerControl(), Control).Name & "." & Me.Name
         sMyKey &= Me.Tag
         SaveSetting(v.Title, sMyKey, "Order", sOrder)
-        SaveListState_old()
+        SaveColumnWidths()
     End Sub
     Public Sub LoadColumnOrder()
         ' grab the assembly for the AppTitle
@@ -66,7 +62,7 @@ Public Class ReorderableListView
         Dim sOrder As String = GetSetting(v.Title, sMyKey, "Order", "")
         ' if there were no earlier settings, then set me and exit
         If sOrder <= "" Then
-            LoadListState_old()
+            LoadColumnWidths()
             Exit Sub
         End If
 
@@ -78,20 +74,7 @@ Public Class ReorderableListView
             ord(i) = Val(sOrderArray(i))
         Next
         ColumnOrderNative.ApplyColumnOrder(Me, ord)
-        LoadListState_old()
-    End Sub
-    ' SortableListView and AlertListView callers know the column-order persistence under these names
-    Public Sub LoadColumns()
-        LoadColumnOrder()
-    End Sub
-    Public Sub SaveColumns()
-        SaveColumnOrder()
-    End Sub
-    Public Sub RestoreSortSettings()
-        LoadColumnOrder()
-    End Sub
-    Public Sub SaveSortSettings()
-        SaveColumnOrder()
+        LoadColumnWidths()
     End Sub
     Public Sub ResetColumnWidths()
         For Each oColumn As System.Windows.Forms.ColumnHeader In Columns

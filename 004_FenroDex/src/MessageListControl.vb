@@ -82,7 +82,7 @@ Public Class MessageListControl
         With Me.MessageList
             .Height = CInt(GetSetting([Application].ProductName, "Preferences", "Splitter", .Height.ToString))
             If .Height < 75 Then .Height = 75
-            .LoadColumns()
+            .LoadColumnOrder()
         End With
 
         'Set the messaging options
@@ -382,7 +382,7 @@ Public Class MessageListControl
 
         Try
             SaveSetting([Application].ProductName, "Preferences", "Splitter", Me.MessageList.Height.ToString)
-            Me.MessageList.SaveColumns()
+            Me.MessageList.SaveColumnOrder()
 
         Catch exx As Exception
         End Try

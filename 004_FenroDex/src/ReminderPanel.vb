@@ -53,7 +53,7 @@ Public Class ReminderPanel
 			End If
 		End With
 
-		Me.Reminders.RestoreSortSettings()
+		Me.Reminders.LoadColumnOrder()
 	End Sub
 
 	Private Sub CreateMenuItems()
@@ -192,7 +192,7 @@ Public Class ReminderPanel
 	Private Sub ReminderPanel_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
 		Try
 			SaveSetting(Application.ProductName, "RemindersContainer", "Height", Me.Reminders.Height.ToString)
-			Me.Reminders.SaveSortSettings()
+			Me.Reminders.SaveColumnOrder()
 		Catch ex As Exception
 		End Try
 	End Sub
