@@ -258,14 +258,6 @@ Public Class Alert
             Employee = Value
         End Set
     End Property
-    Public Property __n1e4f66c18d479693ccabe416() As Employee2
-        Get
-            Return Employee
-        End Get
-        Set(ByVal Value As Employee2)
-            Employee = Value
-        End Set
-    End Property
     Public Property StatusID() As Integer
         Get
             Return EmployeeStatusID
@@ -275,14 +267,6 @@ Public Class Alert
         End Set
     End Property
     Public Property Status() As EmployeeStatus
-        Get
-            Return EmployeeStatus
-        End Get
-        Set(ByVal Value As EmployeeStatus)
-            EmployeeStatus = Value
-        End Set
-    End Property
-    Public Property __nc6cf93c7f95f0dbca5575135() As EmployeeStatus
         Get
             Return EmployeeStatus
         End Get

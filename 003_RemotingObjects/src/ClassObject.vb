@@ -499,30 +499,6 @@ Public Class Message2
             Body = Value
         End Set
     End Property
-    Public Property __n2e8ec93dd4ddf38d477b49be() As String
-        Get
-            Return Body
-        End Get
-        Set(ByVal Value As String)
-            Body = Value
-        End Set
-    End Property
-    Public Property __nb3951a35073c55719ef637ed() As String
-        Get
-            Return SenderName
-        End Get
-        Set(ByVal Value As String)
-            SenderName = Value
-        End Set
-    End Property
-    Public Property __n841714f523256d6e73080978() As String
-        Get
-            Return Timestamp
-        End Get
-        Set(ByVal Value As String)
-            Timestamp = Value
-        End Set
-    End Property
     Public Function IsRead() As Boolean
         Return IsDate(DateRead)
     End Function

@@ -268,46 +268,6 @@ Public Class EmployeeStatus
             IsDirty = Value
         End Set
     End Property
-    Public Property __n640efdd5e8cf93d6f4348fbd() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
-    Public Property __nf28e02e563758cdb8a08e981() As Boolean
-        Get
-            Return IsAvailable
-        End Get
-        Set(ByVal Value As Boolean)
-            IsAvailable = Value
-        End Set
-    End Property
-    Public Property __n74ca8edb417e3c83539ce1b5() As Boolean
-        Get
-            Return RequiresDueBack
-        End Get
-        Set(ByVal Value As Boolean)
-            RequiresDueBack = Value
-        End Set
-    End Property
-    Public Property __n53b88e75f2ecb44ad6ed390f() As Boolean
-        Get
-            Return Required
-        End Get
-        Set(ByVal Value As Boolean)
-            Required = Value
-        End Set
-    End Property
-    Public Property __n02aa1384988a8c8287c4aea2() As Boolean
-        Get
-            Return IsCurrent
-        End Get
-        Set(ByVal Value As Boolean)
-            IsCurrent = Value
-        End Set
-    End Property
 
     Public Property ForeColor As Integer = 0
     Public Property BackColor As Integer = 0

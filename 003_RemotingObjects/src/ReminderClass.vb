@@ -396,36 +396,12 @@ Imports System.Data
             StartDate = Value
         End Set
     End Property
-    Public Property __n69b33b63d6f8ae29955bebe1() As String
-        Get
-            Return StartDate
-        End Get
-        Set(ByVal Value As String)
-            StartDate = Value
-        End Set
-    End Property
     Public Property ShowPopup() As Boolean
         Get
             Return IsEnabled
         End Get
         Set(ByVal Value As Boolean)
             IsEnabled = Value
-        End Set
-    End Property
-    Public Property __n4f19008c488c3d66a70a321d() As Boolean
-        Get
-            Return IsEnabled
-        End Get
-        Set(ByVal Value As Boolean)
-            IsEnabled = Value
-        End Set
-    End Property
-    Public Property __n2314da29d88e3c2d2f005944() As Boolean
-        Get
-            Return IsActive
-        End Get
-        Set(ByVal Value As Boolean)
-            IsActive = Value
         End Set
     End Property
     Public Property Message() As String
@@ -442,38 +418,6 @@ Imports System.Data
         End Get
         Set(ByVal Value As String)
             Body = Value
-        End Set
-    End Property
-    Public Property __n2e8ec93dd4ddf38d477b49be() As String
-        Get
-            Return Body
-        End Get
-        Set(ByVal Value As String)
-            Body = Value
-        End Set
-    End Property
-    Public Property __ncb84194dbea2bf7a03e76bf4() As String
-        Get
-            Return Command
-        End Get
-        Set(ByVal Value As String)
-            Command = Value
-        End Set
-    End Property
-    Public Property __n50cf00b6b4645fa6543e7f47() As String
-        Get
-            Return Arguments
-        End Get
-        Set(ByVal Value As String)
-            Arguments = Value
-        End Set
-    End Property
-    Public Property __na92244f349983e942a974a3e() As Integer
-        Get
-            Return AssignedTo
-        End Get
-        Set(ByVal Value As Integer)
-            AssignedTo = Value
         End Set
     End Property
 

@@ -10,8 +10,8 @@ Public Class AlertListItem
     End Sub
     Private Sub SetAlertData()
         Me.SubItems.Clear()
-        Me.Text = _Alert.__n1e4f66c18d479693ccabe416.FullName
-        Me.SubItems.Add(_Alert.__nc6cf93c7f95f0dbca5575135.Description)
+        Me.Text = _Alert.Employee.FullName
+        Me.SubItems.Add(_Alert.EmployeeStatus.Description)
         Me.SubItems.Add(_Alert.AlertText)
     End Sub
     Public Property Alert() As Alert

@@ -60,7 +60,7 @@ Public Class EmployeeStatusForm
     Private Function ConfirmSaveChanges() As Boolean
         If Not _employeeStatus Is Nothing Then
             SetControlValues()
-            If _employeeStatus.__n640efdd5e8cf93d6f4348fbd Then
+            If _employeeStatus.IsDirty Then
                 Select Case MsgBox("Current Record Will be lost.  Do you want to save it?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Save Changes")
                     Case MsgBoxResult.Yes
                         Return Save()
@@ -102,7 +102,7 @@ Public Class EmployeeStatusForm
         Try
             SetControlValues()
             If Not _employeeStatus Is Nothing Then
-                If Not _employeeStatus.__n640efdd5e8cf93d6f4348fbd Then
+                If Not _employeeStatus.IsDirty Then
                 Else
                     obj = AppState.EmployeeService.SaveObject(_employeeStatus)
                     _employeeStatus = CType(obj, RemotingObjects.EmployeeStatus)
@@ -126,18 +126,18 @@ Public Class EmployeeStatusForm
 
     Private Sub SetControlValues()
         _employeeStatus.Description = DescriptionTextBox.Text
-        _employeeStatus.__nf28e02e563758cdb8a08e981 = AvailableCheckBox.Checked
-        _employeeStatus.__n74ca8edb417e3c83539ce1b5 = RequireDueBackTimeCheckBox.Checked
-        _employeeStatus.__n53b88e75f2ecb44ad6ed390f = RecordStatusCheckBox.Checked
-        _employeeStatus.__n02aa1384988a8c8287c4aea2 = RecordAsInCheckBox.Checked
+        _employeeStatus.IsAvailable = AvailableCheckBox.Checked
+        _employeeStatus.RequiresDueBack = RequireDueBackTimeCheckBox.Checked
+        _employeeStatus.Required = RecordStatusCheckBox.Checked
+        _employeeStatus.IsCurrent = RecordAsInCheckBox.Checked
     End Sub
 
     Private Sub LoadObjectValues()
         DescriptionTextBox.Text = _employeeStatus.Description
-        AvailableCheckBox.Checked = _employeeStatus.__nf28e02e563758cdb8a08e981
-        RequireDueBackTimeCheckBox.Checked = _employeeStatus.__n74ca8edb417e3c83539ce1b5
-        RecordStatusCheckBox.Checked = _employeeStatus.__n53b88e75f2ecb44ad6ed390f
-        RecordAsInCheckBox.Checked = _employeeStatus.__n02aa1384988a8c8287c4aea2
+        AvailableCheckBox.Checked = _employeeStatus.IsAvailable
+        RequireDueBackTimeCheckBox.Checked = _employeeStatus.RequiresDueBack
+        RecordStatusCheckBox.Checked = _employeeStatus.Required
+        RecordAsInCheckBox.Checked = _employeeStatus.IsCurrent
     End Sub
 
     Public Sub SetPendingSelection(ByVal oid As Integer)

@@ -82,12 +82,12 @@ Public Class MessageReport
 
         With _Message
             Me.TextBox2.Text = AppState.CurrentUser.FullName
-            Me.TextBox1.Text = .__nb3951a35073c55719ef637ed
-            Me.TextBox3.Text = .__n841714f523256d6e73080978
+            Me.TextBox1.Text = .SenderName
+            Me.TextBox3.Text = .Timestamp
             Me.TextBox4.Text = .Subject
         End With
 
-        Me.RichTextBox1.RTF = _Message.__n2e8ec93dd4ddf38d477b49be
+        Me.RichTextBox1.RTF = _Message.Body
         Me.RichTextBox1.SelectionStart = 0
         Me.RichTextBox1.SelectionLength = Len(Me.RichTextBox1.Text)
         Me.RichTextBox1.SelectionColor = System.Drawing.Color.Black

@@ -85,21 +85,21 @@ Public Class PhoneMessageReport
         End With
         With Me.m_Message
             Me.txtTakenBy.Text = AppState.ha.FullName
-            Me.txtExtension.Text = "x" & .__nb3951a35073c55719ef637ed
-            Me.TextBox3.Text = .__n841714f523256d6e73080978
-            Me.TextBox5.Text = .eda1836bd3c02ea9
-            Me.TextBox1.Text = .__nc22e670568ca66663f28a0e8
-            Me.TextBox4.Text = .d460d233c169dfd2
-            Me.TextBox2.Text = .ce03a68b7791b52e
-            Me.CheckBox1.Checked = .__n8522630c3fe622a2ca6be1cf
-            Me.CheckBox5.Checked = .db3b284c4cb5f861
-            Me.CheckBox4.Checked = .d3a039e5c8f1a815
-            Me.CheckBox2.Checked = .ef17d5dadc1fe0ff
-            Me.CheckBox3.Checked = .fa4c55f4de5e49fc
-            Me.CheckBox6.Checked = .__n03e31d1d519de6794b20dc0a
-            Me.CheckBox1.Checked = .__n8522630c3fe622a2ca6be1cf
+            Me.txtExtension.Text = "x" & .Extension
+            Me.TextBox3.Text = .Timestamp
+            Me.TextBox5.Text = .MobileNumber
+            Me.TextBox1.Text = .CallerName
+            Me.TextBox4.Text = .Phone
+            Me.TextBox2.Text = .Company
+            Me.CheckBox1.Checked = .CallBack
+            Me.CheckBox5.Checked = .WantsToSeeYou
+            Me.CheckBox4.Checked = .Urgent
+            Me.CheckBox2.Checked = .Telephoned
+            Me.CheckBox3.Checked = .ReturnedCall
+            Me.CheckBox6.Checked = .WillCallBack
+            Me.CheckBox1.Checked = .CallBack
         End With
-        Me.MessageTextBox.RTF = Me.m_Message.__n2e8ec93dd4ddf38d477b49be
+        Me.MessageTextBox.RTF = Me.m_Message.Message
         Me.MessageTextBox.SelectionStart = 0
         Me.MessageTextBox.SelectionLength = Len(Me.MessageTextBox.Text)
         Me.MessageTextBox.SelectionColor = Color.Black

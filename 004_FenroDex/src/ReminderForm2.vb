@@ -55,14 +55,14 @@ Public Class ReminderForm2
 
     Private Function UpdateReminder() As Boolean
         With _9ce8b5b72c291294
-            .__n69b33b63d6f8ae29955bebe1 = ReminderDatePicker.Value.ToString
-            .__na92244f349983e942a974a3e = AppState.ha.EmployeeID
+            .StartDate = ReminderDatePicker.Value.ToString
+            .AssignedTo = AppState.ha.EmployeeID
             .Subject = SubjectTextBox.Text
-            .__n2e8ec93dd4ddf38d477b49be = BodyEditor.RtfContent
-            .__n4f19008c488c3d66a70a321d = DisplayCheckBox.Checked
-            .__ncb84194dbea2bf7a03e76bf4 = CommandLineTextBox.Text
-            .__n50cf00b6b4645fa6543e7f47 = ParametersTextBox.Text
-            .__n2314da29d88e3c2d2f005944 = EnabledCheckBox.Checked
+            .Body = BodyEditor.RtfContent
+            .IsEnabled = DisplayCheckBox.Checked
+            .Command = CommandLineTextBox.Text
+            .Arguments = ParametersTextBox.Text
+            .IsActive = EnabledCheckBox.Checked
         End With
 
         Try
@@ -80,14 +80,14 @@ Public Class ReminderForm2
 
     Private Function AddReminder() As Boolean
         With _9ce8b5b72c291294
-            .__n69b33b63d6f8ae29955bebe1 = ReminderDatePicker.Value.ToString
-            .__na92244f349983e942a974a3e = AppState.ha.EmployeeID
+            .StartDate = ReminderDatePicker.Value.ToString
+            .AssignedTo = AppState.ha.EmployeeID
             .Subject = SubjectTextBox.Text
-            .__n2e8ec93dd4ddf38d477b49be = BodyEditor.RtfContent
-            .__n4f19008c488c3d66a70a321d = DisplayCheckBox.Checked
-            .__ncb84194dbea2bf7a03e76bf4 = CommandLineTextBox.Text
-            .__n50cf00b6b4645fa6543e7f47 = ParametersTextBox.Text
-            .__n2314da29d88e3c2d2f005944 = EnabledCheckBox.Checked
+            .Body = BodyEditor.RtfContent
+            .IsEnabled = DisplayCheckBox.Checked
+            .Command = CommandLineTextBox.Text
+            .Arguments = ParametersTextBox.Text
+            .IsActive = EnabledCheckBox.Checked
         End With
 
         Try
@@ -113,14 +113,14 @@ Public Class ReminderForm2
     End Sub
 
     Private Sub LoadReminder()
-        BodyEditor.RtfContent = _9ce8b5b72c291294.__n2e8ec93dd4ddf38d477b49be
+        BodyEditor.RtfContent = _9ce8b5b72c291294.Body
         With Me
             SubjectTextBox.Text = ._9ce8b5b72c291294.Subject
-            ReminderDatePicker.Value = ._9ce8b5b72c291294.__n69b33b63d6f8ae29955bebe1
-            DisplayCheckBox.Checked = ._9ce8b5b72c291294.__n4f19008c488c3d66a70a321d
-            CommandLineTextBox.Text = ._9ce8b5b72c291294.__ncb84194dbea2bf7a03e76bf4
-            ParametersTextBox.Text = ._9ce8b5b72c291294.__n50cf00b6b4645fa6543e7f47
-            EnabledCheckBox.Checked = ._9ce8b5b72c291294.__n2314da29d88e3c2d2f005944
+            ReminderDatePicker.Value = ._9ce8b5b72c291294.StartDate
+            DisplayCheckBox.Checked = ._9ce8b5b72c291294.IsEnabled
+            CommandLineTextBox.Text = ._9ce8b5b72c291294.Command
+            ParametersTextBox.Text = ._9ce8b5b72c291294.Arguments
+            EnabledCheckBox.Checked = ._9ce8b5b72c291294.IsActive
         End With
 
     End Sub
