@@ -217,7 +217,7 @@ Public Class Alert
     Public Function TableName() As String Implements FenroDexObject.TableName
         Return "[Alerts]"
     End Function
-#Region " Names the FenroDex callers use "
+#Region " Alert Properties "
     Public Property AlertID() As Integer
         Get
             Return PrimaryKey

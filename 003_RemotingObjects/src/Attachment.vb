@@ -208,7 +208,7 @@ Imports System.Runtime.Serialization
 
 #End Region
 
-#Region " Names the FenroDex callers use "
+#Region " Attachment Properties "
     Public Property AttachmentID() As Integer
         Get
             Return PrimaryKey

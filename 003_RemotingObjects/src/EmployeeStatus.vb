@@ -251,7 +251,7 @@ Public Class EmployeeStatus
 
 #End Region
 
-#Region " Names the FenroDex callers use "
+#Region " Employee Status Properties "
     Public Property EmployeeStatusID() As Integer
         Get
             Return PrimaryKey

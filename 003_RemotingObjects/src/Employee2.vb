@@ -604,7 +604,7 @@ Imports System.IO
   End Sub
 #End Region
 
-#Region " Names the FenroDex callers use "
+#Region " Employee Properties "
     Public Property EmployeeID() As Integer
         Get
             Return PrimaryKey

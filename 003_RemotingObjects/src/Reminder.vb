@@ -355,7 +355,7 @@ Imports System.Data
 
 #End Region
 
-#Region " Names the FenroDex callers use "
+#Region " Reminder Properties "
     Public Property ReminderID() As Integer
         Get
             Return PrimaryKey

@@ -111,7 +111,7 @@ Imports System.Runtime.Serialization
 
 #End Region
 
-#Region " Names the FenroDex callers use "
+#Region " Department Properties "
     Public Property DepartmentID() As Integer
         Get
             Return PrimaryKey

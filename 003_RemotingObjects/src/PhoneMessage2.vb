@@ -488,7 +488,7 @@ Public Class PhoneMessage2
 	End Sub 'Initialize
 #End Region	'FenroDexObject methods
 
-#Region " Names the FenroDex callers use "
+#Region " Phone Message Properties "
 	Public Property PhoneMessageID() As Integer
 		Get
 			Return PrimaryKey

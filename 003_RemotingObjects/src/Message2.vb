@@ -388,7 +388,7 @@ Public Class Message2
     Public Function TableName() As String Implements FenroDexObject.TableName
         Return "PhoneMessage"
     End Function
-#Region " Names the FenroDex callers use "
+#Region " Message Properties "
     Public Property MessageID() As Integer
         Get
             Return PrimaryKey
