@@ -741,14 +741,6 @@ Imports System.IO
             CanChat = Value
         End Set
     End Property
-    Public Property CanSendAttachments() As Boolean
-        Get
-            Return CanAttachFiles
-        End Get
-        Set(ByVal Value As Boolean)
-            CanAttachFiles = Value
-        End Set
-    End Property
     Public ReadOnly Property FullName() As String
         Get
             Return Trim(FirstName & " " & LastName)

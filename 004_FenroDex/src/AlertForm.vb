@@ -22,11 +22,9 @@ Public Class AlertForm
 
         With Me.AlertLabel
 
-            Dim sText As String = .Text
-            Dim oFont As Font = .Font
             Dim layoutSize As SizeF = New SizeF(.Width, 5000)
             Dim oGraphics As Graphics = Graphics.FromHwnd(.Handle)
-            Dim textSize As SizeF = oGraphics.MeasureString(sText, oFont, layoutSize)
+            Dim textSize As SizeF = oGraphics.MeasureString(.Text, .Font, layoutSize)
 
             oGraphics.Dispose()
             .Height = System.Math.Round(textSize.Height)

@@ -38,7 +38,7 @@ Partial Public Class AutoLogonOptionsPage
         Me.DownLoadPathTextBox = New System.Windows.Forms.TextBox
         Me.FolderButton = NewBrowse()
         Me.InboxWarningLimitLabel = NewLabel("Inbox warning limit:")
-        Me.cboInboxWarningLimit = New System.Windows.Forms.ComboBox
+        Me.InboxWarningLimitComboBox = New System.Windows.Forms.ComboBox
         Me.AnnounceServerCheckBox = NewCheck("Announce this server")
         Me.Label2 = NewLabel("Server description:")
         Me.ServerDescriptionTextBox = New System.Windows.Forms.TextBox
@@ -53,7 +53,7 @@ Partial Public Class AutoLogonOptionsPage
         AddRow(Me.ServerOptionsGroup, 20, Me.AnnounceServerCheckBox)
         AddRow(Me.ServerOptionsGroup, 46, Me.Label2, Me.ServerDescriptionTextBox)
         AddRow(Me.SystemOptionsTab, 8, Me.AllowChatCheckBox)
-        AddRow(Me.SystemOptionsTab, 174, Me.InboxWarningLimitLabel, Me.cboInboxWarningLimit)
+        AddRow(Me.SystemOptionsTab, 174, Me.InboxWarningLimitLabel, Me.InboxWarningLimitComboBox)
         Me.SystemOptionsTab.Controls.Add(Me.FileOptionsGroup)
         Me.SystemOptionsTab.Controls.Add(Me.ServerOptionsGroup)
 
@@ -94,9 +94,9 @@ Partial Public Class AutoLogonOptionsPage
         Me.AvailableStatusColorLabel = NewLabel("Available status:")
         Me.AvailableStatusColorPanel = New System.Windows.Forms.Panel
         Me.AvailableStatusColorButton = NewBrowse()
-        Me.Label3 = NewLabel("Unavailable status:")
-        Me.pnlUnAvailableStatusColor = New System.Windows.Forms.Panel
-        Me.btnUnAvailableStatusColor = NewBrowse()
+        Me.StatusColorTitleLabel = NewLabel("Unavailable status:")
+        Me.UnAvailableStatusColorPanel = New System.Windows.Forms.Panel
+        Me.UnAvailableStatusColorButton = NewBrowse()
         Me.NormalButtonTextColorLabel = NewLabel("Button text:")
         Me.NormalButtonTextColorPanel = New System.Windows.Forms.Panel
         Me.NormalButtonTextColorButton = NewBrowse()
@@ -113,7 +113,7 @@ Partial Public Class AutoLogonOptionsPage
         AddRow(Me.AppearanceTab, 112, Me.TextForeColorLabel, Me.TextForeColorPanel, Me.TextForeColorButton)
         AddRow(Me.AppearanceTab, 138, Me.TextBackColorLabel, Me.TextBackColorPanel, Me.TextBackColorButton)
         AddRow(Me.AppearanceTab, 164, Me.AvailableStatusColorLabel, Me.AvailableStatusColorPanel, Me.AvailableStatusColorButton)
-        AddRow(Me.AppearanceTab, 190, Me.Label3, Me.pnlUnAvailableStatusColor, Me.btnUnAvailableStatusColor)
+        AddRow(Me.AppearanceTab, 190, Me.StatusColorTitleLabel, Me.UnAvailableStatusColorPanel, Me.UnAvailableStatusColorButton)
         AddRow(Me.AppearanceTab, 216, Me.NormalButtonTextColorLabel, Me.NormalButtonTextColorPanel, Me.NormalButtonTextColorButton)
         AddRow(Me.AppearanceTab, 242, Me.HoverButtonTextColorLabel, Me.HoverButtonTextColorPanel, Me.HoverButtonTextColorButton)
         AddRow(Me.AppearanceTab, 268, Me.DisabledButtonTextColorLabel, Me.DisabledButtonTextColorPanel, Me.DisabledButtonTextColorButton)
@@ -169,9 +169,9 @@ Partial Public Class AutoLogonOptionsPage
         Me.ChatMessageReceivedTextBox = New System.Windows.Forms.TextBox
         Me.ChatMessageReceivedButton = NewBrowse()
         Me.PhoneMessageReceivedPictureBox = New System.Windows.Forms.PictureBox
-        Me.lblPhoneMessageReceived = NewLabel("Phone message:")
+        Me.PhoneMessageReceivedLabel = NewLabel("Phone message:")
         Me.PhoneMessageReceivedTextBox = New System.Windows.Forms.TextBox
-        Me.btnPhoneMessageReceived = NewBrowse()
+        Me.PhoneMessageReceivedButton = NewBrowse()
         AddRow(Me.SoundsTab, 8, Me.PlaySoundsCheckBox)
         AddRow(Me.SoundsTab, 34, Me.UserLoggedOnPictureBox, Me.UserLoggedOnLabel, Me.UserLoggedOnTextBox, Me.UserLoggedOnButton)
         AddRow(Me.SoundsTab, 60, Me.UserLoggedOffPictureBox, Me.UserLoggedOffLabel, Me.UserLoggedOffTextBox, Me.UserLoggedOffButton)
@@ -179,15 +179,8 @@ Partial Public Class AutoLogonOptionsPage
         AddRow(Me.SoundsTab, 112, Me.AlertPictureBox, Me.AlertEventLabel, Me.AlertEventTextBox, Me.AlertEventButton)
         AddRow(Me.SoundsTab, 138, Me.ReminderPictureBox, Me.ReminderEventLabel, Me.ReminderEventTextBox, Me.ReminderEventButton)
         AddRow(Me.SoundsTab, 164, Me.IncomingChatPictureBox, Me.ChatMessageReceivedLabel, Me.ChatMessageReceivedTextBox, Me.ChatMessageReceivedButton)
-        AddRow(Me.SoundsTab, 190, Me.PhoneMessageReceivedPictureBox, Me.lblPhoneMessageReceived, Me.PhoneMessageReceivedTextBox, Me.btnPhoneMessageReceived)
+        AddRow(Me.SoundsTab, 190, Me.PhoneMessageReceivedPictureBox, Me.PhoneMessageReceivedLabel, Me.PhoneMessageReceivedTextBox, Me.PhoneMessageReceivedButton)
 
-        'The second names in AutoLogonOptionsPage.2.vb are the same controls
-        Me.PhoneMessageReceivedLabel = Me.lblPhoneMessageReceived
-        Me.PhoneMessageReceivedButton = Me.btnPhoneMessageReceived
-        Me.InboxWarningLimitComboBox = Me.cboInboxWarningLimit
-        Me.UnAvailableStatusColorPanel = Me.pnlUnAvailableStatusColor
-        Me.UnAvailableStatusColorButton = Me.btnUnAvailableStatusColor
-        Me.StatusColorTitleLabel = Me.Label3
 
         'MainTabControl
         Me.MainTabControl.TabPages.AddRange(New System.Windows.Forms.TabPage() {Me.SystemOptionsTab, Me.LogonTab, Me.AppearanceTab, Me.SoundsTab})

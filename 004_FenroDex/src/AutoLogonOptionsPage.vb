@@ -113,15 +113,9 @@ Partial Public Class AutoLogonOptionsPage
     Friend WithEvents MaximumAttachmentSizeComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents PhoneMessageReceivedPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents PhoneMessageReceivedTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents lblPhoneMessageReceived As System.Windows.Forms.Label
-    Friend WithEvents btnPhoneMessageReceived As System.Windows.Forms.Button
-    Friend WithEvents cboInboxWarningLimit As System.Windows.Forms.ComboBox
     Friend WithEvents NormalButtonImageLabel As System.Windows.Forms.Label
     Friend WithEvents InboxWarningLimitLabel As System.Windows.Forms.Label
     Friend WithEvents AppearanceTab As System.Windows.Forms.TabPage
-    Friend WithEvents pnlUnAvailableStatusColor As System.Windows.Forms.Panel
-    Friend WithEvents btnUnAvailableStatusColor As System.Windows.Forms.Button
-    Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents AvailableStatusColorPanel As System.Windows.Forms.Panel
     Friend WithEvents AvailableStatusColorButton As System.Windows.Forms.Button
     Friend WithEvents AvailableStatusColorLabel As System.Windows.Forms.Label

@@ -1,6 +1,6 @@
 Partial Class ChatForm
 
-    Private al As ArrayList
+    Private _CheckedEmployeeIds As ArrayList
     Private _Key As System.Guid
     Private m_bUserTyping As Boolean
     Private m_UserTable As Hashtable
@@ -11,7 +11,7 @@ Partial Class ChatForm
         'This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        al = New ArrayList
+        _CheckedEmployeeIds = New ArrayList
         _Key = System.Guid.NewGuid()
     End Sub
 
@@ -19,10 +19,10 @@ Partial Class ChatForm
 
     Public Property CheckedEmployeeIds() As ArrayList
         Get
-            Return al
+            Return _CheckedEmployeeIds
         End Get
         Set(ByVal Value As ArrayList)
-            al = Value
+            _CheckedEmployeeIds = Value
         End Set
     End Property
 
@@ -121,7 +121,7 @@ Partial Class ChatForm
             'send the text
             Console.WriteLine("Sent")
             OutgoingTextBox.SelectAllText()
-            AppState.EmployeeService.SendChatMesage(Me.al, GetCurrentBroadcastList(), Me.OutgoingTextBox.SelectedRtfContent)
+            AppState.EmployeeService.SendChatMesage(Me._CheckedEmployeeIds, GetCurrentBroadcastList(), Me.OutgoingTextBox.SelectedRtfContent)
             TypingTimer.Enabled = False
             m_bUserTyping = False
             Console.WriteLine("")
@@ -152,8 +152,8 @@ Partial Class ChatForm
 
     Private Sub ReceiveMessage(ByVal EmployeeID As Integer, ByVal UserName As String, ByVal Message As String)
         ShowMessage(EmployeeID, UserName, Message)
-        SyncLock al
-            If Not al.Contains(EmployeeID) Then al.Add(EmployeeID)
+        SyncLock _CheckedEmployeeIds
+            If Not _CheckedEmployeeIds.Contains(EmployeeID) Then _CheckedEmployeeIds.Add(EmployeeID)
         End SyncLock
     End Sub
 

@@ -76,9 +76,9 @@ Public Class ComposeMessageForm
 		Dim EmployeeNode As DirectoryNode
 		Dim curNode As DirectoryNode
 
-		If Not node.PrimaryKey Is Nothing Then
-			If TypeOf node.PrimaryKey Is RemotingObjects.Employee2 Then
-				If DirectCast(node.PrimaryKey, RemotingObjects.Employee2).PrimaryKey = EmployeeID Then
+		If Not node.Item Is Nothing Then
+			If TypeOf node.Item Is RemotingObjects.Employee2 Then
+				If DirectCast(node.Item, RemotingObjects.Employee2).PrimaryKey = EmployeeID Then
 					Return node
 				End If
 			End If
@@ -94,10 +94,10 @@ Public Class ComposeMessageForm
 
 	Private Function GetCheckedEmployeeIDs(ByVal EmployeeIDs As ArrayList, ByVal node As DirectoryNode) As ArrayList
 		If node.GetNodeCount(True) = 0 Then
-			If Not node.PrimaryKey Is Nothing Then
-				If TypeOf node.PrimaryKey Is RemotingObjects.Employee2 Then
+			If Not node.Item Is Nothing Then
+				If TypeOf node.Item Is RemotingObjects.Employee2 Then
 					If node.Checked Then
-						EmployeeIDs.Add(DirectCast(node.PrimaryKey, RemotingObjects.Employee2).PrimaryKey)
+						EmployeeIDs.Add(DirectCast(node.Item, RemotingObjects.Employee2).PrimaryKey)
 					End If
 				End If
 			End If
@@ -196,7 +196,7 @@ Public Class ComposeMessageForm
 #Region " File Management "
 
 	Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFileButton.Click
-		If Not AppState.CurrentUser.CanSendAttachments Then
+		If Not AppState.CurrentUser.CanAttachFiles Then
 			MsgBox("You are not permitted to send file attachments from here. Instead, use the Attachments tab from the Project Manager module.", MsgBoxStyle.OKOnly Or MsgBoxStyle.Information, "Not Permitted")
 			Exit Sub
 		End If
@@ -221,7 +221,7 @@ Public Class ComposeMessageForm
 		Dim Attachment As RemotingObjects.Attachment2
 
 		For Each Attachment In Me.AttachmentsList.Items
-			TotalLength += CType(Attachment.FileData, System.Array).Length
+			TotalLength += Attachment.FileData.Length
 		Next
 		Me.AttachmentsLabel.Text = "Attachment(s)"
 		If TotalLength > 0 Then Me.AttachmentsLabel.Text &= "        " & StaffHelpers.FormatByteSize(TotalLength)

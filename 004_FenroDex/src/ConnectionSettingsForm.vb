@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Public Class ConnectionSettingsForm
     Inherits TitleBarForm
     Private m_canceled As Boolean = False
-    Private m_autoconnect As Boolean = False
+    Private m_isServer As Boolean = False
 
     Public Sub New()
         MyBase.New()
@@ -18,7 +18,7 @@ Public Class ConnectionSettingsForm
 
     Public ReadOnly Property IsServerChecked() As Boolean
         Get
-            Return Me.m_autoconnect
+            Return Me.m_isServer
         End Get
     End Property
 
@@ -56,7 +56,7 @@ Public Class ConnectionSettingsForm
 		Else
 			Me.LocateServersButton.Enabled = True
 		End If
-		Me.m_autoconnect = Me.IsServerCheck.Checked
+		Me.m_isServer = Me.IsServerCheck.Checked
 	End Sub
 
     Private Sub btn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OkButton.Click, CancelBtn.Click

@@ -1,6 +1,6 @@
 Public Class DepartmentForm
     Private currentDept As RemotingObjects.Department
-    Private sele As Boolean = False
+    Private ignoreSelection As Boolean = False
     Private selectedId As Integer = 0
 
     Public Sub New()
@@ -12,8 +12,8 @@ Public Class DepartmentForm
 
     End Sub
 
-    Public Sub SetSelectedIndex(ByVal index As Integer)
-        selectedId = index
+    Public Sub SetSelectedId(ByVal id As Integer)
+        selectedId = id
     End Sub
 
     Private Sub LoadData()
@@ -37,7 +37,7 @@ Public Class DepartmentForm
         Dim lst As RemotingObjects.DepartmentCollection
         Dim dpt As RemotingObjects.Department
         Dim c As System.Windows.Forms.ComboBox.ObjectCollection = Nothing
-        sele = True
+        ignoreSelection = True
         lst = AppState.EmployeeService.GetDepartments("")
         c = Me.DepartmentComboBox.Items
         c.Clear()
@@ -47,7 +47,7 @@ Public Class DepartmentForm
         If Me.DepartmentComboBox.Items.Count > 0 Then
             Me.DepartmentComboBox.SelectedIndex = 0
         End If
-        sele = False
+        ignoreSelection = False
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
@@ -87,22 +87,22 @@ Public Class DepartmentForm
     End Function
 
     Private Sub cboDepartment_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DepartmentComboBox.SelectedIndexChanged
-        If Me.sele = True Then
+        If Me.ignoreSelection = True Then
             Return
         End If
         If Not Me.DepartmentComboBox.SelectedItem Is Nothing Then
             Dim chosen As Object = Me.DepartmentComboBox.SelectedItem
             If Not CheckChanges() Then
                 ' the list goes back to the department still being edited
-                Me.sele = True
+                Me.ignoreSelection = True
                 Me.DepartmentComboBox.SelectedItem = Me.currentDept
-                Me.sele = False
+                Me.ignoreSelection = False
                 Return
             End If
             ' saving selects the saved department: the one picked is shown again
-            Me.sele = True
+            Me.ignoreSelection = True
             Me.DepartmentComboBox.SelectedItem = chosen
-            Me.sele = False
+            Me.ignoreSelection = False
             Me.currentDept = chosen
             Call LoadData()
         End If

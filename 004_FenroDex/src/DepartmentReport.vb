@@ -91,8 +91,7 @@ Public Class DepartmentReport
     Private Sub gfDepartment_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles gfDepartment.Format
         Me.lnTotal.X1 = 0
         Me.lnTotal.X2 = Me.PrintWidth
-        Dim d12 As Int64 = CType(Me.txtTotal.Text, Int64)
-        Me.txtTotal.Text = StaffHelpers.FormatByteSize(d12)
+        Me.txtTotal.Text = StaffHelpers.FormatByteSize(CType(Me.txtTotal.Text, Int64))
     End Sub
     Private Sub gfDepartment_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs)
         Me.txtSize.Text = "Total: "

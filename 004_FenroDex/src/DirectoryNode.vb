@@ -12,7 +12,7 @@ Public Class DirectoryNode
         m_Item = Item
     End Sub
 
-    Public ReadOnly Property PrimaryKey() As Object
+    Public ReadOnly Property Item() As Object
         Get
             Return m_Item
         End Get

@@ -199,7 +199,7 @@ Partial Public Class EmployeeForm
         Me.CancelButton.Size = New System.Drawing.Size(196, 38)
         Me.CancelButton.TabIndex = 25
         Me.CancelButton.Text = "Cancel"
-        Me.CancelButton.Alignment = CType(2, SkinnedButton.TextAlignment)
+        Me.CancelButton.Alignment = SkinnedButton.TextAlignment.Center
         Me.CancelButton.DisabledColor = System.Drawing.Color.DimGray
         Me.CancelButton.FocusColor = System.Drawing.Color.Red
         Me.CancelButton.NormalColor = System.Drawing.Color.White

@@ -348,7 +348,7 @@ Public Class EmployeeForm
             Dim SelectedDepartment As RemotingObjects.Department
             SelectedDepartment = CType(DepartmentComboBox.SelectedItem, RemotingObjects.Department)
 
-            frmDepartment.SetSelectedIndex(SelectedDepartment.DepartmentID)
+            frmDepartment.SetSelectedId(SelectedDepartment.DepartmentID)
 
         End If
 

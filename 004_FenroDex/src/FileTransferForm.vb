@@ -79,21 +79,21 @@ Public Class FileTransferForm
     End Sub
 
     Private Function TimeToString(ByVal BytesSent As Long, ByVal FileSize As Long) As String
-        Dim datediffvar As Long
+        Dim elapsedSeconds As Long
         Dim fixedHours As Integer
         Dim fixedMins As Integer
         Dim fixedSeconds As Integer
         Dim totalSeconds As Long
-        Dim bytesPerSecond As Double
+        Dim sizeRatio As Double
         Dim retStr As String = String.Empty
         Try
             If (BytesSent > 0) Then
                 'Update TimeRemainingLabel, by calculating how much of file has been transferred, and how long time has passed
-                datediffvar = Math.Abs(DateDiff(DateInterval.Second, dtLastBlock, Now()))
+                elapsedSeconds = Math.Abs(DateDiff(DateInterval.Second, dtLastBlock, Now()))
 
-                bytesPerSecond = (FileSize / BytesSent)
+                sizeRatio = (FileSize / BytesSent)
 
-                totalSeconds = CLng(Math.Round((datediffvar * bytesPerSecond))) - datediffvar
+                totalSeconds = CLng(Math.Round((elapsedSeconds * sizeRatio))) - elapsedSeconds
 
                 fixedHours = 0
                 fixedMins = 0
@@ -107,8 +107,7 @@ Public Class FileTransferForm
                 If (totalSeconds = 60) Then fixedSeconds = 60
 
                 If (fixedHours > 0) Then
-                    Dim strHours As String = "{0}:"
-                    retStr = String.Format(strHours, fixedHours)
+                    retStr = String.Format("{0}:", fixedHours)
                 End If
                 If (retStr.Length > 0 Or fixedMins > 0) Then
                     retStr = retStr + String.Format("{0:00}:", fixedMins)

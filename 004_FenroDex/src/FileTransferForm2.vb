@@ -74,10 +74,7 @@ Public Class FileTransferForm2
         FileSizeLabel.Text = "File Size: " & StaffHelpers.FormatByteSize(FileSize)
         BytesSentLabel.Text = "Bytes Read: " & StaffHelpers.FormatByteSize(BytesTransferred)
 
-        Dim dHelp As Double
-
-        dHelp = BytesTransferred / FileSize
-        PercentLabel.Text = FormatPercent(dHelp)
+        PercentLabel.Text = FormatPercent(BytesTransferred / FileSize)
 
         If BytesTransferred >= FileSize Then
 
@@ -91,20 +88,20 @@ Public Class FileTransferForm2
 
     End Sub
 
-    Private Sub WriteBytes(ByVal BytesTransferred As Integer, ByVal ChunkLength As Long, ByVal FileSize As Long, ByVal FileData As Byte(), ByRef Cancel As Boolean) Handles _FileTransfer.SendAttachmentEvent
+    Private Sub WriteBytes(ByVal AttachmentID As Integer, ByVal Offset As Long, ByVal FileSize As Long, ByVal FileData As Byte(), ByRef Cancel As Boolean) Handles _FileTransfer.SendAttachmentEvent
 
         Dim outStream As New FileStream(_LocalFileName, FileMode.OpenOrCreate, FileAccess.Write)
 
         Try
 
-            outStream.Seek(ChunkLength, SeekOrigin.Begin)
+            outStream.Seek(Offset, SeekOrigin.Begin)
             outStream.Write(FileData, 0, FileData.Length)
             outStream.Close()
 
             Cancel = _Cancelled
 
             ' report the progress on the form's thread
-            Me.BeginInvoke(New ProgressCallback(AddressOf UpdateProgress), New Object() {CInt(ChunkLength + FileData.Length), CInt(FileSize)})
+            Me.BeginInvoke(New ProgressCallback(AddressOf UpdateProgress), New Object() {CInt(Offset + FileData.Length), CInt(FileSize)})
 
         Catch Exception As Exception
 

@@ -75,7 +75,7 @@ Public Class MessageListControl
 
 #Region " Form Event Handlers "
 
-    Private Sub Mai_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub MessageListControl_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         InitializeMessageList()
 
         'Set to the saved height
@@ -181,8 +181,7 @@ Public Class MessageListControl
             'add the message to the messenger
             RaiseEvent MessageAdded(Message, CountUnread)
         Else
-            Dim LVI As ListViewItem
-            LVI = Me.MessageList.Items.Add(lstItem)
+            Me.MessageList.Items.Add(lstItem)
 
         End If
 
@@ -287,22 +286,22 @@ Public Class MessageListControl
 
 #Region " Form Sizing Methods "
 
-    Private Sub Mai_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
+    Private Sub MessageListControl_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
         'set the list view height
         If Me.MessageList.Height > (Me.Height - 75) Then Me.MessageList.Height = Me.Height - 75
     End Sub
 #End Region
 
 #Region " Toolbar Command "
-    Private Sub tbi_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReplyMenuItem.Click
+    Private Sub ReplyMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ReplyMenuItem.Click
         RaiseEvent ReplyRequested()
     End Sub
 
-    Private Sub tbi_Click1(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
+    Private Sub DeleteMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteMenuItem.Click
         RaiseEvent DeleteRequested()
     End Sub
 
-    Private Sub tbi_Click2(ByVal sender As Object, ByVal e As EventArgs) Handles NewMessageMenuItem.Click
+    Private Sub NewMessageMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewMessageMenuItem.Click
         RaiseEvent NewMessageRequested()
     End Sub
 
@@ -377,7 +376,7 @@ Public Class MessageListControl
     Private Sub MessageListControl_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.VisibleChanged
     End Sub
 
-    Private Sub Mai_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Disposed
+    Private Sub MessageListControl_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Disposed
         'Make sure to save the settings for the user
 
         Try
@@ -389,9 +388,7 @@ Public Class MessageListControl
     End Sub
 
     Private Sub MessageList_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MessageList.KeyUp
-        Dim kecKey As Keys = e.KeyCode
-
-        Select Case kecKey
+        Select Case e.KeyCode
             Case Keys.Delete
                 RaiseEvent DeleteRequested()
 
@@ -401,7 +398,7 @@ Public Class MessageListControl
         End Select
     End Sub
 
-    Private Sub rtbBody_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles BodyTextBox.LinkClicked
+    Private Sub BodyTextBox_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles BodyTextBox.LinkClicked
         Try
             Dim target As Uri = Nothing
             If Not Uri.TryCreate(e.LinkText, UriKind.Absolute, target) Then Exit Sub

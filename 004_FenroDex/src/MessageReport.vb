@@ -66,7 +66,7 @@ Public Class MessageReport
         If System.IO.File.Exists("c:\4staff\lorriria_co.cpi") Then
             Try
                 Me.Watermark = System.Drawing.Image.FromFile("c:\4staff\lorriria_co.cpi")
-                Me.WatermarkAlignment = 4
+                Me.WatermarkAlignment = PictureAlignment.BottomRight
             Catch e2 As Exception
 
             End Try

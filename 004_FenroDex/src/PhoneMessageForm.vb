@@ -21,7 +21,7 @@ Public Class PhoneMessageForm
         Me._ToEmployeeID = ToEmployeeID
     End Sub
 
-    Private Sub OnLoad( _
+    Private Sub PhoneMessageForm_Load( _
         ByVal sender As System.Object, _
         ByVal e As System.EventArgs) _
         Handles MyBase.Load
@@ -160,7 +160,7 @@ Public Class PhoneMessageForm
         Return result
     End Function
 
-    Private Sub txtNotes_Enter( _
+    Private Sub RichEditor_Enter( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs) _
         Handles RichEditor.Enter
@@ -168,7 +168,7 @@ Public Class PhoneMessageForm
         Me.AcceptButton = Nothing
     End Sub
 
-    Private Sub txtNotes_Leave( _
+    Private Sub RichEditor_Leave( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs) _
         Handles RichEditor.Leave

@@ -25,17 +25,17 @@ Public Class ReminderForm
     End Sub
 
     Private Sub BtnOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnOk.Click
-        Dim SelectedIntervalTimeSpan As SnoozeOption
+        Dim SelectedSnooze As SnoozeOption
 
         'Retrieve the selected time span
         If OptSnooze.Checked Then
-            SelectedIntervalTimeSpan = CType(CboSnooze.SelectedItem, SnoozeOption)
+            SelectedSnooze = CType(CboSnooze.SelectedItem, SnoozeOption)
 
             'Snooze the Reminder and save it
             Try
                 With reminder
                     'Set the new Reminder Date
-                    .ReminderDate = (Now.AddTicks(SelectedIntervalTimeSpan.Interval.Ticks)).ToString
+                    .ReminderDate = (Now.AddTicks(SelectedSnooze.Interval.Ticks)).ToString
                     .IsActive = True
 
                     'Save the Reminder

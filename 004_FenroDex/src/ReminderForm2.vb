@@ -5,7 +5,7 @@ Public Class ReminderForm2
     Public Delegate Sub ReminderSavedHandler(ByVal Reminder As Reminder)
     Public Delegate Sub ReminderChangedHandler(ByVal Reminder As Reminder)
 
-    Private _9ce8b5b72c291294 As Reminder
+    Private _Reminder As Reminder
 
     Public Sub New(ByVal Reminder As Reminder)
         MyBase.New()
@@ -14,7 +14,7 @@ Public Class ReminderForm2
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
-        _9ce8b5b72c291294 = Reminder
+        _Reminder = Reminder
 
     End Sub
 
@@ -37,7 +37,7 @@ Public Class ReminderForm2
 
         If sender Is OkButton Then 'Save
 
-            If _9ce8b5b72c291294.ReminderID = 0 Then
+            If _Reminder.ReminderID = 0 Then
                 If Me.AddReminder() Then
                     Close()
                 End If
@@ -54,7 +54,7 @@ Public Class ReminderForm2
     End Sub
 
     Private Function UpdateReminder() As Boolean
-        With _9ce8b5b72c291294
+        With _Reminder
             .StartDate = ReminderDatePicker.Value.ToString
             .AssignedTo = AppState.ha.EmployeeID
             .Subject = SubjectTextBox.Text
@@ -66,8 +66,8 @@ Public Class ReminderForm2
         End With
 
         Try
-            _9ce8b5b72c291294 = AppState.EmployeeService.SaveObject(_9ce8b5b72c291294)
-            RaiseEvent ReminderSaved(_9ce8b5b72c291294)
+            _Reminder = AppState.EmployeeService.SaveObject(_Reminder)
+            RaiseEvent ReminderSaved(_Reminder)
             Return True
         Catch ex As ApplicationException
             MsgBox(ex.Message)
@@ -79,7 +79,7 @@ Public Class ReminderForm2
 
 
     Private Function AddReminder() As Boolean
-        With _9ce8b5b72c291294
+        With _Reminder
             .StartDate = ReminderDatePicker.Value.ToString
             .AssignedTo = AppState.ha.EmployeeID
             .Subject = SubjectTextBox.Text
@@ -91,8 +91,8 @@ Public Class ReminderForm2
         End With
 
         Try
-            _9ce8b5b72c291294 = AppState.EmployeeService.SaveObject(_9ce8b5b72c291294)
-            RaiseEvent ReminderChanged(_9ce8b5b72c291294)
+            _Reminder = AppState.EmployeeService.SaveObject(_Reminder)
+            RaiseEvent ReminderChanged(_Reminder)
             Return True
         Catch ex As ApplicationException
             MsgBox(ex.Message)
@@ -104,7 +104,7 @@ Public Class ReminderForm2
 
     Private Sub fm_NewReminder_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
-        If _9ce8b5b72c291294.ReminderID = 0 Then
+        If _Reminder.ReminderID = 0 Then
             ReminderDatePicker.Value = Now.AddHours(1)
         Else
             LoadReminder()
@@ -113,14 +113,14 @@ Public Class ReminderForm2
     End Sub
 
     Private Sub LoadReminder()
-        BodyEditor.RtfContent = _9ce8b5b72c291294.Body
+        BodyEditor.RtfContent = _Reminder.Body
         With Me
-            SubjectTextBox.Text = ._9ce8b5b72c291294.Subject
-            ReminderDatePicker.Value = ._9ce8b5b72c291294.StartDate
-            DisplayCheckBox.Checked = ._9ce8b5b72c291294.IsEnabled
-            CommandLineTextBox.Text = ._9ce8b5b72c291294.Command
-            ParametersTextBox.Text = ._9ce8b5b72c291294.Arguments
-            EnabledCheckBox.Checked = ._9ce8b5b72c291294.IsActive
+            SubjectTextBox.Text = ._Reminder.Subject
+            ReminderDatePicker.Value = ._Reminder.StartDate
+            DisplayCheckBox.Checked = ._Reminder.IsEnabled
+            CommandLineTextBox.Text = ._Reminder.Command
+            ParametersTextBox.Text = ._Reminder.Arguments
+            EnabledCheckBox.Checked = ._Reminder.IsActive
         End With
 
     End Sub

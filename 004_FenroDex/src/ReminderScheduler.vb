@@ -54,10 +54,9 @@ Public Class ReminderScheduler
 				remind_ = CType(reminder, Reminder)
 				If stop_variable Then Exit For
 				If remind_.IsActive Then
-					Dim daten As Date = CDate(remind_.RemindTime)
 					' Counts second boundaries crossed, so a reminder set for 10:00:00 is not
 					' raised at 10:00:00.9, only from 10:00:01.
-					If DateDiff(DateInterval.Second, daten, Now) > 0 Then
+					If DateDiff(DateInterval.Second, CDate(remind_.RemindTime), Now) > 0 Then
 						RaiseEvent ReminderDue(remind_)
 						removes.Add(remind_)
 					End If

@@ -57,8 +57,7 @@ Public Class ReportForm
         Dim dscRetData As DataSet = AppState.EmployeeService.GetReportDataSet(ReportService.ReportKind.TimeSheet, strSelectIds)
 
         If dscRetData.Tables(0).Rows.Count() <= 0 Then
-            Dim msgStyle As MsgBoxStyle = MsgBoxStyle.Information
-            MsgBox("No Information Available for the selceted report!", msgStyle, "FenroDex")
+            MsgBox("No Information Available for the selceted report!", MsgBoxStyle.Information, "FenroDex")
         Else
             Dim timeSheet As New TimeSheetReport
             timeSheet.DataSource = dscRetData.Tables(0)

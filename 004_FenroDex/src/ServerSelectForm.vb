@@ -11,7 +11,7 @@ Public Class ServerSelectForm
 		'Add any initialization after the InitializeComponent() call
 	End Sub
 
-	Private Sub _PreInitializeComponent(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub ServerSelectForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		RefreshServers()
 		Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -25,10 +25,10 @@ Public Class ServerSelectForm
 			Return _ServerInfo
 		End Get
 	End Property
-	Private Sub SendServerInfoToInvoke(ByVal ServerInfo As ServerInfo) Handles _Listener.ServerInfoReceived
-		Me.BeginInvoke(New ServerAddedHandler(AddressOf SendServerInfo), New Object() {ServerInfo})
+	Private Sub OnServerInfoReceived(ByVal ServerInfo As ServerInfo) Handles _Listener.ServerInfoReceived
+		Me.BeginInvoke(New ServerAddedHandler(AddressOf AddServer), New Object() {ServerInfo})
 	End Sub
-	Private Sub SendServerInfo(ByVal ServerInfo As ServerInfo)
+	Private Sub AddServer(ByVal ServerInfo As ServerInfo)
 		ServerList.Items.Add(ServerInfo)
 		If ServerList.SelectedItems.Count = 0 Then ServerList.SelectedIndex = 0
 	End Sub

@@ -3,11 +3,11 @@
 ''' </summary>
 Public Class TimeEntry
 
-    Public yp As Date
+    Public dtTime As Date
     Public blnIN As Boolean
 
     Public Sub New(ByVal Time As Date, ByVal IsIn As Boolean)
-        yp = Time
+        dtTime = Time
         blnIN = IsIn
     End Sub
 

@@ -3,7 +3,7 @@ Public Class TimeSheetReport
 
     Private mcolDates As New ArrayList
     Private mDateVal As String = String.Empty
-    Private mintNextRow As Boolean = True
+    Private mblnNextRow As Boolean = True
 
     Private WithEvents PageHeader As DataDynamics.ActiveReports.PageHeader = Nothing
     Private WithEvents ghWeekDay As DataDynamics.ActiveReports.GroupHeader = Nothing
@@ -75,7 +75,7 @@ Public Class TimeSheetReport
 
     Private Sub Detail_Format(ByVal sender As Object, ByVal eArgs As System.EventArgs) Handles Detail.Format
 
-        If mintNextRow Then
+        If mblnNextRow Then
             Detail.BackColor = Color.Lavender
         Else
             Detail.BackColor = Color.LightGray
@@ -87,7 +87,7 @@ Public Class TimeSheetReport
 
             If Not CBool(txtIsIn.Text) Then
 
-                mintNextRow = Not mintNextRow
+                mblnNextRow = Not mblnNextRow
 
                 Dim strDiff As New TimeSpan(0, 0, CInt(DateDiff(DateInterval.Second, CDate(mDateVal), _
                                                              CDate(txtTime.Text))))
@@ -134,9 +134,7 @@ Public Class TimeSheetReport
 
     Private Sub TimeSheetReport_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ReportStart
 
-        Dim Dte As Date = Now()
-
-        lblPrintDate.Text = Dte.ToLongDateString & "     " & Now.ToShortTimeString & ""
+        lblPrintDate.Text = Now.ToLongDateString & "     " & Now.ToShortTimeString & ""
 
         If System.IO.File.Exists("reports.dat") Then
 
@@ -173,7 +171,7 @@ Public Class TimeSheetReport
         mDateVal = String.Empty
 
         'Clear the next row flag
-        mintNextRow = True
+        mblnNextRow = True
 
     End Sub
 
@@ -185,11 +183,11 @@ Public Class TimeSheetReport
         For Each d As TimeEntry In mcolDates
             If d.blnIN Then
                 If sDate = String.Empty Then
-                    sDate = d.yp.ToString
+                    sDate = d.dtTime.ToString
                 End If
             Else
                 If IsDate(sDate) Then
-                    lngSeconds += CInt(DateDiff(DateInterval.Second, CDate(sDate), d.yp))
+                    lngSeconds += CInt(DateDiff(DateInterval.Second, CDate(sDate), d.dtTime))
                     sDate = String.Empty
                 End If
             End If

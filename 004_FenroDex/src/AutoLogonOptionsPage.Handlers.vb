@@ -19,7 +19,6 @@ End Class
 
 Partial Public Class AutoLogonOptionsPage
 
-    ' The tabs show the settings their controls stand for
     Private Sub AutoLogonOptionsPage_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         AllowChatCheckBox.Checked = AppSettings.LogEnabled
         AllowFileTransfersCheckBox.Checked = AppSettings.ShowHints
