@@ -72,7 +72,7 @@ Partial Class ChatForm
         End If
     End Sub
 
-    Public Sub InvokeSetChatVisible(ByVal FromEmployeeID As Integer, ByVal IsTyping As Boolean)
+    Public Sub InvokeUpdateTypingStatus(ByVal FromEmployeeID As Integer, ByVal IsTyping As Boolean)
         Me.BeginInvoke(New TypingHandler(AddressOf UpdateTypingStatus), New Object() {FromEmployeeID, IsTyping})
     End Sub
 

@@ -17,10 +17,10 @@ Partial Public Class MainForm
         Me.MenuBar = New MenuBarPanel
         Me.FileMenuButton = New MenuButton
         Me.EditMenuButton = New MenuButton
-        Me.SummaryLabel = New MenuButton
+        Me.mnuBtnTools = New MenuButton
         Me.ActionsMenuButton = New MenuButton
-        Me.CountLabel = New MenuButton
-        Me.FooterLabel = New MenuButton
+        Me.mnuBtnReports = New MenuButton
+        Me.helpMenuButton = New MenuButton
         Me.EmployeeMenu = New System.Windows.Forms.ContextMenu
         Me.DepartmentMenu = New System.Windows.Forms.ContextMenu
         Me.ContactMenu = New System.Windows.Forms.ContextMenu
@@ -38,13 +38,13 @@ Partial Public Class MainForm
         Me.TransfersTab = New System.Windows.Forms.TabPage
         Me.departmentLabel = New System.Windows.Forms.Label
         Me.DepartmentComboBox = New System.Windows.Forms.ComboBox
-        Me.PhoneMessageList = New CBListView.ReorderableListView
+        Me.EmployeeList = New CBListView.ReorderableListView
         Me.UserImageList = New System.Windows.Forms.ImageList(Me._components)
         Me.MessageViewPanel = New MessageListControl
         Me.ListContainer = New PhoneMessageView
         Me.ReminderViewPanel = New ReminderPanel
         Me.AlertList = New CBListView.ReorderableListView
-        Me.UserListView = New CBListView.ReorderableListView
+        Me.TransferList = New CBListView.ReorderableListView
         Me.StatusLabel = New System.Windows.Forms.Label
         Me.StatusComboBox = New System.Windows.Forms.ComboBox
         Me.dueBackLabel = New System.Windows.Forms.Label
@@ -70,13 +70,13 @@ Partial Public Class MainForm
         Me.MenuBar.Location = New System.Drawing.Point(0, 40)
         Me.MenuBar.Name = "MenuBar"
         Me.MenuBar.Size = New System.Drawing.Size(640, 26)
-        Me.MenuBar.Controls.AddRange(New System.Windows.Forms.Control() {Me.FileMenuButton, Me.EditMenuButton, Me.SummaryLabel, Me.ActionsMenuButton, Me.CountLabel, Me.FooterLabel})
+        Me.MenuBar.Controls.AddRange(New System.Windows.Forms.Control() {Me.FileMenuButton, Me.EditMenuButton, Me.mnuBtnTools, Me.ActionsMenuButton, Me.mnuBtnReports, Me.helpMenuButton})
         Me.FileMenuButton.ContextMenu = Me.EmployeeMenu
         Me.EditMenuButton.ContextMenu = Me.DepartmentMenu
-        Me.SummaryLabel.ContextMenu = Me.ContactMenu
+        Me.mnuBtnTools.ContextMenu = Me.ContactMenu
         Me.ActionsMenuButton.ContextMenu = Me.UsersContextMenu
-        Me.CountLabel.ContextMenu = Me.ReportsContextMenu
-        Me.FooterLabel.ContextMenu = Me.HelpContextMenu
+        Me.mnuBtnReports.ContextMenu = Me.ReportsContextMenu
+        Me.helpMenuButton.ContextMenu = Me.HelpContextMenu
         For iButton As Integer = 0 To Me.MenuBar.Controls.Count - 1
             With Me.MenuBar.Controls(iButton)
                 .ForeColor = System.Drawing.Color.White
@@ -105,7 +105,7 @@ Partial Public Class MainForm
         '
         Me.UsersTab.Controls.Add(Me.departmentLabel)
         Me.UsersTab.Controls.Add(Me.DepartmentComboBox)
-        Me.UsersTab.Controls.Add(Me.PhoneMessageList)
+        Me.UsersTab.Controls.Add(Me.EmployeeList)
         Me.departmentLabel.AutoSize = True
         Me.departmentLabel.Location = New System.Drawing.Point(6, 8)
         Me.departmentLabel.Text = "Department:"
@@ -123,22 +123,22 @@ Partial Public Class MainForm
         Me.UserImageList.Images.Add(StateImage(System.Drawing.Color.Gray))
         Me.UserImageList.Images.Add(StateImage(System.Drawing.Color.LimeGreen))
         '
-        'PhoneMessageList: the in/out board, one EmployeeListItem per employee
+        'EmployeeList: the in/out board, one EmployeeListItem per employee
         '
-        Me.PhoneMessageList.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
-        Me.PhoneMessageList.Location = New System.Drawing.Point(0, 30)
-        Me.PhoneMessageList.Name = "PhoneMessageList"
-        Me.PhoneMessageList.Size = New System.Drawing.Size(624, 280)
-        Me.PhoneMessageList.SmallImageList = Me.UserImageList
-        Me.PhoneMessageList.StateImageList = Me.UserImageList
-        Me.PhoneMessageList.ContextMenu = Me.UsersContextMenu
-        Me.PhoneMessageList.Columns.Add("Name", 140, HorizontalAlignment.Left)
-        Me.PhoneMessageList.Columns.Add("Department", 100, HorizontalAlignment.Left)
-        Me.PhoneMessageList.Columns.Add("Status", 90, HorizontalAlignment.Left)
-        Me.PhoneMessageList.Columns.Add("Due Back", 90, HorizontalAlignment.Left)
-        Me.PhoneMessageList.Columns.Add("Schedule", 70, HorizontalAlignment.Left)
-        Me.PhoneMessageList.Columns.Add("Comment", 130, HorizontalAlignment.Left)
-        Me.PhoneMessageList.Columns.Add("Location", 90, HorizontalAlignment.Left)
+        Me.EmployeeList.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
+        Me.EmployeeList.Location = New System.Drawing.Point(0, 30)
+        Me.EmployeeList.Name = "EmployeeList"
+        Me.EmployeeList.Size = New System.Drawing.Size(624, 280)
+        Me.EmployeeList.SmallImageList = Me.UserImageList
+        Me.EmployeeList.StateImageList = Me.UserImageList
+        Me.EmployeeList.ContextMenu = Me.UsersContextMenu
+        Me.EmployeeList.Columns.Add("Name", 140, HorizontalAlignment.Left)
+        Me.EmployeeList.Columns.Add("Department", 100, HorizontalAlignment.Left)
+        Me.EmployeeList.Columns.Add("Status", 90, HorizontalAlignment.Left)
+        Me.EmployeeList.Columns.Add("Due Back", 90, HorizontalAlignment.Left)
+        Me.EmployeeList.Columns.Add("Schedule", 70, HorizontalAlignment.Left)
+        Me.EmployeeList.Columns.Add("Comment", 130, HorizontalAlignment.Left)
+        Me.EmployeeList.Columns.Add("Location", 90, HorizontalAlignment.Left)
         '
         'The other tabs: messages, phone messages, reminders, alerts, transfers
         '
@@ -155,14 +155,14 @@ Partial Public Class MainForm
         Me.AlertList.Columns.Add("Employee", 160, HorizontalAlignment.Left)
         Me.AlertList.Columns.Add("Status", 120, HorizontalAlignment.Left)
         Me.AlertList.Columns.Add("Alert", 300, HorizontalAlignment.Left)
-        Me.TransfersTab.Controls.Add(Me.UserListView)
-        Me.UserListView.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.UserListView.Name = "UserListView"
-        Me.UserListView.ContextMenu = Me.FilesContextMenu
-        Me.UserListView.Columns.Add("User", 160, HorizontalAlignment.Left)
-        Me.UserListView.Columns.Add("File", 300, HorizontalAlignment.Left)
-        Me.UserListView.Columns.Add("Percent", 80, HorizontalAlignment.Right)
-        For Each oList As ListView In New ListView() {Me.PhoneMessageList, Me.AlertList, Me.UserListView}
+        Me.TransfersTab.Controls.Add(Me.TransferList)
+        Me.TransferList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TransferList.Name = "TransferList"
+        Me.TransferList.ContextMenu = Me.FilesContextMenu
+        Me.TransferList.Columns.Add("User", 160, HorizontalAlignment.Left)
+        Me.TransferList.Columns.Add("File", 300, HorizontalAlignment.Left)
+        Me.TransferList.Columns.Add("Percent", 80, HorizontalAlignment.Right)
+        For Each oList As ListView In New ListView() {Me.EmployeeList, Me.AlertList, Me.TransferList}
             oList.BackColor = System.Drawing.Color.MediumBlue
             oList.ForeColor = System.Drawing.Color.White
             oList.FullRowSelect = True

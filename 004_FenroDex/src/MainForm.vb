@@ -21,8 +21,8 @@ Partial Public Class MainForm
     ''' RemoveHandler; setting it to Nothing detaches all of them.
     ''' </summary>
     Friend WithEvents Client As ChatClient
-    Private _alertData As AlertForm
-    Private _clientState As ReminderScheduler
+    Private _alertForm As AlertForm
+    Private _reminderScheduler As ReminderScheduler
     Private _isClosing As Boolean
     Private _contextMenuOpened As Boolean
 

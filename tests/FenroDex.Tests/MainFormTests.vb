@@ -21,7 +21,7 @@ Public Class MainFormTests
     End Sub
 
     Private Function BoardRow(ByVal EmployeeID As Integer) As EmployeeListItem
-        For Each Row As EmployeeListItem In Window.PhoneMessageList.Items
+        For Each Row As EmployeeListItem In Window.EmployeeList.Items
             If Row.Staff.EmployeeID = EmployeeID Then Return Row
         Next
         Return Nothing
@@ -33,7 +33,7 @@ Public Class MainFormTests
         Application.DoEvents()
 
         Assert.Equal(6, Window.mainTabControl.TabCount)
-        Assert.Equal(2, Window.PhoneMessageList.Items.Count)
+        Assert.Equal(2, Window.EmployeeList.Items.Count)
         Assert.Equal(1, BoardRow(1).ImageIndex)
         Assert.Equal(0, BoardRow(2).ImageIndex)
         Assert.Equal(AppState.EmployeeStatuses.Count, Window.StatusComboBox.Items.Count)
@@ -63,11 +63,11 @@ Public Class MainFormTests
     <Fact>
     Public Sub RefreshMenuItemReloadsTheBoard()
         Window.Show()
-        Window.PhoneMessageList.Items.Clear()
+        Window.EmployeeList.Items.Clear()
 
         Window.RefreshMenuItem.PerformClick()
 
-        Assert.Equal(2, Window.PhoneMessageList.Items.Count)
+        Assert.Equal(2, Window.EmployeeList.Items.Count)
         Assert.Equal(1, BoardRow(1).ImageIndex)
     End Sub
 

@@ -27,30 +27,30 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnMessageChanged(ByVal PhoneMessage As PhoneMessage2)
+    Private Sub ShowIncomingPhoneMessage(ByVal PhoneMessage As PhoneMessage2)
 
         ' Add the message to the list
         Me.ListContainer.AddMessage(PhoneMessage, True)
 
     End Sub
 
-    Private Sub OnReminderCountChanged(ByVal PhoneMessage As PhoneMessage2, ByVal RowIndex As Integer) Handles ListContainer.MessageAdded
+    Private Sub OnPhoneMessageAdded(ByVal PhoneMessage As PhoneMessage2, ByVal RowIndex As Integer) Handles ListContainer.MessageAdded
 
         ' Set the caption
-        Call UpdateReminderTabTitle()
+        Call UpdatePhoneMessagesTabTitle()
 
     End Sub
 
-    Private Sub OnReminderListChanged(ByVal PhoneMessage As PhoneMessage2) Handles ListContainer.MessageRead
+    Private Sub OnPhoneMessageRead(ByVal PhoneMessage As PhoneMessage2) Handles ListContainer.MessageRead
 
         ' Set the caption
-        Call UpdateReminderTabTitle()
+        Call UpdatePhoneMessagesTabTitle()
 
     End Sub
 
-    Private Sub OnReminderSelected(ByVal PhoneMessage As PhoneMessage2) Handles ListContainer.MessageSelected
+    Private Sub OnPhoneMessageSelected(ByVal PhoneMessage As PhoneMessage2) Handles ListContainer.MessageSelected
 
-        OpenEmployeeDialog(PhoneMessage)
+        OpenPhoneMessage(PhoneMessage)
 
     End Sub
 
@@ -78,24 +78,24 @@ Partial Public Class MainForm
 
 #Region " Event Handlers - Messages "
 
-    Private Sub OnEmployeeChanged(ByVal Message As Message2)
+    Private Sub ShowIncomingMessage(ByVal Message As Message2)
 
         ' Add the message to the view
         MessageViewPanel.AddMessage(Message, True)
 
     End Sub
 
-    Private Sub OnEmployeeCountChanged(ByVal Message As Message2, ByVal RowIndex As Integer) Handles MessageViewPanel.MessageAdded
+    Private Sub OnMessageAdded(ByVal Message As Message2, ByVal RowIndex As Integer) Handles MessageViewPanel.MessageAdded
 
         ' Set the caption
-        Call UpdateEmployeeTabTitle()
+        Call UpdateMessagesTabTitle()
 
     End Sub
 
-    Private Sub OnEmployeeListChanged(ByVal Message As Message2) Handles MessageViewPanel.MessageSelected
+    Private Sub OnMessageSelected(ByVal Message As Message2) Handles MessageViewPanel.MessageSelected
 
         ' Set the caption
-        Call UpdateEmployeeTabTitle()
+        Call UpdateMessagesTabTitle()
 
     End Sub
 
@@ -103,7 +103,7 @@ Partial Public Class MainForm
 
 #Region "Helpers - Phone Messages"
 
-    Private Sub UpdateEmployeeTabTitle()
+    Private Sub UpdateMessagesTabTitle()
 
         Dim iCount As Integer = MessageViewPanel.CountUnread()
 
@@ -115,7 +115,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub UpdateReminderTabTitle()
+    Private Sub UpdatePhoneMessagesTabTitle()
 
         Dim iCount As Integer = Me.ListContainer.CountUnreadMessages()
 
@@ -136,23 +136,23 @@ Partial Public Class MainForm
     Private Sub StartReminderMonitor()
 
         ' Get the reminders collection
-        If _clientState Is Nothing Then
-            _clientState = New ReminderScheduler(AppState.EmployeeService.GetReminders())
+        If _reminderScheduler Is Nothing Then
+            _reminderScheduler = New ReminderScheduler(AppState.EmployeeService.GetReminders())
         Else
             ' Re-initialize the reminders collection
-            _clientState.Reminders = AppState.EmployeeService.GetReminders()
+            _reminderScheduler.Reminders = AppState.EmployeeService.GetReminders()
         End If
 
         ' Show the reminders in the view
-        ReminderViewPanel.LoadReminders(_clientState.Reminders)
+        ReminderViewPanel.LoadReminders(_reminderScheduler.Reminders)
 
         ' Hook up to the instance event (once, also when the monitor is started again)
-        RemoveHandler _clientState.ReminderDue, AddressOf OnReminderReceived
-        AddHandler _clientState.ReminderDue, _
+        RemoveHandler _reminderScheduler.ReminderDue, AddressOf OnReminderReceived
+        AddHandler _reminderScheduler.ReminderDue, _
                    AddressOf OnReminderReceived
 
         ' Start notifying
-        _clientState.Start()
+        _reminderScheduler.Start()
 
     End Sub
 
@@ -161,17 +161,16 @@ Partial Public Class MainForm
         ' Call the actual functionality back on the UI thread
         ' IMPORTANT:  This ensures that the window approaches
         '             the foreground in the correct context
-        Me.BeginInvoke(New ReminderInvoker(AddressOf ShowReminder), New Object() {e})
+        Me.BeginInvoke(New ReminderScheduler.ReminderDueHandler(AddressOf ShowReminder), New Object() {e})
 
     End Sub
 
     Private Sub ShowReminder(ByVal e As Reminder)
 
-        Dim reminderReminder As Reminder = e
         Dim frmReminder As ReminderForm
 
         ' Bring the notification window to the front
-        If reminderReminder.ShowPopup Then
+        If e.ShowPopup Then
 
             ' Take the reminder out of the view
             ReminderViewPanel.RemoveReminder(e)
@@ -239,7 +238,7 @@ Partial Public Class MainForm
     Private Sub HandleReminderEdited(ByVal e As Reminder)
 
         ' Add the object to the collection
-        _clientState.Reminders.Add(e)
+        _reminderScheduler.Reminders.Add(e)
 
         ReminderViewPanel.AddReminder(e, False)
 
@@ -276,8 +275,8 @@ Partial Public Class MainForm
             frmNote.ShowDialog()
 
             ' Reload the reminders
-            _clientState.Reminders = AppState.EmployeeService.GetReminders()
-            ReminderViewPanel.LoadReminders(_clientState.Reminders)
+            _reminderScheduler.Reminders = AppState.EmployeeService.GetReminders()
+            ReminderViewPanel.LoadReminders(_reminderScheduler.Reminders)
 
         Else
 
@@ -289,14 +288,11 @@ Partial Public Class MainForm
 
     Private Sub DeleteReminders()
 
-        ' Get the collection
-        Dim refCollection As ListView = ReminderViewPanel.Reminders
-
         ' Make sure the user has an option
         Dim lvr As ReminderListItem
 
         ' Make sure the user has an active row selected
-        If refCollection.SelectedItems.Count <= 0 Then
+        If ReminderViewPanel.Reminders.SelectedItems.Count <= 0 Then
             MsgBox("Please select a Reminder from the list", MsgBoxStyle.Information, "Delete Reminder")
             Exit Sub
         End If
@@ -313,7 +309,7 @@ Partial Public Class MainForm
             ReminderViewPanel.RemoveReminder(lvr.Reminder)
 
             ' Remove the note from the collection
-            _clientState.Reminders.Remove(lvr.Reminder)
+            _reminderScheduler.Reminders.Remove(lvr.Reminder)
         Next
 
     End Sub
@@ -364,10 +360,10 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub QueueEmployeeUpdate(ByVal e As Department, ByVal blnDeleted As Boolean) Handles Client.DepartmentChangedEvent
+    Private Sub QueueDepartmentUpdate(ByVal e As Department, ByVal blnDeleted As Boolean) Handles Client.DepartmentChangedEvent
 
         ' Call us back on the UI thread so we are safe
-        Me.BeginInvoke(New EmployeeInvoker(AddressOf UpdateEmployeeItems), _
+        Me.BeginInvoke(New ChatClient.DepartmentChangedHandler(AddressOf UpdateDepartmentItems), _
         New Object() {e, blnDeleted})
 
     End Sub
@@ -375,7 +371,7 @@ Partial Public Class MainForm
     Private Sub QueueStatusUpdate(ByVal e As EmployeeStatus, ByVal blnDeleted As Boolean) Handles Client.EmployeeStatusChangedEvent
 
         ' Call us back on the UI thread so we are safe
-        Me.BeginInvoke(New StatusInvoker(AddressOf UpdateStatusItems), _
+        Me.BeginInvoke(New ChatClient.EmployeeStatusChangedHandler(AddressOf UpdateStatusItems), _
         New Object() {e, blnDeleted})
 
     End Sub
@@ -384,12 +380,12 @@ Partial Public Class MainForm
 
 #Region "Helpers - Employee Status - Listview"
 
-    Private Sub UpdateEmployeeItems(ByVal e As Department, ByVal blnDeleted As Boolean)
+    Private Sub UpdateDepartmentItems(ByVal e As Department, ByVal blnDeleted As Boolean)
 
         ' Determine if it's a remove from list
         If blnDeleted = False Then
 
-            For Each oItem As EmployeeListItem In PhoneMessageList.Items
+            For Each oItem As EmployeeListItem In EmployeeList.Items
 
                 ' Update the items of the same department
                 If oItem.Staff.Department.DepartmentID = e.DepartmentID Then
@@ -417,7 +413,7 @@ Partial Public Class MainForm
         ' Determine if it's a remove from list
         If blnDeleted = False Then
 
-            For Each oItem As EmployeeListItem In PhoneMessageList.Items
+            For Each oItem As EmployeeListItem In EmployeeList.Items
 
                 ' Update the items with the same status
                 If oItem.Staff.EmployeeStatus.EmployeeStatusID = e.EmployeeStatusID Then
@@ -470,7 +466,7 @@ Partial Public Class MainForm
 
 #Region " Event Handlers - EmployeeStatus"
 
-    Private Sub OpenEmployeeEditor()
+    Private Sub OpenDepartmentEditor()
 
         ' Create a new department
         Dim frmNew As New DepartmentForm
@@ -479,7 +475,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles EditEmployeeStatusMenu.Click
+    Private Sub OnEditEmployeeStatusClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditEmployeeStatusMenu.Click
 
         Dim frmNew As New EmployeeStatusForm
 
@@ -487,7 +483,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub ShowAboutDialog()
+    Private Sub ShowOptionsDialog()
 
         Dim frmNew As New AutoLogonOptionsPage
 
@@ -508,7 +504,7 @@ Partial Public Class MainForm
         DeleteAllAlerts()
     End Sub
 
-    Private Sub OnPrintMenuClick() Handles AlertList.DoubleClick
+    Private Sub OnAlertListDoubleClick() Handles AlertList.DoubleClick
         ShowSelectedAlert()
     End Sub
 
@@ -528,8 +524,8 @@ Partial Public Class MainForm
         SendEmail()
     End Sub
 
-    Private Sub OnUnlinkClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteAlertMenuItem.Click
-        UnlinkSelected()
+    Private Sub OnDeleteAlertClick(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteAlertMenuItem.Click
+        DeleteSelectedAlerts()
     End Sub
 
     Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -549,18 +545,18 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnOptionsClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolsOptionsMenu.Click
-        ShowOptions()
+        ShowOptionsDialog()
     End Sub
 
     Private Sub OnSendMessageClick(ByVal sender As Object, ByVal e As EventArgs)
         ComposeMessage()
     End Sub
 
-    Private Sub OnNewEmployeeClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditDepartmentsMenu.Click
-        OpenEmployeeEditor()
+    Private Sub OnEditDepartmentsClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditDepartmentsMenu.Click
+        OpenDepartmentEditor()
     End Sub
 
-    Private Sub OnDeleteEmployeeClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditAlertMenuItem.Click
+    Private Sub OnEditAlertClick(ByVal sender As Object, ByVal e As EventArgs) Handles EditAlertMenuItem.Click
         ShowSelectedAlertDialog()
     End Sub
 
@@ -581,7 +577,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnCancelTransferClick(ByVal sender As Object, ByVal e As EventArgs) Handles CancelTransferMenuItem.Click
-        For Each oItem As UploadListItem In New ArrayList(UserListView.SelectedItems)
+        For Each oItem As UploadListItem In New ArrayList(TransferList.SelectedItems)
             Client.CancelTransfer(New Guid(oItem.Guid))
         Next
     End Sub
@@ -636,7 +632,7 @@ Partial Public Class MainForm
 
 #Region " Event Handlers - Sorting and Keys "
 
-    Private Sub OnEmployeeColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles PhoneMessageList.ColumnClick
+    Private Sub OnEmployeeColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles EmployeeList.ColumnClick
 
         Dim oSorter As New ColumnSorter(e.Column)
         Static _sortColumnPrimary As Integer = -1
@@ -656,12 +652,12 @@ Partial Public Class MainForm
                 oSorter.SortMode = ColumnSorter.SortDirection.Text
         End Select
 
-        PhoneMessageList.ListViewItemSorter = oSorter
-        PhoneMessageList.Sort()
+        EmployeeList.ListViewItemSorter = oSorter
+        EmployeeList.Sort()
 
     End Sub
 
-    Private Sub OnStatusColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles AlertList.ColumnClick
+    Private Sub OnAlertColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles AlertList.ColumnClick
 
         Dim oSorter As New ColumnSorter(e.Column)
         Static _sortColumnSecondary As Integer = -1
@@ -679,7 +675,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnDepartmentColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles UserListView.ColumnClick
+    Private Sub OnTransferColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs) Handles TransferList.ColumnClick
 
         Dim oSorter As New ColumnSorter(e.Column)
         Static _sortColumnTertiary As Integer = -1
@@ -692,12 +688,12 @@ Partial Public Class MainForm
             _sortColumnTertiary = e.Column
         End If
 
-        UserListView.ListViewItemSorter = oSorter
-        UserListView.Sort()
+        TransferList.ListViewItemSorter = oSorter
+        TransferList.Sort()
 
     End Sub
 
-    Private Sub OnListKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles PhoneMessageList.KeyDown
+    Private Sub OnListKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles EmployeeList.KeyDown
 
         Select Case e.KeyCode
             Case Keys.Delete
@@ -708,9 +704,9 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnDeleteKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles AlertList.KeyDown
+    Private Sub OnAlertListKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles AlertList.KeyDown
 
-        If e.KeyCode = Keys.Delete Then UnlinkSelected()
+        If e.KeyCode = Keys.Delete Then DeleteSelectedAlerts()
 
     End Sub
 
@@ -745,7 +741,7 @@ Partial Public Class MainForm
             End Try
         End If
 
-        If Not _clientState Is Nothing Then _clientState.Stop()
+        If Not _reminderScheduler Is Nothing Then _reminderScheduler.Stop()
         SysTrayIcon.Visible = False
 
     End Sub
@@ -763,7 +759,7 @@ Partial Public Class MainForm
 
     Private Sub LoadEmployees()
 
-        PhoneMessageList.Items.Clear()
+        EmployeeList.Items.Clear()
 
         For Each oEmployee As Employee2 In AppState.EmployeeService.GetEmployees("")
             If IsDepartmentSelected(oEmployee.DepartmentID) Then AddEmployeeItem(oEmployee)
@@ -779,14 +775,14 @@ Partial Public Class MainForm
             ListContainer.AddMessage(oPhoneMessage)
         Next
 
-        UpdateReminderTabTitle()
+        UpdatePhoneMessagesTabTitle()
 
     End Sub
 
     Private Sub LoadAlerts()
 
-        _alertData = New AlertForm
-        _alertData.Alerts = New AlertCollection
+        _alertForm = New AlertForm
+        _alertForm.Alerts = New AlertCollection
 
         AlertList.Items.Clear()
         For Each oAlert As Alert In AppState.EmployeeService.GetAlerts(False)
@@ -814,7 +810,7 @@ Partial Public Class MainForm
     Private Sub UpdateEmployeeItem(ByVal aEmployee As Employee2)
 
         ' Redraw the employee's row, or add the employee if the board shows the department
-        For Each oItem As EmployeeListItem In PhoneMessageList.Items
+        For Each oItem As EmployeeListItem In EmployeeList.Items
             If oItem.Staff.EmployeeID = aEmployee.EmployeeID Then oItem.Staff = aEmployee
         Next
         If IsDepartmentSelected(aEmployee.DepartmentID) Then AddEmployeeItem(aEmployee)
@@ -859,7 +855,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Function FindTransfer(ByVal aGUID As String) As UploadListItem
-        For Each oItem As UploadListItem In UserListView.Items
+        For Each oItem As UploadListItem In TransferList.Items
             If oItem.Guid = aGUID Then Return oItem
         Next
         Return Nothing
@@ -868,7 +864,7 @@ Partial Public Class MainForm
     Private Sub ShowTransfer(ByVal aGUID As String, ByVal aUserName As String, ByVal aFileName As String, ByVal aPercent As String)
         Dim oItem As UploadListItem = FindTransfer(aGUID)
         If oItem Is Nothing Then
-            UserListView.Items.Add(New UploadListItem(aGUID, aUserName, aFileName, aPercent))
+            TransferList.Items.Add(New UploadListItem(aGUID, aUserName, aFileName, aPercent))
         Else
             oItem.Percent = aPercent
         End If
@@ -879,7 +875,7 @@ Partial Public Class MainForm
         If Not oItem Is Nothing Then oItem.Remove()
     End Sub
 
-    Private Sub SaveReport(ByVal aFromUser As String, ByVal aGUID As System.Guid, ByVal aData As FileMetadata, ByVal aSender As ChatClient)
+    Private Sub AnswerFileOffer(ByVal aFromUser As String, ByVal aGUID As System.Guid, ByVal aData As FileMetadata, ByVal aSender As ChatClient)
 
         ' Accept the offered file and pick where it goes, or tell the sender no
         If MsgBox(String.Format("{0} offers you the file {1}. Do you want it?", aFromUser, aData.FileName), MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -898,7 +894,7 @@ Partial Public Class MainForm
     ' A chat window with the board's selected colleagues checked
     Private Sub OpenChat()
         Dim oChatForm As New ChatForm
-        For Each oItem As EmployeeListItem In PhoneMessageList.SelectedItems
+        For Each oItem As EmployeeListItem In EmployeeList.SelectedItems
             If oItem.Staff.EmployeeID <> AppState.CurrentEmployee.EmployeeID Then oChatForm.CheckedEmployeeIds.Add(oItem.Staff.EmployeeID)
         Next
         oChatForm.Show()
@@ -907,12 +903,12 @@ Partial Public Class MainForm
     ' Offer a file to the board's selected colleagues; Client serves each one's copy under its own GUID
     Private Sub SendFile()
 
-        If PhoneMessageList.SelectedItems.Count <= 0 Then Exit Sub
+        If EmployeeList.SelectedItems.Count <= 0 Then Exit Sub
         If SendFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
 
         Dim oFile As New IO.FileInfo(SendFileDialog.FileName)
         Dim oOffers As New Hashtable
-        For Each oItem As EmployeeListItem In PhoneMessageList.SelectedItems
+        For Each oItem As EmployeeListItem In EmployeeList.SelectedItems
             Dim oGUID As Guid = Guid.NewGuid()
             CType(Client, ClientCallback).OfferFile(oGUID, oFile.FullName, oItem.Staff.FullName)
             oOffers.Add(oGUID, oItem.Staff.EmployeeID)
@@ -932,7 +928,7 @@ Partial Public Class MainForm
 
     ' The employee of the board's first selected row, or Nothing
     Private Function SelectedEmployee() As Employee2
-        If PhoneMessageList.SelectedItems.Count > 0 Then Return CType(PhoneMessageList.SelectedItems(0), EmployeeListItem).Staff
+        If EmployeeList.SelectedItems.Count > 0 Then Return CType(EmployeeList.SelectedItems(0), EmployeeListItem).Staff
         Return Nothing
     End Function
 
@@ -957,11 +953,11 @@ Partial Public Class MainForm
 
     Private Sub DeleteSelectedItems()
 
-        If PhoneMessageList.SelectedItems.Count <= 0 Then Exit Sub
+        If EmployeeList.SelectedItems.Count <= 0 Then Exit Sub
         If MsgBox("Do you wish to delete the selected employees?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
 
         ' The server refuses an employee who is logged on
-        For Each oItem As EmployeeListItem In New ArrayList(PhoneMessageList.SelectedItems)
+        For Each oItem As EmployeeListItem In New ArrayList(EmployeeList.SelectedItems)
             Try
                 If AppState.EmployeeService.DeleteObject(oItem.Staff) Then oItem.Remove()
             Catch ex As Exception
@@ -975,7 +971,7 @@ Partial Public Class MainForm
 
         ' A new mail to the selected employees (Alias holds the e-mail address)
         Dim aAddresses As New ArrayList
-        For Each oItem As EmployeeListItem In PhoneMessageList.SelectedItems
+        For Each oItem As EmployeeListItem In EmployeeList.SelectedItems
             If Not String.IsNullOrEmpty(oItem.Staff.Alias) Then aAddresses.Add(oItem.Staff.Alias)
         Next
         If aAddresses.Count > 0 Then Process.Start("mailto:" & String.Join(";", CType(aAddresses.ToArray(GetType(String)), String())))
@@ -986,7 +982,7 @@ Partial Public Class MainForm
 
         ' The selected rows as text, one line each, columns split by tabs
         Dim sbText As New System.Text.StringBuilder
-        For Each oItem As ListViewItem In PhoneMessageList.SelectedItems
+        For Each oItem As ListViewItem In EmployeeList.SelectedItems
             For Each oSubItem As ListViewItem.ListViewSubItem In oItem.SubItems
                 sbText.Append(oSubItem.Text).Append(vbTab)
             Next
@@ -1028,7 +1024,7 @@ Partial Public Class MainForm
         For Each oItem As MessageListItem In New ArrayList(MessageViewPanel.GetSelectedItems())
             If AppState.EmployeeService.DeleteObject(oItem.Message) Then oItem.Remove()
         Next
-        UpdateEmployeeTabTitle()
+        UpdateMessagesTabTitle()
 
     End Sub
 
@@ -1043,20 +1039,16 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OpenEmployeeDialog(ByVal PhoneMessage As PhoneMessage2)
+    Private Sub OpenPhoneMessage(ByVal PhoneMessage As PhoneMessage2)
 
         Dim frmPhoneMessage As New PhoneMessageForm(PhoneMessage)
         frmPhoneMessage.Show()
 
     End Sub
 
-    Private Sub ShowOptions()
-        ShowAboutDialog()
-    End Sub
-
     Private Sub ShowSettingsDialog(ByVal sender As Object, ByVal e As EventArgs)
         ' The server's settings live on the same options page
-        ShowAboutDialog()
+        ShowOptionsDialog()
     End Sub
 
 #End Region
@@ -1068,9 +1060,9 @@ Partial Public Class MainForm
         If AlertList.SelectedItems.Count = 0 Then Exit Sub
 
         For Each oItem As AlertListItem In AlertList.SelectedItems
-            _alertData.Alerts.AddSubitem(oItem.Alert)
+            _alertForm.Alerts.AddSubitem(oItem.Alert)
         Next
-        _alertData.Show()
+        _alertForm.Show()
 
     End Sub
 
@@ -1080,7 +1072,7 @@ Partial Public Class MainForm
         Next
     End Sub
 
-    Private Sub UnlinkSelected()
+    Private Sub DeleteSelectedAlerts()
         DeleteAlerts(AlertList.SelectedItems)
     End Sub
 

@@ -13,11 +13,11 @@ Partial Public Class MainForm
     Friend WithEvents QuitButton As FenroDex.SkinnedButton
     Friend WithEvents UpdateStatusButton As FenroDex.SkinnedButton
     Friend WithEvents DueBackComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents PhoneMessageList As CBListView.ReorderableListView
+    Friend WithEvents EmployeeList As CBListView.ReorderableListView
     Friend WithEvents AlertList As CBListView.ReorderableListView
     Friend WithEvents UsersTab As System.Windows.Forms.TabPage
     Friend WithEvents TransfersTab As System.Windows.Forms.TabPage
-    Friend WithEvents UserListView As CBListView.ReorderableListView
+    Friend WithEvents TransferList As CBListView.ReorderableListView
     Friend WithEvents TabImageList As System.Windows.Forms.ImageList
     Friend WithEvents AddMenuItem As FenroDex.IconMenuItem
     Friend WithEvents FileMenuItem As System.Windows.Forms.MenuItem
@@ -38,13 +38,6 @@ Partial Public Class MainForm
     Friend WithEvents SysTrayOpenMenu As System.Windows.Forms.MenuItem
     Friend WithEvents DepartmentComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents PhoneMessagesTab As System.Windows.Forms.TabPage
-    ''' <summary>
-    ''' Typed as FenroDex.MenuButton, not Label, despite the name. The same applies to CountLabel
-    ''' and FooterLabel, so code using them must go by MenuButton members.
-    ''' </summary>
-    Friend WithEvents SummaryLabel As FenroDex.MenuButton
-    Friend WithEvents CountLabel As FenroDex.MenuButton
-    Friend WithEvents FooterLabel As FenroDex.MenuButton
     Friend WithEvents MenuBar As FenroDex.MenuBarPanel
 
 #End Region

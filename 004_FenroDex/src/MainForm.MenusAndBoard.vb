@@ -75,7 +75,7 @@ Partial Public Class MainForm
 
 		HelpContextMenu.MenuItems.Add(HelpContentsMenuItem)
 
-		CountLabel.Enabled = AppState.CurrentEmployee.IsAdministrator Or AppSettings.StartupEnabled
+		mnuBtnReports.Enabled = AppState.CurrentEmployee.IsAdministrator Or AppSettings.StartupEnabled
 		If AppSettings.StartupEnabled Then
 			HelpContextMenu.MenuItems.Add(HelpSep1MenuItem)
 			HelpContextMenu.MenuItems.Add(HelpRegisterMenuItem)
@@ -83,10 +83,10 @@ Partial Public Class MainForm
 
 		FileMenuButton.Text = TextDecoder.DecodeText("", 1817263723)
 		EditMenuButton.Text = TextDecoder.DecodeText("", 1553665397)
-		SummaryLabel.Text = TextDecoder.DecodeText("", 1195247189)
+		mnuBtnTools.Text = TextDecoder.DecodeText("", 1195247189)
 		ActionsMenuButton.Text = TextDecoder.DecodeText("", 2101159763)
-		CountLabel.Text = TextDecoder.DecodeText("", 1682735885)
-		FooterLabel.Text = TextDecoder.DecodeText("", 1392244471)
+		mnuBtnReports.Text = TextDecoder.DecodeText("", 1682735885)
+		helpMenuButton.Text = TextDecoder.DecodeText("", 1392244471)
 	End Sub
 
 #End Region
@@ -134,7 +134,7 @@ Partial Public Class MainForm
 		Dim mLoggedOnEmployeeIDs As ArrayList = AppState.EmployeeService.GetLoggedOnEmployees()
 		Dim mMessengerEmployee As EmployeeListItem
 
-		For Each mMessengerEmployee In PhoneMessageList.Items
+		For Each mMessengerEmployee In EmployeeList.Items
 			If mLoggedOnEmployeeIDs.Contains(mMessengerEmployee.Staff.EmployeeID) Then
 				mMessengerEmployee.ImageIndex = 1
 				mMessengerEmployee.StateImageIndex = 1
@@ -148,7 +148,7 @@ Partial Public Class MainForm
 
 	Private Sub SetEmployeeImage(ByVal aEmployeeID As Integer, ByVal aImageIndex As Integer)
 		Dim mMessengerEmployee As EmployeeListItem
-		For Each mMessengerEmployee In PhoneMessageList.Items
+		For Each mMessengerEmployee In EmployeeList.Items
 			If mMessengerEmployee.Staff.EmployeeID = aEmployeeID Then
 				mMessengerEmployee.ImageIndex = aImageIndex
 				mMessengerEmployee.StateImageIndex = aImageIndex
@@ -164,13 +164,11 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub RefreshChatWindows()
-		Dim mChatEnabledEmployees As ReportService
 		Dim mEmployees As EmployeeCollection
 		Dim mForm As DictionaryEntry
 		Dim mChatForm As ChatForm
 
-		mChatEnabledEmployees = AppState.EmployeeService
-		mEmployees = mChatEnabledEmployees.GetChatEnabledEmployees(AppState.CurrentEmployee.EmployeeID)
+		mEmployees = AppState.EmployeeService.GetChatEnabledEmployees(AppState.CurrentEmployee.EmployeeID)
 
 		For Each mForm In AppState.ChatForms
 			If TypeOf (mForm.Value) Is ChatForm Then
@@ -207,35 +205,35 @@ Partial Public Class MainForm
 
 	End Sub
 
-	Private Sub ShowChatWindow(ByVal aAlert As Alert)
+	Private Sub ShowIncomingAlert(ByVal aAlert As Alert)
 		Dialogs.PlaySound(AppSettings.ExportPath, False)
-		_alertData.Alerts.AddSubitem(aAlert)
-		_alertData.Show()
+		_alertForm.Alerts.AddSubitem(aAlert)
+		_alertForm.Show()
 		Focus()
 	End Sub
 
-	Private Sub ReceiveChatMessage(ByVal aMsgID As String, ByVal aReceiverID As System.Guid, ByVal aSender As FileMetadata, ByVal aMsgServer As ChatClient) Handles Client.FileOffer
-		Me.BeginInvoke(New ChatMessageHandler(AddressOf SaveReport), New Object() {aMsgID, aReceiverID, aSender, aMsgServer})
+	Private Sub InvokeFileOffer(ByVal aFromUser As String, ByVal aGUID As System.Guid, ByVal aData As FileMetadata, ByVal aSender As ChatClient) Handles Client.FileOffer
+		Me.BeginInvoke(New ChatClient.FileOfferHandler(AddressOf AnswerFileOffer), New Object() {aFromUser, aGUID, aData, aSender})
 	End Sub
 
-	Private Sub InvokeShowChatWindow(ByVal aAlert As Alert) Handles Client.IncomingAlert
-		Me.BeginInvoke(New AlertHandler(AddressOf ShowChatWindow), New Object() {aAlert})
+	Private Sub InvokeIncomingAlert(ByVal aAlert As Alert) Handles Client.IncomingAlert
+		Me.BeginInvoke(New ChatClient.IncomingAlertHandler(AddressOf ShowIncomingAlert), New Object() {aAlert})
 	End Sub
 
-	Private Sub InvokeEmployeeStatus(ByVal aMsgID As Message2) Handles Client.IncomingMessage
-		Me.BeginInvoke(New EmployeeStatusHandler(AddressOf OnEmployeeChanged), New Object() {aMsgID})
+	Private Sub InvokeIncomingMessage(ByVal aMessage As Message2) Handles Client.IncomingMessage
+		Me.BeginInvoke(New ChatClient.IncomingMessageHandler(AddressOf ShowIncomingMessage), New Object() {aMessage})
 	End Sub
 
-	Private Sub InvokeStatusChange(ByVal aResponse As PhoneMessage2) Handles Client.IncomingPhoneMessage
-		Me.BeginInvoke(New PhoneMessageHandler(AddressOf OnMessageChanged), New Object() {aResponse})
+	Private Sub InvokeIncomingPhoneMessage(ByVal aPhoneMessage As PhoneMessage2) Handles Client.IncomingPhoneMessage
+		Me.BeginInvoke(New ChatClient.PhoneMessageHandler(AddressOf ShowIncomingPhoneMessage), New Object() {aPhoneMessage})
 	End Sub
 
-	Private Sub InvokeRefresh() Handles Client.SelfTerminate
-		Me.BeginInvoke(New RefreshHandler(AddressOf ForceClose))
+	Private Sub InvokeSelfTerminate() Handles Client.SelfTerminate
+		Me.BeginInvoke(New ChatClient.SelfTerminateHandler(AddressOf ForceClose))
 	End Sub
 
-	Private Sub InvokeSetChatVisible(ByVal aRecipientID As Integer, ByVal aExpedite As Boolean) Handles Client.TypingActivityEvent
-		Me.BeginInvoke(New SetChatVisibleHandler(AddressOf ShowEmployeeChat), _
+	Private Sub InvokeTypingActivity(ByVal aRecipientID As Integer, ByVal aExpedite As Boolean) Handles Client.TypingActivityEvent
+		Me.BeginInvoke(New ChatClient.TypingActivityHandler(AddressOf ShowEmployeeChat), _
 		  New Object() {aRecipientID, aExpedite})
 	End Sub
 
@@ -250,7 +248,7 @@ Partial Public Class MainForm
 				If mForm.CheckedEmployeeIds.Contains(aRecipientID) Then
 					mForward = True
 					mForm.Show()
-					mForm.InvokeSetChatVisible(aRecipientID, aExpedite)
+					mForm.InvokeUpdateTypingStatus(aRecipientID, aExpedite)
 				End If
 			End If
 		Next
@@ -260,7 +258,7 @@ Partial Public Class MainForm
 		Dim mItem As EmployeeListItem
 		Dim mFound As Boolean
 
-		For Each mItem In PhoneMessageList.Items
+		For Each mItem In EmployeeList.Items
 			If mItem.Staff.EmployeeID = aEmployee.EmployeeID Then
 				mFound = True
 				Exit For
@@ -269,7 +267,7 @@ Partial Public Class MainForm
 
 		If Not mFound Then
 			mItem = New EmployeeListItem(aEmployee)
-			PhoneMessageList.Items.Add(mItem)
+			EmployeeList.Items.Add(mItem)
 			mItem.ImageIndex = 0
 			mItem.StateImageIndex = 0
 		End If
