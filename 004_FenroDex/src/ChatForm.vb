@@ -57,7 +57,7 @@ Partial Class ChatForm
         If Not IsActiveForm Then
             StartFlash()
             If AppSettings.HighContrast Then
-                Dialogs.Notify(AppSettings.FilterExpression, False)
+                Dialogs.PlaySound(AppSettings.FilterExpression, False)
             End If
         End If
 

@@ -1,7 +1,6 @@
 ''' <summary>
 ''' Sorts ListView items by one column, as text or as dates, either way.
-''' The callers name the same settings three ways: Descending/Reverse for the order,
-''' SortMode/DataType/Direction for the kind of value.
+''' Descending or Reverse sets the order; SortMode, DataType or Direction the kind of value.
 ''' </summary>
 Public Class ColumnSorter
     Implements IComparer

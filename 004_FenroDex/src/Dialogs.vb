@@ -32,14 +32,4 @@ Module Dialogs
         End Try
     End Sub
 
-    ' A notice (chat while the window is inactive, a reminder) is its sound.
-    Public Sub Notify(ByVal SoundFile As String, ByVal Wait As Boolean)
-        PlaySound(SoundFile, Wait)
-    End Sub
-
-    ' A new message is announced by its sound.
-    Public Sub ShowMessage(ByVal SoundFile As String, ByVal Wait As Boolean)
-        PlaySound(SoundFile, Wait)
-    End Sub
-
 End Module

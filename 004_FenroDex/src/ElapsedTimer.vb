@@ -4,9 +4,7 @@ Public Class ElapsedTimer
         _startTime = Now
     End Sub
     Public Function GetElapsed() As TimeSpan
-        Dim t As TimeSpan
-        t = Now.Subtract(_startTime)
-        Return t
+        Return Now.Subtract(_startTime)
     End Function
 
 End Class

@@ -51,7 +51,7 @@ Public Class IconMenuItem
         If e.Bounds.Height <= 0 Then Exit Sub
         'Get the correct colors
         Dim menuFont As New Font(FontFamily.GenericSansSerif, 8.0F, FontStyle.Regular)
-        Dim iconHPad As Integer = 0
+        Dim textTop As Integer = 0
 
         'Fill the background
         Dim mainBrush As New LinearGradientBrush(e.Bounds, AppSettings.BorderColor, AppSettings.AccentColor, LinearGradientMode.Horizontal)
@@ -61,7 +61,7 @@ Public Class IconMenuItem
         End If
 
         Dim stringSize As SizeF = e.Graphics.MeasureString(m_Text, menuFont)
-        iconHPad = CInt(e.Bounds.Height / 2 - stringSize.Height / 2)
+        textTop = CInt(e.Bounds.Height / 2 - stringSize.Height / 2)
         Dim textBrush As New SolidBrush(AppSettings.CaptionColor)
         If Not Enabled Then
             textBrush.Color = Color.Gray
@@ -77,7 +77,7 @@ Public Class IconMenuItem
             e.Graphics.DrawLine(DrawPen, e.Bounds.X, e.Bounds.Y + e.Bounds.Height \ 2, e.Bounds.Right, e.Bounds.Y + e.Bounds.Height \ 2)
             DrawPen.Dispose()
         Else
-            e.Graphics.DrawString(m_Text, menuFont, textBrush, e.Bounds.X + IconSize, e.Bounds.Y + iconHPad)
+            e.Graphics.DrawString(m_Text, menuFont, textBrush, e.Bounds.X + IconSize, e.Bounds.Y + textTop)
         End If
 
         'Release the resources

@@ -175,7 +175,7 @@ Partial Public Class MainForm
             ' Take the reminder out of the view
             ReminderViewPanel.RemoveReminder(e)
 
-            Dialogs.Notify(AppSettings.SortOrder, False)
+            Dialogs.PlaySound(AppSettings.SortOrder, False)
 
             frmReminder = New ReminderForm(e)
 

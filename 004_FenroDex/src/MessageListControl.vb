@@ -170,7 +170,7 @@ Public Class MessageListControl
         If bUpdated Then Exit Sub
 
         If Not IsDate(Message.DeliveryDate) Then
-            Dialogs.ShowMessage(AppSettings.ReportTitle, False)
+            Dialogs.PlaySound(AppSettings.ReportTitle, False)
         End If
 
         lstItem = New MessageListItem(Message)

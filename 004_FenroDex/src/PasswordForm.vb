@@ -26,7 +26,7 @@ Public Class PasswordForm
         If PasswordBox.Text.Length > 0 Then
 
             If PasswordBox.Text = VerifyPasswordBox.Text Then
-                mstrPassword = StaffHelpers.CleanText(PasswordBox.Text)
+                mstrPassword = StaffHelpers.HashPassword(PasswordBox.Text)
 
                 Me.Close()
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' A job position, as StaffHelpers.GetValidationErrors checks it.
+''' A job position.
 ''' </summary>
 <Serializable()> Public Class Position
 

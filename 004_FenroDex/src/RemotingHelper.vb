@@ -318,7 +318,7 @@ Partial Module RemotingHelper
         If oApprover.Count = 1 Then
             oEmployee = oApprover.ItemAt(0)
             If Not AppSettings.AutoRefresh Then
-                If Not StaffHelpers.MatchesPattern(Password, oEmployee.Password) Then
+                If Not StaffHelpers.VerifyPassword(Password, oEmployee.Password) Then
                     oEmployee = Nothing
                 ElseIf oEmployee.IsLoggedIn And Not oEmployee.AllowMultipleSessions Then
                     Throw New ApplicationException(TextDecoder.DecodeText("", 1037405350))

@@ -246,13 +246,12 @@ showBusted:
 
 #Region " Text Helpers "
 
-    Public Function CleanText(ByVal projectName As String) As String
-        Dim fullName As String = StringHelper.DecryptData(projectName, "FenroDex", Nothing)
-        Return fullName
+    Public Function HashPassword(ByVal Password As String) As String
+        Return StringHelper.HashText(Password, "FenroDex", Nothing)
     End Function
 
-    Public Function MatchesPattern(ByVal projectName As String, ByVal password As String) As Boolean
-        Return StringHelper.VerifyData(projectName, "FenroDex", password)
+    Public Function VerifyPassword(ByVal Password As String, ByVal StoredPassword As String) As Boolean
+        Return StringHelper.VerifyHash(Password, "FenroDex", StoredPassword)
     End Function
 
     Public Function FormatBooleanText(ByVal booBoolean As Boolean) As String

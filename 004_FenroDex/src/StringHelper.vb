@@ -6,7 +6,7 @@ Module StringHelper
     Private Const SaltLength As Integer = 16
 
     '// Stored form of a password: Base64 of the salt followed by SHA-256 of salt, key and password
-    Public Function DecryptData(ByVal PlainText As String, ByVal Key As String, ByVal Salt As Byte()) As String
+    Public Function HashText(ByVal PlainText As String, ByVal Key As String, ByVal Salt As Byte()) As String
         If Salt Is Nothing Then
             Salt = New Byte(SaltLength - 1) {}
             Using Generator As New RNGCryptoServiceProvider
@@ -31,13 +31,13 @@ Module StringHelper
     End Function
 
     '// True when PlainText is the password whose stored form is StoredText
-    Public Function VerifyData(ByVal PlainText As String, ByVal Key As String, ByVal StoredText As String) As Boolean
+    Public Function VerifyHash(ByVal PlainText As String, ByVal Key As String, ByVal StoredText As String) As Boolean
         Dim Stored As Byte() = Convert.FromBase64String(StoredText & "")
         If Stored.Length <= SaltLength Then Return False
 
         Dim Salt(SaltLength - 1) As Byte
         Array.Copy(Stored, Salt, SaltLength)
-        Return DecryptData(PlainText, Key, Salt) = StoredText
+        Return HashText(PlainText, Key, Salt) = StoredText
     End Function
 
 End Module

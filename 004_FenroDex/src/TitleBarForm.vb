@@ -19,18 +19,18 @@ Partial Public Class TitleBarForm
         All = 3
     End Enum
 
-    Dim m_sngStartX As Point
+    Dim m_StartPoint As Point
     Dim m_enuSaveFlags As WindowSaveFlags
     Dim m_blnHideCaption As Boolean
     Dim m_blnActivated As Boolean
-    Dim m_blnActivate As Boolean
+    Dim m_blnDragging As Boolean
     Dim m_blnCloseEnabled As Boolean
     Dim m_blnMaximizeEnabled As Boolean
     Dim m_blnMinimizeEnabled As Boolean
 
     Const GWL_STYLE As Int32 = (-16)
 
-    Const WS_BORDER As Int32 = &HC00000
+    Const WS_CAPTION As Int32 = &HC00000
 
     Const SWP_FRAMECHANGED As Int32 = &H20
     Const SWP_NOMOVE As Int32 = &H2
@@ -111,7 +111,7 @@ Partial Public Class TitleBarForm
         Try
         lngNewStyle = GetWindowLong(Handle, GWL_STYLE)
         If m_blnHideCaption Then
-            lngNewStyle = lngNewStyle Or WS_BORDER
+            lngNewStyle = lngNewStyle Or WS_CAPTION
         Else
             lngNewStyle = lngNewStyle And &HFF3FFFFF
         End If
@@ -137,9 +137,7 @@ Partial Public Class TitleBarForm
             Return Me.lblTitle.Text
         End Get
         Set(ByVal Value As String)
-            Dim strTemp As String = Value.Trim
-            strTemp = "" & strTemp
-            Me.lblTitle.Text = strTemp
+            Me.lblTitle.Text = Value.Trim
         End Set
     End Property
 
@@ -164,8 +162,8 @@ Partial Public Class TitleBarForm
 #End Region
 
     Private Sub TitleBarForm_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
-        m_sngStartX = New Point(e.X, e.Y)
-        m_blnActivate = True
+        m_StartPoint = New Point(e.X, e.Y)
+        m_blnDragging = True
     End Sub
 
     Private Sub TitleBarForm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
@@ -174,15 +172,15 @@ Partial Public Class TitleBarForm
         ' (i.e. not flush against the edge)
 
         Dim EnableMove As Boolean = e.Button = Windows.Forms.MouseButtons.Left
-        If EnableMove And m_blnActivate And Me.WindowState = FormWindowState.Normal And (m_sngStartX.X > 0 Or m_sngStartX.Y > 0) Then
-            Left = Left + (e.X - m_sngStartX.X)
-            Top = Top + (e.Y - m_sngStartX.Y)
+        If EnableMove And m_blnDragging And Me.WindowState = FormWindowState.Normal And (m_StartPoint.X > 0 Or m_StartPoint.Y > 0) Then
+            Left = Left + (e.X - m_StartPoint.X)
+            Top = Top + (e.Y - m_StartPoint.Y)
         End If
     End Sub
 
     Private Sub TitleBarForm_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         ' Deactivate the form if the mouse is released
-        m_blnActivate = False
+        m_blnDragging = False
     End Sub
 
 #Region " Form Events "
@@ -367,10 +365,7 @@ Partial Public Class TitleBarForm
     End Sub
 
     Private Sub TitleBarLogic(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim picTemp As System.Windows.Forms.PictureBox = Me.CloseButton
-        Dim lngDistance As Integer = Me.Width - 12
-
-        picTemp.Left = lngDistance - Me.MaximizeButton.Width
+        Me.CloseButton.Left = Me.Width - 12 - Me.MaximizeButton.Width
         Me.MaximizeButton.Left = Me.CloseButton.Left - Me.MaximizeButton.Width - 2
         Me.MinimizeButton.Left = Me.MaximizeButton.Left - Me.MinimizeButton.Width - 2
 

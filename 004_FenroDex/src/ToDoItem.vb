@@ -1,5 +1,5 @@
 ''' <summary>
-''' A task assigned to an employee, as StaffHelpers.GetValidationErrors checks it.
+''' A task assigned to an employee.
 ''' </summary>
 <Serializable()> Public Class ToDoItem
 

@@ -85,7 +85,7 @@ Namespace My
             End Try
         End Function
 
-        ' A call that fails (a hidden string, a lost server) is shown, and the program goes on, as Windows Forms does.
+        ' A call that fails (a lost server, say) is shown, and the program goes on, as Windows Forms does.
         Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
             MsgBox(e.Exception.Message, MsgBoxStyle.Exclamation, Application.Info.Title)
             e.ExitApplication = False
