@@ -10,73 +10,19 @@ Module AppState
 
     Public EmployeeService As ReportService
 
-    ' The logged-on employee; the other four names read and set this one.
+    ' The logged-on employee.
     Public CurrentEmployee As Employee2
 
-    Public Property CurrentUser() As Employee2
-        Get
-            Return CurrentEmployee
-        End Get
-        Set(ByVal Value As Employee2)
-            CurrentEmployee = Value
-        End Set
-    End Property
-
-    Public Property LoggedOnEmployee() As Employee2
-        Get
-            Return CurrentEmployee
-        End Get
-        Set(ByVal Value As Employee2)
-            CurrentEmployee = Value
-        End Set
-    End Property
-
-    Public Property UserInfo() As Employee2
-        Get
-            Return CurrentEmployee
-        End Get
-        Set(ByVal Value As Employee2)
-            CurrentEmployee = Value
-        End Set
-    End Property
-
-    Public Property ha() As Employee2
-        Get
-            Return CurrentEmployee
-        End Get
-        Set(ByVal Value As Employee2)
-            CurrentEmployee = Value
-        End Set
-    End Property
-
-    ' Open chat windows by their key; ChatForms is the same table.
-    Public FormHash As New Hashtable
-
-    Public ReadOnly Property ChatForms() As Hashtable
-        Get
-            Return FormHash
-        End Get
-    End Property
+    ' Open chat windows by their key.
+    Public ChatForms As New Hashtable
 
     Public Function GetServerObject() As ReportService
         Return CType(RemotingClientHelper.GetClientObject(GetType(ReportService)), ReportService)
     End Function
 
     ' Before a call: make sure there is a server object to call.
-    Public Sub RefreshSession()
-        If EmployeeService Is Nothing Then EmployeeService = GetServerObject()
-    End Sub
-
-    Public Sub AuditTimeOut()
-        RefreshSession()
-    End Sub
-
-    Public Sub Connect()
-        RefreshSession()
-    End Sub
-
     Public Sub EnsureConnection()
-        RefreshSession()
+        If EmployeeService Is Nothing Then EmployeeService = GetServerObject()
     End Sub
 
 #End Region
@@ -92,15 +38,6 @@ Module AppState
     Public Employees As EmployeeCollection
     Public EmployeeStatuses As EmployeeStatusList
     Public Departments As DepartmentCollection
-
-    Public Property StatusCollection() As DepartmentCollection
-        Get
-            Return Departments
-        End Get
-        Set(ByVal Value As DepartmentCollection)
-            Departments = Value
-        End Set
-    End Property
 
 #End Region
 

@@ -89,18 +89,18 @@ Partial Class ChatForm
 
     Private Sub ChatForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'our chat forms are a resource we need to listen to
-        SyncLock AppState.FormHash
-            AppState.FormHash.Add(_Key, Me)
+        SyncLock AppState.ChatForms
+            AppState.ChatForms.Add(_Key, Me)
         End SyncLock
         RefreshUserList(Nothing)
     End Sub
 
     Public Sub RefreshUserList(Optional ByVal objEmps As RemotingObjects.EmployeeCollection = Nothing)
-        AppState.AuditTimeOut()
+        AppState.EnsureConnection()
 
         'If there are no online users get them
         If objEmps Is Nothing Then
-            objEmps = AppState.EmployeeService.GetChatEnabledEmployees(AppState.UserInfo.EmployeeID)
+            objEmps = AppState.EmployeeService.GetChatEnabledEmployees(AppState.CurrentEmployee.EmployeeID)
         End If
 
         With UserList.Items
@@ -116,7 +116,7 @@ Partial Class ChatForm
 
     Private Sub OkBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkBtn.Click
         Try
-            AppState.AuditTimeOut()
+            AppState.EnsureConnection()
 
             'send the text
             Console.WriteLine("Sent")
@@ -125,7 +125,7 @@ Partial Class ChatForm
             TypingTimer.Enabled = False
             m_bUserTyping = False
             Console.WriteLine("")
-            AddTextCallbackMethod(AppState.UserInfo.EmployeeID, AppState.UserInfo.FullName, OutgoingTextBox.SelectedRtfContent)
+            AddTextCallbackMethod(AppState.CurrentEmployee.EmployeeID, AppState.CurrentEmployee.FullName, OutgoingTextBox.SelectedRtfContent)
             Me.OutgoingTextBox.Text = ""
 
         Catch ex As Exception
@@ -138,7 +138,7 @@ Partial Class ChatForm
         For Each emp As RemotingObjects.Employee2 In UserList.CheckedItems
             list.Add(emp.EmployeeID)
         Next
-        list.Add(AppState.UserInfo.EmployeeID)
+        list.Add(AppState.CurrentEmployee.EmployeeID)
         Return list
     End Function
 
@@ -174,8 +174,8 @@ Partial Class ChatForm
     Private Sub ChatForm_Closing(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closing
         If m_bUserTyping Then UserNoLongerTyping()
         'theyre closing, we no longer need to listen
-        SyncLock AppState.FormHash
-            AppState.FormHash.Remove(_Key)
+        SyncLock AppState.ChatForms
+            AppState.ChatForms.Remove(_Key)
         End SyncLock
     End Sub
 
@@ -214,7 +214,7 @@ Partial Class ChatForm
     Private Sub UserIsTyping()
         m_bUserTyping = True
 
-        AppState.AuditTimeOut()
+        AppState.EnsureConnection()
         Console.WriteLine("Typing")
         AppState.EmployeeService.TypingActivity(GetSelectedRecipients(), m_bUserTyping)
         Console.WriteLine("tmrTyping.Enabled = True")
@@ -225,7 +225,7 @@ Partial Class ChatForm
     Private Sub UserNoLongerTyping()
         TypingTimer.Enabled = False
         m_bUserTyping = False
-        AppState.AuditTimeOut()
+        AppState.EnsureConnection()
         Console.WriteLine("Stopped Typing")
         AppState.EmployeeService.TypingActivity(GetSelectedRecipients(), m_bUserTyping)
         Console.WriteLine("")

@@ -136,8 +136,8 @@ Public Class ComposeMessageForm
 				.Recipients = EmployeeIDs
 				.Body = BodyBox.RtfContent
 				.Subject = SubjectBox.Text
-				.SenderID = AppState.CurrentUser.EmployeeID
-				.SenderName = AppState.CurrentUser.FullName
+				.SenderID = AppState.CurrentEmployee.EmployeeID
+				.SenderName = AppState.CurrentEmployee.FullName
 				.EmployeeID = 0
 				.ReadReceipt = ReadReceiptCheckBox.Checked
 
@@ -196,7 +196,7 @@ Public Class ComposeMessageForm
 #Region " File Management "
 
 	Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFileButton.Click
-		If Not AppState.CurrentUser.CanAttachFiles Then
+		If Not AppState.CurrentEmployee.CanAttachFiles Then
 			MsgBox("You are not permitted to send file attachments from here. Instead, use the Attachments tab from the Project Manager module.", MsgBoxStyle.OKOnly Or MsgBoxStyle.Information, "Not Permitted")
 			Exit Sub
 		End If

@@ -350,7 +350,7 @@ Partial Public Class MainForm
 
         Else
 
-            AppState.RefreshSession()
+            AppState.EnsureConnection()
 
             ' Commit the change
             AppState.EmployeeService.ChangeStatus(oStatus, CommentTextBox.Text, DueBackComboBox.Text)

@@ -132,7 +132,7 @@ Public Class MessageListControl
         Dim retMessage As RemotingObjects.Message2
 
         'connect to server
-        AppState.Connect()
+        AppState.EnsureConnection()
 
         arrMessages = AppState.EmployeeService.GetMessages
 

@@ -81,7 +81,7 @@ Public Class MessageReport
         End With
 
         With _Message
-            Me.TextBox2.Text = AppState.CurrentUser.FullName
+            Me.TextBox2.Text = AppState.CurrentEmployee.FullName
             Me.TextBox1.Text = .SenderName
             Me.TextBox3.Text = .Timestamp
             Me.TextBox4.Text = .Subject

@@ -29,7 +29,7 @@ Public Class PhoneMessageForm
         Me.DateSentBox.Text = Now.ToString
 
         If _PhoneMessage.ExistsInDB Then
-            ToEmployeeLabel.Text = AppState.LoggedOnEmployee.FullName
+            ToEmployeeLabel.Text = AppState.CurrentEmployee.FullName
         Else
             BindCboEmployee()
         End If
@@ -135,8 +135,8 @@ Public Class PhoneMessageForm
 
             'set now default values
 
-            .FromEmployeeID = AppState.LoggedOnEmployee.EmployeeID
-            .FromEmployeeName = AppState.LoggedOnEmployee.FullName
+            .FromEmployeeID = AppState.CurrentEmployee.EmployeeID
+            .FromEmployeeName = AppState.CurrentEmployee.FullName
 
             .Phone = Me.PhoneBox.Text
             .Telephoned = Me.PhonedCheck.Checked

@@ -84,7 +84,7 @@ Public Class PhoneMessageReport
             .Margins.Bottom = 0.5
         End With
         With Me.m_Message
-            Me.txtTakenBy.Text = AppState.ha.FullName
+            Me.txtTakenBy.Text = AppState.CurrentEmployee.FullName
             Me.txtExtension.Text = "x" & .Extension
             Me.TextBox3.Text = .Timestamp
             Me.TextBox5.Text = .MobileNumber

@@ -56,7 +56,7 @@ Public Class ReminderForm2
     Private Function UpdateReminder() As Boolean
         With _Reminder
             .StartDate = ReminderDatePicker.Value.ToString
-            .AssignedTo = AppState.ha.EmployeeID
+            .AssignedTo = AppState.CurrentEmployee.EmployeeID
             .Subject = SubjectTextBox.Text
             .Body = BodyEditor.RtfContent
             .IsEnabled = DisplayCheckBox.Checked
@@ -81,7 +81,7 @@ Public Class ReminderForm2
     Private Function AddReminder() As Boolean
         With _Reminder
             .StartDate = ReminderDatePicker.Value.ToString
-            .AssignedTo = AppState.ha.EmployeeID
+            .AssignedTo = AppState.CurrentEmployee.EmployeeID
             .Subject = SubjectTextBox.Text
             .Body = BodyEditor.RtfContent
             .IsEnabled = DisplayCheckBox.Checked

@@ -18,7 +18,7 @@ Public Class RemotingBootstrap
         DatabaseSetup.EnsureDatabase(AppSettings.InstallPath)
         AppState.Repository = New StaffDatabase(AppSettings.InstallPath)
         AppState.Repository.Compact()
-        AppState.StatusCollection = RemotingHelper.LoadStatusCollection("")
+        AppState.Departments = RemotingHelper.LoadDepartments("")
         AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
         AppState.Employees = RemotingHelper.LoadEmployeeList("")
         ReloadConnection()

@@ -169,7 +169,7 @@ Partial Module RemotingHelper
         Return oAlerts
     End Function
 
-    Public Function LoadStatusCollection(Optional ByVal FilterBy As String = "") As DepartmentCollection
+    Public Function LoadDepartments(Optional ByVal FilterBy As String = "") As DepartmentCollection
         Dim oAlerts As New DepartmentCollection
         Dim oAlert As Department
 

@@ -32,7 +32,7 @@ Public Class StaffDatabase
 
                 If RowCount = 1 Then
                     If TypeOf ClassObject Is Department Then
-                        AppState.Departments = RemotingHelper.LoadStatusCollection("")
+                        AppState.Departments = RemotingHelper.LoadDepartments("")
                     ElseIf TypeOf ClassObject Is EmployeeStatus Then
                         AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
                     ElseIf TypeOf ClassObject Is Employee2 Then
@@ -372,7 +372,7 @@ Public Class StaffDatabase
             End If
 
             Department.DatabaseChanged = False
-            AppState.Departments = RemotingHelper.LoadStatusCollection("")
+            AppState.Departments = RemotingHelper.LoadDepartments("")
         End With
 
         Return Department

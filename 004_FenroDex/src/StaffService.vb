@@ -43,7 +43,7 @@ Public Class StaffService
 
     Public Function GetDepartments(Optional ByVal Criteria As String = "") As DepartmentCollection Implements ReportService.GetDepartments
         RemotingHelper.UpdateSessionCache()
-        Return RemotingHelper.LoadStatusCollection(Criteria)
+        Return RemotingHelper.LoadDepartments(Criteria)
     End Function
 
     Public Function GetEmployees(Optional ByVal Criteria As String = "") As EmployeeCollection Implements ReportService.GetEmployees

@@ -40,7 +40,7 @@ Public Class AdminTests
         End Using
         Application.DoEvents()
 
-        Dim Departments As DepartmentCollection = RemotingHelper.LoadStatusCollection("")
+        Dim Departments As DepartmentCollection = RemotingHelper.LoadDepartments("")
         Assert.Equal({"General", "Sales Team"}, {Departments.ItemByID(1).Description, Departments.ItemByID(2).Description})
         Assert.Contains(Window.DepartmentComboBox.Items.Cast(Of Object)(), Function(Item) Item.ToString() = "Sales Team")
 
@@ -51,7 +51,7 @@ Public Class AdminTests
             Assert.NotNull(AnswersMessageBox(Sub() Editor.DepartmentComboBox.SelectedIndex = 1, "Yes"))
             Assert.Equal({"Sales Team", "Sales Team"}, {Editor.DepartmentComboBox.SelectedItem.ToString(), Editor.DescriptionTextBox.Text})
         End Using
-        Assert.Equal("General Office", RemotingHelper.LoadStatusCollection("").ItemByID(1).Description)
+        Assert.Equal("General Office", RemotingHelper.LoadDepartments("").ItemByID(1).Description)
     End Sub
 
     ' With an edit unsaved, picking another status asks; Cancel keeps the edited status picked. New

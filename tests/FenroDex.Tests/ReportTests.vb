@@ -36,7 +36,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub PrintedMessageShowsSubjectSenderAndBody()
-        AppState.CurrentUser = New Employee2 With {.FirstName = "Pat", .LastName = "Printer"}
+        AppState.CurrentEmployee = New Employee2 With {.FirstName = "Pat", .LastName = "Printer"}
         Dim Message As New Message2 With {.Subject = "Quarterly figures", .SenderName = "Ann Smith",
                                           .Body = "{\rtf1\ansi Please see the {\b attached} sheet.\par}"}
 

@@ -32,7 +32,7 @@ Public Class StaffDatabaseTests
 
         AppState.Repository.Save(Department)
 
-        Assert.Equal("Sales", RemotingHelper.LoadStatusCollection("").ItemByID(1).Description)
+        Assert.Equal("Sales", RemotingHelper.LoadDepartments("").ItemByID(1).Description)
     End Sub
 
     ' A query or a statement that fails is reported, not taken for an empty result or a success.

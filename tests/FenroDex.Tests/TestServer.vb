@@ -13,7 +13,7 @@ Public Module TestServer
         Dim ConnectionString As String = "Data Source=" & DatabaseFile
         DatabaseSetup.EnsureDatabase(ConnectionString)
         AppState.Repository = New StaffDatabase(ConnectionString)
-        AppState.Departments = RemotingHelper.LoadStatusCollection("")
+        AppState.Departments = RemotingHelper.LoadDepartments("")
         AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
         Return DatabaseFile
     End Function
