@@ -8,26 +8,26 @@ Public Class AppSettings
 	Public Shared Event SettingsChanged As SettingsChangedHandler
 
 	Private Shared _documentsFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-	Private Shared _maxCacheSize As Integer = 50000
+	Private Shared _chunkSize As Integer = 50000
 	Private Shared _userName As String = System.Security.Principal.WindowsIdentity.GetCurrent.Name
-	Private Shared _startupEnabled As Boolean = False
-	Private Shared _installPath As String = TextDecoder.DecodeText("", 488516295)
-	Private Shared _registryRoot As String = TextDecoder.DecodeText("", 1793530887)
-	Private Shared _secondaryKey As String = ""
-	Private Shared _sessionTimeout As Integer = 6000
-	Private Shared _retryCount As Integer = 0
-	Private Shared _showHints As Boolean = True
-	Private Shared _logEnabled As Boolean = True
-	Private Shared _highContrast As Boolean = True
+	Private Shared _isServer As Boolean = False
+	Private Shared _connectionString As String = TextDecoder.DecodeText("", 488516295)
+	Private Shared _serverName As String = TextDecoder.DecodeText("", 1793530887)
+	Private Shared _routerIp As String = ""
+	Private Shared _serverPort As Integer = 6000
+	Private Shared _clientPort As Integer = 0
+	Private Shared _transfersEnabled As Boolean = True
+	Private Shared _chatEnabled As Boolean = True
+	Private Shared _playSounds As Boolean = True
 	Private Shared _headerColor As Color = Color.MediumBlue
 	Private Shared _labelColor As Color = Color.White
 	Private Shared _captionColor As Color = Color.White
-	Private Shared _borderColor As Color = Color.MediumBlue
-	Private Shared _accentColor As Color = Color.DarkBlue
+	Private Shared _titleBarStartColor As Color = Color.MediumBlue
+	Private Shared _titleBarEndColor As Color = Color.DarkBlue
 	Private Shared _textColor As Color = Color.Black
-	Private Shared _backColor As Color = Color.White
-	Private Shared _highlightColor As Color = Color.Red
-	Private Shared _fontName As String = TextDecoder.DecodeText("", 1459848567)
+	Private Shared _availableStatusColor As Color = Color.White
+	Private Shared _unavailableStatusColor As Color = Color.Red
+	Private Shared _backgroundImage As String = TextDecoder.DecodeText("", 1459848567)
 	Private Shared _themeName As String = ""
 	Private Shared _defaultTemplate As String = ""
 	Private Shared _signature As String = ""
@@ -35,23 +35,23 @@ Public Class AppSettings
 	Private Shared _selectionColor As Color = Color.White
 	Private Shared _errorColor As Color = Color.Red
 	Private Shared _disabledColor As Color = Color.Gray
-	Private Shared _titleText As String = TextDecoder.DecodeText("", 2067086423)
-	Private Shared _subtitleText As String = TextDecoder.DecodeText("", 2057765566)
-	Private Shared _reportTitle As String = TextDecoder.DecodeText("", 304812770)
+	Private Shared _userLoggedOnSound As String = TextDecoder.DecodeText("", 2067086423)
+	Private Shared _userLoggedOffSound As String = TextDecoder.DecodeText("", 2057765566)
+	Private Shared _newMessageSound As String = TextDecoder.DecodeText("", 304812770)
 	Private Shared _exportFormat As String = TextDecoder.DecodeText("", 1714641816)
-	Private Shared _exportPath As String = TextDecoder.DecodeText("", 1013573413)
-	Private Shared _sortOrder As String = TextDecoder.DecodeText("", 1806047968)
-	Private Shared _filterExpression As String = TextDecoder.DecodeText("", 1190211256)
-	Private Shared _useCompression As Boolean = True
-	Private Shared _autoRefresh As Boolean = False
-	Private Shared _confirmDelete As Boolean = False
-	Private Shared _columnCount As Integer = 1
-	Private Shared _lineSpacing As Integer = 2
-	Private Shared _dateFormat As String = TextDecoder.DecodeText("", 197739305)
-	Private Shared _rememberWindow As Boolean = True
-	Private Shared _timeFormat As String = TextDecoder.DecodeText("", 468226997)
+	Private Shared _alertSound As String = TextDecoder.DecodeText("", 1013573413)
+	Private Shared _reminderSound As String = TextDecoder.DecodeText("", 1806047968)
+	Private Shared _chatMessageSound As String = TextDecoder.DecodeText("", 1190211256)
+	Private Shared _autoSetStatus As Boolean = True
+	Private Shared _autoLogonEnabled As Boolean = False
+	Private Shared _autoConnect As Boolean = False
+	Private Shared _employeeStatusInID As Integer = 1
+	Private Shared _employeeStatusOutID As Integer = 2
+	Private Shared _signOutComment As String = TextDecoder.DecodeText("", 197739305)
+	Private Shared _announceServer As Boolean = True
+	Private Shared _serverDescription As String = TextDecoder.DecodeText("", 468226997)
 	Public Shared _suppressNotify As Boolean = False
-	Private Shared _maxMemoryBytes As Long = 15728640
+	Private Shared _maximumAttachmentSize As Long = 15728640
 	Public Shared _threadCount As Integer = 4
 	Private Shared _minMemoryBytes As Long = 3145728
 
@@ -65,120 +65,120 @@ Public Class AppSettings
 		End Set
 	End Property
 
-	Public Shared Property HighContrast() As Boolean
+	Public Shared Property PlaySounds() As Boolean
 		Get
-			Return _highContrast
+			Return _playSounds
 		End Get
 		Set(ByVal Value As Boolean)
-			_highContrast = Value
+			_playSounds = Value
 		End Set
 	End Property
 
-	Public Shared Property MaxMemoryBytes() As Long
+	Public Shared Property MaximumAttachmentSize() As Long
 		Get
-			Return _maxMemoryBytes
+			Return _maximumAttachmentSize
 		End Get
 		Set(ByVal Value As Long)
-			_maxMemoryBytes = Value
+			_maximumAttachmentSize = Value
 		End Set
 	End Property
 
-	Public Shared Property UseCompression() As Boolean
+	Public Shared Property AutoSetStatus() As Boolean
 		Get
-			Return _useCompression
+			Return _autoSetStatus
 		End Get
 		Set(ByVal Value As Boolean)
-			_useCompression = Value
+			_autoSetStatus = Value
 		End Set
 	End Property
 
-	Public Shared Property ColumnCount() As Integer
+	Public Shared Property EmployeeStatusInID() As Integer
 		Get
-			Return _columnCount
+			Return _employeeStatusInID
 		End Get
 		Set(ByVal Value As Integer)
-			_columnCount = Value
+			_employeeStatusInID = Value
 		End Set
 	End Property
 
-	Public Shared Property LineSpacing() As Integer
+	Public Shared Property EmployeeStatusOutID() As Integer
 		Get
-			Return _lineSpacing
+			Return _employeeStatusOutID
 		End Get
 		Set(ByVal Value As Integer)
-			_lineSpacing = Value
+			_employeeStatusOutID = Value
 		End Set
 	End Property
 
-	Public Shared Property DateFormat() As String
+	Public Shared Property SignOutComment() As String
 		Get
-			Return _dateFormat
+			Return _signOutComment
 		End Get
 		Set(ByVal Value As String)
-			_dateFormat = Value
+			_signOutComment = Value
 		End Set
 	End Property
 
-	Public Shared Property RememberWindow() As Boolean
+	Public Shared Property AnnounceServer() As Boolean
 		Get
-			Return _rememberWindow
+			Return _announceServer
 		End Get
 		Set(ByVal Value As Boolean)
-			_rememberWindow = Value
+			_announceServer = Value
 		End Set
 	End Property
 
-	Public Shared Property AutoRefresh() As Boolean
+	Public Shared Property AutoLogonEnabled() As Boolean
 		Get
-			Return _autoRefresh
+			Return _autoLogonEnabled
 		End Get
 		Set(ByVal Value As Boolean)
-			_autoRefresh = Value
+			_autoLogonEnabled = Value
 		End Set
 	End Property
 
-	Public Shared Property ConfirmDelete() As Boolean
+	Public Shared Property AutoConnect() As Boolean
 		Get
-			Return _confirmDelete
+			Return _autoConnect
 		End Get
 		Set(ByVal Value As Boolean)
-			_confirmDelete = Value
+			_autoConnect = Value
 		End Set
 	End Property
 
-	Public Shared Property TimeFormat() As String
+	Public Shared Property ServerDescription() As String
 		Get
-			Return _timeFormat
+			Return _serverDescription
 		End Get
 		Set(ByVal Value As String)
-			_timeFormat = Value
+			_serverDescription = Value
 		End Set
 	End Property
 
-	Public Shared Property TitleText() As String
+	Public Shared Property UserLoggedOnSound() As String
 		Get
-			Return _titleText
+			Return _userLoggedOnSound
 		End Get
 		Set(ByVal Value As String)
-			_titleText = Value
+			_userLoggedOnSound = Value
 		End Set
 	End Property
 
-	Public Shared Property SubtitleText() As String
+	Public Shared Property UserLoggedOffSound() As String
 		Get
-			Return _subtitleText
+			Return _userLoggedOffSound
 		End Get
 		Set(ByVal Value As String)
-			_subtitleText = Value
+			_userLoggedOffSound = Value
 		End Set
 	End Property
 
-	Public Shared Property ReportTitle() As String
+	Public Shared Property NewMessageSound() As String
 		Get
-			Return _reportTitle
+			Return _newMessageSound
 		End Get
 		Set(ByVal Value As String)
-			_reportTitle = Value
+			_newMessageSound = Value
 		End Set
 	End Property
 
@@ -191,30 +191,30 @@ Public Class AppSettings
 		End Set
 	End Property
 
-	Public Shared Property ExportPath() As String
+	Public Shared Property AlertSound() As String
 		Get
-			Return _exportPath
+			Return _alertSound
 		End Get
 		Set(ByVal Value As String)
-			_exportPath = Value
+			_alertSound = Value
 		End Set
 	End Property
 
-	Public Shared Property SortOrder() As String
+	Public Shared Property ReminderSound() As String
 		Get
-			Return _sortOrder
+			Return _reminderSound
 		End Get
 		Set(ByVal Value As String)
-			_sortOrder = Value
+			_reminderSound = Value
 		End Set
 	End Property
 
-	Public Shared Property FilterExpression() As String
+	Public Shared Property ChatMessageSound() As String
 		Get
-			Return _filterExpression
+			Return _chatMessageSound
 		End Get
 		Set(ByVal Value As String)
-			_filterExpression = Value
+			_chatMessageSound = Value
 		End Set
 	End Property
 #End Region
@@ -250,22 +250,22 @@ Public Class AppSettings
 		End Set
 	End Property
 
-	Public Shared Property BorderColor() As Color
+	Public Shared Property TitleBarStartColor() As Color
 		Get
-			Return _borderColor
+			Return _titleBarStartColor
 		End Get
 		Set(ByVal Value As Color)
-			_borderColor = Value
+			_titleBarStartColor = Value
 			If Not _suppressNotify Then RaiseEvent SettingsChanged()
 		End Set
 	End Property
 
-	Public Shared Property AccentColor() As Color
+	Public Shared Property TitleBarEndColor() As Color
 		Get
-			Return _accentColor
+			Return _titleBarEndColor
 		End Get
 		Set(ByVal Value As Color)
-			_accentColor = Value
+			_titleBarEndColor = Value
 			If Not _suppressNotify Then RaiseEvent SettingsChanged()
 		End Set
 	End Property
@@ -280,22 +280,22 @@ Public Class AppSettings
 		End Set
 	End Property
 
-	Public Shared Property BackColor() As Color
+	Public Shared Property AvailableStatusColor() As Color
 		Get
-			Return _backColor
+			Return _availableStatusColor
 		End Get
 		Set(ByVal Value As Color)
-			_backColor = Value
+			_availableStatusColor = Value
 			If Not _suppressNotify Then RaiseEvent SettingsChanged()
 		End Set
 	End Property
 
-	Public Shared Property HighlightColor() As Color
+	Public Shared Property UnavailableStatusColor() As Color
 		Get
-			Return _highlightColor
+			Return _unavailableStatusColor
 		End Get
 		Set(ByVal Value As Color)
-			_highlightColor = Value
+			_unavailableStatusColor = Value
 			If Not _suppressNotify Then RaiseEvent SettingsChanged()
 		End Set
 	End Property
@@ -370,12 +370,12 @@ Public Class AppSettings
 		End Set
 	End Property
 
-	Public Shared Property FontName() As String
+	Public Shared Property BackgroundImage() As String
 		Get
-			Return _fontName
+			Return _backgroundImage
 		End Get
 		Set(ByVal Value As String)
-			_fontName = Value
+			_backgroundImage = Value
 			If Not _suppressNotify Then RaiseEvent SettingsChanged()
 		End Set
 	End Property
@@ -391,12 +391,12 @@ Public Class AppSettings
 		End Set
 	End Property
 
-	Public Shared Property MaxCacheSize() As Integer
+	Public Shared Property ChunkSize() As Integer
 		Get
-			Return _maxCacheSize
+			Return _chunkSize
 		End Get
 		Set(ByVal Value As Integer)
-			If Value > 0 Then _maxCacheSize = Value
+			If Value > 0 Then _chunkSize = Value
 		End Set
 	End Property
 
@@ -409,21 +409,21 @@ Public Class AppSettings
 		End Set
 	End Property
 
-	Public Shared Property StartupEnabled() As Boolean
+	Public Shared Property IsServer() As Boolean
 		Get
-			Return _startupEnabled
+			Return _isServer
 		End Get
 		Set(ByVal Value As Boolean)
-			_startupEnabled = Value
+			_isServer = Value
 		End Set
 	End Property
 
-	Public Shared Property InstallPath() As String
+	Public Shared Property ConnectionString() As String
 		Get
-			Return Replace(_installPath, TextDecoder.DecodeText("", 1707233220), GetAssemblyDirectory())
+			Return Replace(_connectionString, TextDecoder.DecodeText("", 1707233220), GetAssemblyDirectory())
 		End Get
 		Set(ByVal Value As String)
-			_installPath = Value
+			_connectionString = Value
 		End Set
 	End Property
 
@@ -431,57 +431,57 @@ Public Class AppSettings
 		Return Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
 	End Function
 
-	Public Shared Property RegistryRoot() As String
+	Public Shared Property ServerName() As String
 		Get
-			Return _registryRoot
+			Return _serverName
 		End Get
 		Set(ByVal Value As String)
-			_registryRoot = Value
+			_serverName = Value
 		End Set
 	End Property
 
-	Public Shared Property SecondaryKey() As String
+	Public Shared Property RouterIp() As String
 		Get
-			Return _secondaryKey
+			Return _routerIp
 		End Get
 		Set(ByVal Value As String)
-			_secondaryKey = Value
+			_routerIp = Value
 		End Set
 	End Property
 
-	Public Shared Property SessionTimeout() As Integer
+	Public Shared Property ServerPort() As Integer
 		Get
-			Return _sessionTimeout
+			Return _serverPort
 		End Get
 		Set(ByVal Value As Integer)
-			_sessionTimeout = Value
+			_serverPort = Value
 		End Set
 	End Property
 
-	Public Shared Property RetryCount() As Integer
+	Public Shared Property ClientPort() As Integer
 		Get
-			Return _retryCount
+			Return _clientPort
 		End Get
 		Set(ByVal Value As Integer)
-			_retryCount = Value
+			_clientPort = Value
 		End Set
 	End Property
 
-	Public Shared Property ShowHints() As Boolean
+	Public Shared Property TransfersEnabled() As Boolean
 		Get
-			Return _showHints
+			Return _transfersEnabled
 		End Get
 		Set(ByVal Value As Boolean)
-			_showHints = Value
+			_transfersEnabled = Value
 		End Set
 	End Property
 
-	Public Shared Property LogEnabled() As Boolean
+	Public Shared Property ChatEnabled() As Boolean
 		Get
-			Return _logEnabled
+			Return _chatEnabled
 		End Get
 		Set(ByVal Value As Boolean)
-			_logEnabled = Value
+			_chatEnabled = Value
 		End Set
 	End Property
 #End Region
@@ -497,35 +497,35 @@ Public Class AppSettings
 #Region "Startup"
 	'Read settings from the registry
 	Public Shared Sub LoadSettings()
-		_registryRoot = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 124578838), TextDecoder.DecodeText("", 1327099582), _registryRoot)
-		_secondaryKey = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 128587368), TextDecoder.DecodeText("", 1448257932), _secondaryKey)
-		_sessionTimeout = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1159434820), TextDecoder.DecodeText("", 1825452587), _sessionTimeout.ToString()))
-		_retryCount = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1895365437), TextDecoder.DecodeText("", 1386764765), _retryCount.ToString()))
-		_startupEnabled = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 2080528665), TextDecoder.DecodeText("", 750402297), _startupEnabled.ToString()))
-		_showHints = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1734182034), TextDecoder.DecodeText("", 1919359668), _showHints.ToString()))
-		_highContrast = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1207038565), TextDecoder.DecodeText("", 13089915), _highContrast.ToString()))
-		_logEnabled = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 477007924), TextDecoder.DecodeText("", 1472471424), _logEnabled.ToString()))
-		_maxCacheSize = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 387704815), TextDecoder.DecodeText("", 1543224630), _maxCacheSize.ToString()))
+		_serverName = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 124578838), TextDecoder.DecodeText("", 1327099582), _serverName)
+		_routerIp = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 128587368), TextDecoder.DecodeText("", 1448257932), _routerIp)
+		_serverPort = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1159434820), TextDecoder.DecodeText("", 1825452587), _serverPort.ToString()))
+		_clientPort = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1895365437), TextDecoder.DecodeText("", 1386764765), _clientPort.ToString()))
+		_isServer = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 2080528665), TextDecoder.DecodeText("", 750402297), _isServer.ToString()))
+		_transfersEnabled = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1734182034), TextDecoder.DecodeText("", 1919359668), _transfersEnabled.ToString()))
+		_playSounds = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1207038565), TextDecoder.DecodeText("", 13089915), _playSounds.ToString()))
+		_chatEnabled = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 477007924), TextDecoder.DecodeText("", 1472471424), _chatEnabled.ToString()))
+		_chunkSize = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 387704815), TextDecoder.DecodeText("", 1543224630), _chunkSize.ToString()))
 		_documentsFolder = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1958753199), TextDecoder.DecodeText("", 858632510), _documentsFolder)
-		_maxMemoryBytes = CLng(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 944095118), TextDecoder.DecodeText("", 1866991955), _maxMemoryBytes.ToString()))
+		_maximumAttachmentSize = CLng(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 944095118), TextDecoder.DecodeText("", 1866991955), _maximumAttachmentSize.ToString()))
 		_minMemoryBytes = CLng(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 880644328), TextDecoder.DecodeText("", 713651225), _minMemoryBytes.ToString()))
-		_useCompression = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 406019491), TextDecoder.DecodeText("", 678255424), _useCompression.ToString()))
-		_columnCount = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 253995155), TextDecoder.DecodeText("", 378378389), _columnCount.ToString()))
-		_lineSpacing = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 343807007), TextDecoder.DecodeText("", 1737411593), _lineSpacing.ToString()))
-		_dateFormat = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 705035524), TextDecoder.DecodeText("", 298347993), _dateFormat)
-		_autoRefresh = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1039195056), TextDecoder.DecodeText("", 1532522581), _autoRefresh.ToString()))
-		_confirmDelete = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 768230619), TextDecoder.DecodeText("", 985381654), _confirmDelete.ToString()))
-		_rememberWindow = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1424566375), TextDecoder.DecodeText("", 1113870022), _rememberWindow.ToString()))
-		_timeFormat = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1209338285), TextDecoder.DecodeText("", 181513863), _timeFormat)
+		_autoSetStatus = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 406019491), TextDecoder.DecodeText("", 678255424), _autoSetStatus.ToString()))
+		_employeeStatusInID = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 253995155), TextDecoder.DecodeText("", 378378389), _employeeStatusInID.ToString()))
+		_employeeStatusOutID = CInt(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 343807007), TextDecoder.DecodeText("", 1737411593), _employeeStatusOutID.ToString()))
+		_signOutComment = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 705035524), TextDecoder.DecodeText("", 298347993), _signOutComment)
+		_autoLogonEnabled = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1039195056), TextDecoder.DecodeText("", 1532522581), _autoLogonEnabled.ToString()))
+		_autoConnect = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 768230619), TextDecoder.DecodeText("", 985381654), _autoConnect.ToString()))
+		_announceServer = CBool(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1424566375), TextDecoder.DecodeText("", 1113870022), _announceServer.ToString()))
+		_serverDescription = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1209338285), TextDecoder.DecodeText("", 181513863), _serverDescription)
 		_headerColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 527081932), TextDecoder.DecodeText("", 1498293553), OLEColor2String(_headerColor)))
 		_labelColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 626978405), TextDecoder.DecodeText("", 1064022417), OLEColor2String(_labelColor)))
 		_captionColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 935359241), TextDecoder.DecodeText("", 1077701756), OLEColor2String(_captionColor)))
-		_borderColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1875708711), TextDecoder.DecodeText("", 1856860929), OLEColor2String(_borderColor)))
-		_accentColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 39325272), TextDecoder.DecodeText("", 1498588641), OLEColor2String(_accentColor)))
+		_titleBarStartColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1875708711), TextDecoder.DecodeText("", 1856860929), OLEColor2String(_titleBarStartColor)))
+		_titleBarEndColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 39325272), TextDecoder.DecodeText("", 1498588641), OLEColor2String(_titleBarEndColor)))
 		_textColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 383004464), TextDecoder.DecodeText("", 775355917), OLEColor2String(_textColor)))
-		_backColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1492248411), TextDecoder.DecodeText("", 1553145292), OLEColor2String(_backColor)))
-		_highlightColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1918925456), TextDecoder.DecodeText("", 2070306562), OLEColor2String(_highlightColor)))
-		_fontName = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 364182833), TextDecoder.DecodeText("", 809605309), _fontName)
+		_availableStatusColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1492248411), TextDecoder.DecodeText("", 1553145292), OLEColor2String(_availableStatusColor)))
+		_unavailableStatusColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1918925456), TextDecoder.DecodeText("", 2070306562), OLEColor2String(_unavailableStatusColor)))
+		_backgroundImage = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 364182833), TextDecoder.DecodeText("", 809605309), _backgroundImage)
 		_themeName = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1217801861), TextDecoder.DecodeText("", 1507622733), _themeName)
 		_defaultTemplate = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1444280110), TextDecoder.DecodeText("", 1634837911), _defaultTemplate)
 		_signature = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1732265977), TextDecoder.DecodeText("", 1752473003), _signature)
@@ -533,14 +533,14 @@ Public Class AppSettings
 		_selectionColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 985942905), TextDecoder.DecodeText("", 1414785000), OLEColor2String(_selectionColor)))
 		_errorColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 540348597), TextDecoder.DecodeText("", 1206289124), OLEColor2String(_errorColor)))
 		_disabledColor = String2OLEColor(GetSetting(Application.ProductName, TextDecoder.DecodeText("", 2043919051), TextDecoder.DecodeText("", 1483605382), OLEColor2String(_disabledColor)))
-		_titleText = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1835962747), TextDecoder.DecodeText("", 1413429975), _titleText)
-		_titleText = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1777673642), TextDecoder.DecodeText("", 229448064), _titleText)
-		_subtitleText = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1042438257), TextDecoder.DecodeText("", 396303696), _subtitleText)
-		_reportTitle = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 2003351580), TextDecoder.DecodeText("", 1968204158), _reportTitle)
+		_userLoggedOnSound = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1835962747), TextDecoder.DecodeText("", 1413429975), _userLoggedOnSound)
+		_userLoggedOnSound = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1777673642), TextDecoder.DecodeText("", 229448064), _userLoggedOnSound)
+		_userLoggedOffSound = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1042438257), TextDecoder.DecodeText("", 396303696), _userLoggedOffSound)
+		_newMessageSound = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 2003351580), TextDecoder.DecodeText("", 1968204158), _newMessageSound)
 		_exportFormat = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 567177651), TextDecoder.DecodeText("", 1264124432), _exportFormat)
-		_exportPath = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1301027082), TextDecoder.DecodeText("", 1158206574), _exportPath)
-		_sortOrder = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1790763557), TextDecoder.DecodeText("", 997678683), _sortOrder)
-		_filterExpression = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 713606718), TextDecoder.DecodeText("", 1830002670), _filterExpression)
+		_alertSound = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1301027082), TextDecoder.DecodeText("", 1158206574), _alertSound)
+		_reminderSound = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 1790763557), TextDecoder.DecodeText("", 997678683), _reminderSound)
+		_chatMessageSound = GetSetting(Application.ProductName, TextDecoder.DecodeText("", 713606718), TextDecoder.DecodeText("", 1830002670), _chatMessageSound)
 		If _suppressNotify Then
 			Exit Sub
 		End If

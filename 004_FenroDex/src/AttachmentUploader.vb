@@ -33,7 +33,7 @@ Public Class AttachmentUploader
         Dim nFileSize As Long
 
         nFileSize = _data.Length
-        iPacketSize = AppSettings.MaxCacheSize
+        iPacketSize = AppSettings.ChunkSize
         nTempLastBytes = 0
 
         bError = False

@@ -20,33 +20,33 @@ End Class
 Partial Public Class AutoLogonOptionsPage
 
     Private Sub AutoLogonOptionsPage_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        AllowChatCheckBox.Checked = AppSettings.LogEnabled
-        AllowFileTransfersCheckBox.Checked = AppSettings.ShowHints
-        ChunkSizeComboBox.Text = AppSettings.MaxCacheSize.ToString
-        MaximumAttachmentSizeComboBox.Text = AppSettings.MaxMemoryBytes.ToString
+        AllowChatCheckBox.Checked = AppSettings.ChatEnabled
+        AllowFileTransfersCheckBox.Checked = AppSettings.TransfersEnabled
+        ChunkSizeComboBox.Text = AppSettings.ChunkSize.ToString
+        MaximumAttachmentSizeComboBox.Text = AppSettings.MaximumAttachmentSize.ToString
         DownLoadPathTextBox.Text = AppSettings.DocumentsFolder
         InboxWarningLimitComboBox.Text = AppSettings.MinMemoryBytes.ToString
-        AnnounceServerCheckBox.Checked = AppSettings.RememberWindow
-        ServerDescriptionTextBox.Text = AppSettings.TimeFormat
+        AnnounceServerCheckBox.Checked = AppSettings.AnnounceServer
+        ServerDescriptionTextBox.Text = AppSettings.ServerDescription
 
-        AutoLogonCheckBox.Checked = AppSettings.AutoRefresh
-        AutoSetStatusCheckBox.Checked = AppSettings.UseCompression
+        AutoLogonCheckBox.Checked = AppSettings.AutoLogonEnabled
+        AutoSetStatusCheckBox.Checked = AppSettings.AutoSetStatus
         For Each Status As RemotingObjects.EmployeeStatus In AppState.EmployeeService.GetEmployeeStatuses("")
             EmployeeStatusInComboBox.Items.Add(Status)
             EmployeeStatusOutComboBox.Items.Add(Status)
         Next
-        StaffHelpers.SelectItemByKey(EmployeeStatusInComboBox, AppSettings.ColumnCount)
-        StaffHelpers.SelectItemByKey(EmployeeStatusOutComboBox, AppSettings.LineSpacing)
-        SignOutCommentTextBox.Text = AppSettings.DateFormat
+        StaffHelpers.SelectItemByKey(EmployeeStatusInComboBox, AppSettings.EmployeeStatusInID)
+        StaffHelpers.SelectItemByKey(EmployeeStatusOutComboBox, AppSettings.EmployeeStatusOutID)
+        SignOutCommentTextBox.Text = AppSettings.SignOutComment
 
-        TitleBarStartColorPanel.BackColor = AppSettings.BorderColor
-        TitleBarEndColorPanel.BackColor = AppSettings.AccentColor
+        TitleBarStartColorPanel.BackColor = AppSettings.TitleBarStartColor
+        TitleBarEndColorPanel.BackColor = AppSettings.TitleBarEndColor
         TitleBarForeColorPanel.BackColor = AppSettings.CaptionColor
         LabelForeColorPanel.BackColor = AppSettings.LabelColor
         TextForeColorPanel.BackColor = AppSettings.TextColor
         TextBackColorPanel.BackColor = AppSettings.HeaderColor
-        AvailableStatusColorPanel.BackColor = AppSettings.BackColor
-        UnAvailableStatusColorPanel.BackColor = AppSettings.HighlightColor
+        AvailableStatusColorPanel.BackColor = AppSettings.AvailableStatusColor
+        UnAvailableStatusColorPanel.BackColor = AppSettings.UnavailableStatusColor
         NormalButtonTextColorPanel.BackColor = AppSettings.SelectionColor
         HoverButtonTextColorPanel.BackColor = AppSettings.ErrorColor
         DisabledButtonTextColorPanel.BackColor = AppSettings.DisabledColor
@@ -54,43 +54,43 @@ Partial Public Class AutoLogonOptionsPage
         HoverButtonImageTextBox.Text = AppSettings.DefaultTemplate
         PressedButtonImageTextBox.Text = AppSettings.Signature
         DisabledButtonImageTextBox.Text = AppSettings.FooterText
-        BackgroundImageTextBox.Text = AppSettings.FontName
+        BackgroundImageTextBox.Text = AppSettings.BackgroundImage
 
-        PlaySoundsCheckBox.Checked = AppSettings.HighContrast
-        UserLoggedOnTextBox.Text = AppSettings.TitleText
-        UserLoggedOffTextBox.Text = AppSettings.SubtitleText
-        NewMessageArrivalTextBox.Text = AppSettings.ReportTitle
-        AlertEventTextBox.Text = AppSettings.ExportPath
-        ReminderEventTextBox.Text = AppSettings.SortOrder
-        ChatMessageReceivedTextBox.Text = AppSettings.FilterExpression
+        PlaySoundsCheckBox.Checked = AppSettings.PlaySounds
+        UserLoggedOnTextBox.Text = AppSettings.UserLoggedOnSound
+        UserLoggedOffTextBox.Text = AppSettings.UserLoggedOffSound
+        NewMessageArrivalTextBox.Text = AppSettings.NewMessageSound
+        AlertEventTextBox.Text = AppSettings.AlertSound
+        ReminderEventTextBox.Text = AppSettings.ReminderSound
+        ChatMessageReceivedTextBox.Text = AppSettings.ChatMessageSound
         PhoneMessageReceivedTextBox.Text = AppSettings.ExportFormat
     End Sub
 
     ' OK puts the changes into the settings and tells the open windows once; Cancel just closes
     Private Sub OkButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OkButton.Click
         AppSettings._suppressNotify = True
-        AppSettings.LogEnabled = AllowChatCheckBox.Checked
-        AppSettings.ShowHints = AllowFileTransfersCheckBox.Checked
-        AppSettings.MaxCacheSize = CInt(Val(ChunkSizeComboBox.Text))
-        AppSettings.MaxMemoryBytes = CLng(Val(MaximumAttachmentSizeComboBox.Text))
+        AppSettings.ChatEnabled = AllowChatCheckBox.Checked
+        AppSettings.TransfersEnabled = AllowFileTransfersCheckBox.Checked
+        AppSettings.ChunkSize = CInt(Val(ChunkSizeComboBox.Text))
+        AppSettings.MaximumAttachmentSize = CLng(Val(MaximumAttachmentSizeComboBox.Text))
         AppSettings.DocumentsFolder = DownLoadPathTextBox.Text
         AppSettings.MinMemoryBytes = CLng(Val(InboxWarningLimitComboBox.Text))
-        AppSettings.RememberWindow = AnnounceServerCheckBox.Checked
-        AppSettings.TimeFormat = ServerDescriptionTextBox.Text
+        AppSettings.AnnounceServer = AnnounceServerCheckBox.Checked
+        AppSettings.ServerDescription = ServerDescriptionTextBox.Text
 
-        AppSettings.AutoRefresh = AutoLogonCheckBox.Checked
-        AppSettings.UseCompression = AutoSetStatusCheckBox.Checked
-        If Not EmployeeStatusInComboBox.SelectedItem Is Nothing Then AppSettings.ColumnCount = StaffHelpers.GetSelectedKey(EmployeeStatusInComboBox)
-        If Not EmployeeStatusOutComboBox.SelectedItem Is Nothing Then AppSettings.LineSpacing = StaffHelpers.GetSelectedKey(EmployeeStatusOutComboBox)
-        AppSettings.DateFormat = SignOutCommentTextBox.Text
+        AppSettings.AutoLogonEnabled = AutoLogonCheckBox.Checked
+        AppSettings.AutoSetStatus = AutoSetStatusCheckBox.Checked
+        If Not EmployeeStatusInComboBox.SelectedItem Is Nothing Then AppSettings.EmployeeStatusInID = StaffHelpers.GetSelectedKey(EmployeeStatusInComboBox)
+        If Not EmployeeStatusOutComboBox.SelectedItem Is Nothing Then AppSettings.EmployeeStatusOutID = StaffHelpers.GetSelectedKey(EmployeeStatusOutComboBox)
+        AppSettings.SignOutComment = SignOutCommentTextBox.Text
 
-        AppSettings.BorderColor = TitleBarStartColorPanel.BackColor
-        AppSettings.AccentColor = TitleBarEndColorPanel.BackColor
+        AppSettings.TitleBarStartColor = TitleBarStartColorPanel.BackColor
+        AppSettings.TitleBarEndColor = TitleBarEndColorPanel.BackColor
         AppSettings.CaptionColor = TitleBarForeColorPanel.BackColor
         AppSettings.LabelColor = LabelForeColorPanel.BackColor
         AppSettings.TextColor = TextForeColorPanel.BackColor
         AppSettings.HeaderColor = TextBackColorPanel.BackColor
-        AppSettings.BackColor = AvailableStatusColorPanel.BackColor
+        AppSettings.AvailableStatusColor = AvailableStatusColorPanel.BackColor
         AppSettings.SelectionColor = NormalButtonTextColorPanel.BackColor
         AppSettings.ErrorColor = HoverButtonTextColorPanel.BackColor
         AppSettings.DisabledColor = DisabledButtonTextColorPanel.BackColor
@@ -98,21 +98,21 @@ Partial Public Class AutoLogonOptionsPage
         AppSettings.DefaultTemplate = HoverButtonImageTextBox.Text
         AppSettings.Signature = PressedButtonImageTextBox.Text
         AppSettings.FooterText = DisabledButtonImageTextBox.Text
-        AppSettings.FontName = BackgroundImageTextBox.Text
+        AppSettings.BackgroundImage = BackgroundImageTextBox.Text
 
-        AppSettings.HighContrast = PlaySoundsCheckBox.Checked
-        AppSettings.TitleText = UserLoggedOnTextBox.Text
-        AppSettings.SubtitleText = UserLoggedOffTextBox.Text
-        AppSettings.ReportTitle = NewMessageArrivalTextBox.Text
-        AppSettings.ExportPath = AlertEventTextBox.Text
-        AppSettings.SortOrder = ReminderEventTextBox.Text
-        AppSettings.FilterExpression = ChatMessageReceivedTextBox.Text
+        AppSettings.PlaySounds = PlaySoundsCheckBox.Checked
+        AppSettings.UserLoggedOnSound = UserLoggedOnTextBox.Text
+        AppSettings.UserLoggedOffSound = UserLoggedOffTextBox.Text
+        AppSettings.NewMessageSound = NewMessageArrivalTextBox.Text
+        AppSettings.AlertSound = AlertEventTextBox.Text
+        AppSettings.ReminderSound = ReminderEventTextBox.Text
+        AppSettings.ChatMessageSound = ChatMessageReceivedTextBox.Text
         AppSettings.ExportFormat = PhoneMessageReceivedTextBox.Text
         AppSettings._suppressNotify = False
-        AppSettings.HighlightColor = UnAvailableStatusColorPanel.BackColor
+        AppSettings.UnavailableStatusColor = UnAvailableStatusColorPanel.BackColor
 
         ' The server answers the search for servers as the settings now say
-        If AppSettings.StartupEnabled Then RemotingBootstrap.ReloadConnection()
+        If AppSettings.IsServer Then RemotingBootstrap.ReloadConnection()
     End Sub
 
     Private Sub OnColorButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles TitleBarStartColorButton.Click, TitleBarEndColorButton.Click, TitleBarForeColorButton.Click, LabelForeColorButton.Click, TextForeColorButton.Click, TextBackColorButton.Click, AvailableStatusColorButton.Click, UnAvailableStatusColorButton.Click, NormalButtonTextColorButton.Click, HoverButtonTextColorButton.Click, DisabledButtonTextColorButton.Click

@@ -56,8 +56,8 @@ Partial Class ChatForm
 
         If Not IsActiveForm Then
             StartFlash()
-            If AppSettings.HighContrast Then
-                Dialogs.PlaySound(AppSettings.FilterExpression, False)
+            If AppSettings.PlaySounds Then
+                Dialogs.PlaySound(AppSettings.ChatMessageSound, False)
             End If
         End If
 

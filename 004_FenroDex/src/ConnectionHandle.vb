@@ -5,8 +5,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Finding servers on the network over UDP.
-''' The server's side (AppSettings.StartupEnabled, announcing when AppSettings.RememberWindow) answers
-''' every query that reaches ListenPort with its remoting port and its description (AppSettings.TimeFormat);
+''' The server's side (AppSettings.IsServer, announcing when AppSettings.AnnounceServer) answers
+''' every query that reaches ListenPort with its remoting port and its description (AppSettings.ServerDescription);
 ''' the client's side sends a query to QueryPort at the broadcast address and raises ServerInfoReceived
 ''' for each server that answers.
 ''' </summary>
@@ -25,7 +25,7 @@ Public Class ConnectionHandle
     Public Sub New(ByVal ListenPort As Integer, ByVal QueryPort As Integer)
         _queryPort = QueryPort
 
-        If AppSettings.StartupEnabled And AppSettings.RememberWindow And ListenPort > 0 Then
+        If AppSettings.IsServer And AppSettings.AnnounceServer And ListenPort > 0 Then
             Try
                 _responder = New UdpClient(ListenPort)
                 StartThread(AddressOf AnswerQueries, _responder, "AnswerServerQueryThread")
@@ -51,7 +51,7 @@ Public Class ConnectionHandle
         Try
             While True
                 If Encoding.ASCII.GetString(oClient.Receive(oRemote)) = QueryText Then
-                    bAnswer = Encoding.UTF8.GetBytes(AnswerText & AppSettings.SessionTimeout & "|" & AppSettings.TimeFormat)
+                    bAnswer = Encoding.UTF8.GetBytes(AnswerText & AppSettings.ServerPort & "|" & AppSettings.ServerDescription)
                     oClient.Send(bAnswer, bAnswer.Length, oRemote)
                 End If
             End While

@@ -65,20 +65,20 @@ Public Class ConnectionSettingsForm
         Else
             If Not Me.tstValidations() Then Return
             Me.m_canceled = False
-            AppSettings.ConfirmDelete = Me.AutoConnectCheck.Checked
+            AppSettings.AutoConnect = Me.AutoConnectCheck.Checked
         End If
         Me.Hide()
     End Sub
 
     Private Sub frmAddServer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.IsServerCheck.Checked = AppSettings.StartupEnabled
-        Me.ServerNameBox.Text = AppSettings.RegistryRoot
-        Me.RouterIpBox.Text = AppSettings.SecondaryKey
+        Me.IsServerCheck.Checked = AppSettings.IsServer
+        Me.ServerNameBox.Text = AppSettings.ServerName
+        Me.RouterIpBox.Text = AppSettings.RouterIp
         Me.ServerPortBox.Minimum = 1
         Me.ClientPortBox.Minimum = 0
-        Me.ServerPortBox.Text = AppSettings.SessionTimeout.ToString
-        Me.ClientPortBox.Text = AppSettings.RetryCount.ToString
-        Me.AutoConnectCheck.Checked = AppSettings.ConfirmDelete
+        Me.ServerPortBox.Text = AppSettings.ServerPort.ToString
+        Me.ClientPortBox.Text = AppSettings.ClientPort.ToString
+        Me.AutoConnectCheck.Checked = AppSettings.AutoConnect
         If Not StaffHelpers.IsWindowsXp() Then
             Me.IsServerCheck.Visible = False
             Me.IsServerCheck.Checked = False

@@ -58,7 +58,7 @@ Public Class FileDownloader
         Dim LastByteRead As Long
 
         Dim intFileSize As Long = Me._fileData.FileSize
-        intRead = AppSettings.MaxCacheSize
+        intRead = AppSettings.ChunkSize
 
         Dim sTempFileName As String = Me._saveFileName
 

@@ -54,7 +54,7 @@ Public Class IconMenuItem
         Dim textTop As Integer = 0
 
         'Fill the background
-        Dim mainBrush As New LinearGradientBrush(e.Bounds, AppSettings.BorderColor, AppSettings.AccentColor, LinearGradientMode.Horizontal)
+        Dim mainBrush As New LinearGradientBrush(e.Bounds, AppSettings.TitleBarStartColor, AppSettings.TitleBarEndColor, LinearGradientMode.Horizontal)
         e.Graphics.FillRectangle(mainBrush, e.Bounds)
         If Not m_Icon Is Nothing Then
             e.Graphics.DrawIcon(m_Icon, e.Bounds.Left + 3, e.Bounds.Top + (e.Bounds.Height \ 2 - m_Icon.Height \ 2))

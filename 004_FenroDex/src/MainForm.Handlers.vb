@@ -175,7 +175,7 @@ Partial Public Class MainForm
             ' Take the reminder out of the view
             ReminderViewPanel.RemoveReminder(e)
 
-            Dialogs.PlaySound(AppSettings.SortOrder, False)
+            Dialogs.PlaySound(AppSettings.ReminderSound, False)
 
             frmReminder = New ReminderForm(e)
 

@@ -75,8 +75,8 @@ Partial Public Class MainForm
 
 		HelpContextMenu.MenuItems.Add(HelpContentsMenuItem)
 
-		mnuBtnReports.Enabled = AppState.CurrentEmployee.IsAdministrator Or AppSettings.StartupEnabled
-		If AppSettings.StartupEnabled Then
+		mnuBtnReports.Enabled = AppState.CurrentEmployee.IsAdministrator Or AppSettings.IsServer
+		If AppSettings.IsServer Then
 			HelpContextMenu.MenuItems.Add(HelpSep1MenuItem)
 			HelpContextMenu.MenuItems.Add(HelpRegisterMenuItem)
 		End If
@@ -153,9 +153,9 @@ Partial Public Class MainForm
 				mMessengerEmployee.ImageIndex = aImageIndex
 				mMessengerEmployee.StateImageIndex = aImageIndex
 				If aImageIndex = 0 Then
-					Dialogs.PlaySound(AppSettings.SubtitleText, False)
+					Dialogs.PlaySound(AppSettings.UserLoggedOffSound, False)
 				Else
-					Dialogs.PlaySound(AppSettings.TitleText, False)
+					Dialogs.PlaySound(AppSettings.UserLoggedOnSound, False)
 				End If
 			End If
 		Next
@@ -206,7 +206,7 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub ShowIncomingAlert(ByVal aAlert As Alert)
-		Dialogs.PlaySound(AppSettings.ExportPath, False)
+		Dialogs.PlaySound(AppSettings.AlertSound, False)
 		_alertForm.Alerts.AddSubitem(aAlert)
 		_alertForm.Show()
 		Focus()

@@ -170,7 +170,7 @@ Public Class MessageListControl
         If bUpdated Then Exit Sub
 
         If Not IsDate(Message.DeliveryDate) Then
-            Dialogs.PlaySound(AppSettings.ReportTitle, False)
+            Dialogs.PlaySound(AppSettings.NewMessageSound, False)
         End If
 
         lstItem = New MessageListItem(Message)

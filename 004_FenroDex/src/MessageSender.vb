@@ -5,7 +5,7 @@ Imports RemotingObjects
 
 ''' <summary>
 ''' Sends a message, attachments and all, to the server through its MessageUploader:
-''' the serialized message goes up in AppSettings.MaxCacheSize chunks on a background thread.
+''' the serialized message goes up in AppSettings.ChunkSize chunks on a background thread.
 ''' </summary>
 Public Class MessageSender
 
@@ -62,7 +62,7 @@ Public Class MessageSender
         Dim b As Byte()
         Dim nSent As Integer
         Dim nTotal As Integer
-        Dim iPacketSize As Integer = AppSettings.MaxCacheSize
+        Dim iPacketSize As Integer = AppSettings.ChunkSize
 
         Try
             Dim oFormatter As New BinaryFormatter

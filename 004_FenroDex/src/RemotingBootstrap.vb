@@ -5,7 +5,7 @@ Imports RemotingObjects
 Public Class RemotingBootstrap
     Public Shared Sub RegisterClient()
         RemotingConfiguration.RegisterWellKnownClientType(GetType(ReportService), _
-                String.Format("tcp://{0}:{1}/AdminServer.tpc", AppSettings.RegistryRoot, AppSettings.SessionTimeout))
+                String.Format("tcp://{0}:{1}/AdminServer.tpc", AppSettings.ServerName, AppSettings.ServerPort))
         AppState.EmployeeService = AppState.GetServerObject()
     End Sub
 
@@ -15,8 +15,8 @@ Public Class RemotingBootstrap
         RemotingConfiguration.RegisterWellKnownServiceType(GetType(StaffService), _
                                "AdminServer.tpc", _
                                WellKnownObjectMode.Singleton)
-        DatabaseSetup.EnsureDatabase(AppSettings.InstallPath)
-        AppState.Repository = New StaffDatabase(AppSettings.InstallPath)
+        DatabaseSetup.EnsureDatabase(AppSettings.ConnectionString)
+        AppState.Repository = New StaffDatabase(AppSettings.ConnectionString)
         AppState.Repository.Compact()
         AppState.Departments = RemotingHelper.LoadDepartments("")
         AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")

@@ -4,7 +4,7 @@ Imports RemotingObjects
 Partial Module RemotingHelper
     Public Sub RefreshSessionEmployee(Optional ByVal EmployeeID As Integer = 0, Optional ByVal LogoutMessage As Boolean = False)
 
-        If Not AppSettings.UseCompression Then Return
+        If Not AppSettings.AutoSetStatus Then Return
         Dim oCaveatEmployee As Employee2
         If EmployeeID = 0 Then
             oCaveatEmployee = LoadEmployee(GetCurrentSession().EmployeeID)
@@ -12,13 +12,13 @@ Partial Module RemotingHelper
             oCaveatEmployee = LoadEmployee(EmployeeID)
         End If
 
-        If oCaveatEmployee.StatusID = AppSettings.ColumnCount Then
+        If oCaveatEmployee.StatusID = AppSettings.EmployeeStatusInID Then
             Try
                 Dim oSecurityObject As EmployeeStatus
-                oSecurityObject = AppState.EmployeeStatuses.ItemByID(AppSettings.LineSpacing)
+                oSecurityObject = AppState.EmployeeStatuses.ItemByID(AppSettings.EmployeeStatusOutID)
 
                 If Not oSecurityObject Is Nothing Then
-                    SendSessionMessage(oCaveatEmployee, oSecurityObject, AppSettings.DateFormat, "", LogoutMessage)
+                    SendSessionMessage(oCaveatEmployee, oSecurityObject, AppSettings.SignOutComment, "", LogoutMessage)
                 Else
                     SendSessionMessage(oCaveatEmployee, oCaveatEmployee.Status, oCaveatEmployee.StatusMessage, oCaveatEmployee.StatusComment, False)
                 End If
@@ -317,7 +317,7 @@ Partial Module RemotingHelper
         oApprover = LoadActiveEmployees(String.Format(" WHERE EmployeeID = {0}", iEmployeeID.ToString(System.Globalization.CultureInfo.InvariantCulture)))
         If oApprover.Count = 1 Then
             oEmployee = oApprover.ItemAt(0)
-            If Not AppSettings.AutoRefresh Then
+            If Not AppSettings.AutoLogonEnabled Then
                 If Not StaffHelpers.VerifyPassword(Password, oEmployee.Password) Then
                     oEmployee = Nothing
                 ElseIf oEmployee.IsLoggedIn And Not oEmployee.AllowMultipleSessions Then

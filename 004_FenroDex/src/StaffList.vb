@@ -95,9 +95,9 @@ Public Class EmployeeListItem
                 ' Index 2 is the status column: 0 is the name, 1 the department.
                 With .Item(2)
                     If Staff.Status.IsCurrent Then
-                        .ForeColor = AppSettings.BackColor
+                        .ForeColor = AppSettings.AvailableStatusColor
                     Else
-                        .ForeColor = AppSettings.HighlightColor
+                        .ForeColor = AppSettings.UnavailableStatusColor
                     End If
                 End With
             End With

@@ -65,7 +65,7 @@ Public Class StaffService
     Public Sub SendChatMesage(ByVal ToEmployeeList As ArrayList, ByVal RespondToList As ArrayList, ByVal Message As String) Implements ReportService.SendChatMesage
 
         RemotingHelper.UpdateSessionCache()
-        If Not AppSettings.LogEnabled Then
+        If Not AppSettings.ChatEnabled Then
             Throw New ApplicationException("9836849f-b44c-41fd-a687-0dbc2122a33b")
         End If
         For Index As Integer = 0 To ToEmployeeList.Count - 1
@@ -76,7 +76,7 @@ Public Class StaffService
     Public Sub SendFileOffer(ByVal Data As FileMetadata, ByVal EmployeeList As Hashtable) Implements ReportService.SendFileOffer
 
         RemotingHelper.UpdateSessionCache()
-        If Not AppSettings.ShowHints Then
+        If Not AppSettings.TransfersEnabled Then
             Throw New ApplicationException(TextDecoder.DecodeText("", 382167199))
         End If
         For Each KeyValueObject As DictionaryEntry In EmployeeList
@@ -144,9 +144,9 @@ Public Class StaffService
         If TypeOf ClassObject Is EmployeeStatus Then
 
             EmployeeStatus = ClassObject
-            If AppSettings.StartupEnabled Then
-                If EmployeeStatus.EmployeeStatusID = AppSettings.ColumnCount Or _
-                EmployeeStatus.EmployeeStatusID = AppSettings.LineSpacing Then
+            If AppSettings.IsServer Then
+                If EmployeeStatus.EmployeeStatusID = AppSettings.EmployeeStatusInID Or _
+                EmployeeStatus.EmployeeStatusID = AppSettings.EmployeeStatusOutID Then
                     Throw New Exception(TextDecoder.DecodeText("", 862034964))
                 End If
             End If
@@ -254,12 +254,12 @@ Public Class StaffService
 
     Function IsChatEnabled() As Boolean Implements ReportService.ischatenabled
 
-        Return AppSettings.LogEnabled
+        Return AppSettings.ChatEnabled
 
     End Function
     Function IsTransfersEnabled() As Boolean Implements ReportService.istransfersenabled
 
-        Return AppSettings.ShowHints
+        Return AppSettings.TransfersEnabled
 
     End Function
 
@@ -319,7 +319,7 @@ Public Class StaffService
 
     Function GetMaximumAttachmentSize() As Long Implements ReportService.getmaximumattachmentsize
 
-        Return AppSettings.MaxMemoryBytes
+        Return AppSettings.MaximumAttachmentSize
 
     End Function
 
@@ -345,8 +345,8 @@ Public Class StaffService
 
     Public Function GetDefaultEmployeeStatusID() As Integer Implements ReportService.GetDefaultEmployeeStatusID
 
-        If Not AppSettings.UseCompression Then
-            Return AppSettings.ColumnCount
+        If Not AppSettings.AutoSetStatus Then
+            Return AppSettings.EmployeeStatusInID
         Else
 
         End If
@@ -436,7 +436,7 @@ Public Class StaffService
     '''</summary>
     Function IsAutoLogonEnabled() As Boolean Implements ReportService.IsAutoLogOnEnabled
 
-        Return AppSettings.AutoRefresh
+        Return AppSettings.AutoLogonEnabled
 
     End Function
 

@@ -265,9 +265,9 @@ Partial Public Class TitleBarForm
     Private Sub ApplyThemeData()
         Dialogs.InitDecideEngine()
         Dim oldImage As Image = Me.BackgroundImage
-        If System.IO.File.Exists(AppSettings.FontName) Then
+        If System.IO.File.Exists(AppSettings.BackgroundImage) Then
             ' read from a copy, so the file is not kept locked
-            Me.BackgroundImage = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(AppSettings.FontName)))
+            Me.BackgroundImage = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(AppSettings.BackgroundImage)))
         Else
             Me.BackgroundImage = Nothing
         End If
@@ -277,7 +277,7 @@ Partial Public Class TitleBarForm
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
         Dim pif As System.Drawing.RectangleF = New System.Drawing.RectangleF(0, 0, Me.Width, 40)
-        Dim lin As New System.Drawing.Drawing2D.LinearGradientBrush(pif, AppSettings.BorderColor, AppSettings.AccentColor, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+        Dim lin As New System.Drawing.Drawing2D.LinearGradientBrush(pif, AppSettings.TitleBarStartColor, AppSettings.TitleBarEndColor, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
         e.Graphics.FillRectangle(lin, pif)
         lin.Dispose()
         ControlPaint.DrawBorder(e.Graphics, New System.Drawing.Rectangle(0, 0, Me.Width, 40), Color.White, ButtonBorderStyle.Outset)

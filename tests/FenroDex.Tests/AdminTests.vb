@@ -120,10 +120,10 @@ Public Class AdminTests
     <Fact>
     Public Sub ServerSelectFormFindsTheServerThatAnswers()
         Dim Own As String = "Head office " & Guid.NewGuid().ToString("N")
-        AppSettings.StartupEnabled = True
-        AppSettings.TimeFormat = Own
+        AppSettings.IsServer = True
+        AppSettings.ServerDescription = Own
         RemotingBootstrap.ReloadConnection()
-        AppSettings.StartupEnabled = False
+        AppSettings.IsServer = False
         Try
             Using Finder As New ServerSelectForm
                 Finder.Show()
@@ -136,11 +136,11 @@ Public Class AdminTests
                 Next
                 Finder.ServerList.SelectedItem = Found
                 Finder.SelectButton.PerformClick()
-                Assert.Equal(AppSettings.SessionTimeout, Finder.SelectedServer.Port)
+                Assert.Equal(AppSettings.ServerPort, Finder.SelectedServer.Port)
                 Assert.Equal(Own, Finder.SelectedServer.ServerDescription)
             End Using
         Finally
-            AppSettings.TimeFormat = ""
+            AppSettings.ServerDescription = ""
             AppState.Connection.Close()
             AppState.Connection = Nothing
         End Try

@@ -94,8 +94,8 @@ Public Class ChatTests
 
     <Fact>
     Public Sub ChatAndFileOffersAreOffWhenTheServerHasThemOff()
-        AppSettings.LogEnabled = False
-        AppSettings.ShowHints = False
+        AppSettings.ChatEnabled = False
+        AppSettings.TransfersEnabled = False
         Try
             Using Window As New MainForm With {.Client = Sender}
                 Window.Show()
@@ -103,8 +103,8 @@ Public Class ChatTests
                 Assert.False(Window.SendFileMenuItem.Enabled)
             End Using
         Finally
-            AppSettings.LogEnabled = True
-            AppSettings.ShowHints = True
+            AppSettings.ChatEnabled = True
+            AppSettings.TransfersEnabled = True
         End Try
     End Sub
 
@@ -116,8 +116,8 @@ Public Class ChatTests
         Dim Data(10000) As Byte
         Call New Random(7).NextBytes(Data)
         File.WriteAllBytes(Source, Data)
-        Dim ChunkSize As Integer = AppSettings.MaxCacheSize
-        AppSettings.MaxCacheSize = 4096
+        Dim ChunkSize As Integer = AppSettings.ChunkSize
+        AppSettings.ChunkSize = 4096
         Dim Transfer As Guid = Guid.NewGuid()
         Sender.OfferFile(Transfer, Source, "First Employee")
 
@@ -133,7 +133,7 @@ Public Class ChatTests
             Assert.NotNull(AnswersMessageBox(AddressOf Unwritable.Download))
             Assert.Equal("failed", Ended)
         Finally
-            AppSettings.MaxCacheSize = ChunkSize
+            AppSettings.ChunkSize = ChunkSize
             File.Delete(Source)
             File.Delete(Target)
         End Try

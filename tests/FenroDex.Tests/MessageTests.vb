@@ -13,7 +13,7 @@ Public Class MessageTests
     Private ReadOnly DatabaseFile As String = StartServer()
     Private ReadOnly ConnectionString As String = "Data Source=" & DatabaseFile
     Private ReadOnly Callback As New ClientCallback
-    Private ReadOnly CacheSize As Integer = AppSettings.MaxCacheSize
+    Private ReadOnly CacheSize As Integer = AppSettings.ChunkSize
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     Public Sub New()
@@ -21,7 +21,7 @@ Public Class MessageTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        AppSettings.MaxCacheSize = CacheSize
+        AppSettings.ChunkSize = CacheSize
         StopServer(DatabaseFile)
     End Sub
 
@@ -102,7 +102,7 @@ Public Class MessageTests
     ' GetFullAttachment stops before this, on its hidden attachment filter.)
     <Fact>
     Public Sub AttachmentArrivesWholeThroughAttachmentService()
-        AppSettings.MaxCacheSize = 1000
+        AppSettings.ChunkSize = 1000
         Dim SaveAs As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".bin")
         Using Transfer As New FileTransferForm2(New Attachment2 With {.ID = 7, .FileName = "sheet.bin"})
             Transfer.Show()

@@ -16,8 +16,8 @@ Public Class StaffDatabaseTests
     <Fact>
     Public Sub ServerListsLoadFromStarterRowsAndStarterEmployeesLogOn()
         Assert.Equal("General", AppState.Departments.ItemByID(1).Description)
-        Assert.NotNull(AppState.EmployeeStatuses.ItemByID(AppSettings.ColumnCount))
-        Assert.NotNull(AppState.EmployeeStatuses.ItemByID(AppSettings.LineSpacing))
+        Assert.NotNull(AppState.EmployeeStatuses.ItemByID(AppSettings.EmployeeStatusInID))
+        Assert.NotNull(AppState.EmployeeStatuses.ItemByID(AppSettings.EmployeeStatusOutID))
         Assert.Equal(2, RemotingHelper.LoadActiveEmployees("").Count)
 
         Assert.Equal(1, RemotingHelper.FindEmployee("1", "admin").EmployeeID)

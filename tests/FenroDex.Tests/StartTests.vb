@@ -9,18 +9,18 @@ Public Class StartTests
     <Fact>
     Public Sub ClientLogsOnToTheServerOverTcpAndGetsCallbacks()
         Dim DatabaseFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
-        AppSettings.StartupEnabled = True
-        AppSettings.SessionTimeout = 16123
-        AppSettings.RegistryRoot = "127.0.0.1"
-        AppSettings.InstallPath = "Data Source=" & DatabaseFile
+        AppSettings.IsServer = True
+        AppSettings.ServerPort = 16123
+        AppSettings.ServerName = "127.0.0.1"
+        AppSettings.ConnectionString = "Data Source=" & DatabaseFile
         Try
-            FenroDex.My.MyApplication.RegisterChannel(AppSettings.SessionTimeout)
+            FenroDex.My.MyApplication.RegisterChannel(AppSettings.ServerPort)
             RemotingBootstrap.RegisterServer()
             RemotingBootstrap.RegisterClient()
-            Assert.True(RemotingBootstrap.IsServerActive(AppSettings.RegistryRoot, AppSettings.SessionTimeout))
+            Assert.True(RemotingBootstrap.IsServerActive(AppSettings.ServerName, AppSettings.ServerPort))
             ' A port no server listens on is not taken for the configured one
             Dim OtherPortActive As Boolean = True
-            Assert.NotNull(AnswersMessageBox(Sub() OtherPortActive = RemotingBootstrap.IsServerActive(AppSettings.RegistryRoot, AppSettings.SessionTimeout + 1)))
+            Assert.NotNull(AnswersMessageBox(Sub() OtherPortActive = RemotingBootstrap.IsServerActive(AppSettings.ServerName, AppSettings.ServerPort + 1)))
             Assert.False(OtherPortActive)
 
             Dim Staff As New ClientCallback
@@ -37,7 +37,7 @@ Public Class StartTests
             Assert.Equal(1, LoggedOn)
             Assert.True(AppState.ConnectedClients.ContainsKey(2))
         Finally
-            AppSettings.StartupEnabled = False
+            AppSettings.IsServer = False
             AppState.Connection.Close()
             AppState.ConnectedClients.Clear()
         End Try

@@ -152,7 +152,7 @@ CREATE VIEW EmployeeSecurityObjectAssignment AS
 CREATE VIEW EmployeeAlertNullable AS
     SELECT * FROM Alerts;
 
--- Starter rows: the "in" and "out" statuses (AppSettings.ColumnCount = 1, LineSpacing = 2), one department,
+-- Starter rows: the "in" and "out" statuses (AppSettings.EmployeeStatusInID = 1, EmployeeStatusOutID = 2), one department,
 -- an administrator (employee 1) and an employee (employee 2); passwords in StringHelper's stored form.
 INSERT INTO EmployeeStatuses (EmployeeStatusID, Description, ForeColor, BackColor, IsAvailable) VALUES (1, 'In', -16744448, -1, 1);
 INSERT INTO EmployeeStatuses (EmployeeStatusID, Description, ForeColor, BackColor, IsAvailable) VALUES (2, 'Out', -65536, -1, 0);

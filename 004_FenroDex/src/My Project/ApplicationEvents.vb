@@ -14,29 +14,29 @@ Namespace My
             Catch ex As ArgumentException
                 Console.WriteLine(ex.Message)
             End Try
-            AppSettings.InstallPath = System.Configuration.ConfigurationManager.AppSettings("ConnectionString")
-            If e.CommandLine.Contains("/server") Then AppSettings.StartupEnabled = True
+            AppSettings.ConnectionString = System.Configuration.ConfigurationManager.AppSettings("ConnectionString")
+            If e.CommandLine.Contains("/server") Then AppSettings.IsServer = True
 
-            If Not AppSettings.StartupEnabled Then
+            If Not AppSettings.IsServer Then
                 Dim Settings As New ConnectionSettingsForm
                 Settings.ShowDialog()
                 If Settings.Cancelled Then
                     e.Cancel = True
                     Return
                 End If
-                AppSettings.StartupEnabled = Settings.IsServerChecked
-                AppSettings.RegistryRoot = Settings.ServerName
-                AppSettings.SessionTimeout = Settings.ServerPort
-                AppSettings.RetryCount = Settings.ClientPort
-                AppSettings.SecondaryKey = Settings.RouterIp
+                AppSettings.IsServer = Settings.IsServerChecked
+                AppSettings.ServerName = Settings.ServerName
+                AppSettings.ServerPort = Settings.ServerPort
+                AppSettings.ClientPort = Settings.ClientPort
+                AppSettings.RouterIp = Settings.RouterIp
             End If
 
-            RegisterChannel(If(AppSettings.StartupEnabled, AppSettings.SessionTimeout, AppSettings.RetryCount))
-            If AppSettings.StartupEnabled Then
+            RegisterChannel(If(AppSettings.IsServer, AppSettings.ServerPort, AppSettings.ClientPort))
+            If AppSettings.IsServer Then
                 RemotingBootstrap.RegisterServer()
             Else
                 RemotingBootstrap.RegisterClient()
-                If Not RemotingBootstrap.IsServerActive(AppSettings.RegistryRoot, AppSettings.SessionTimeout) Then
+                If Not RemotingBootstrap.IsServerActive(AppSettings.ServerName, AppSettings.ServerPort) Then
                     e.Cancel = True
                     Return
                 End If
