@@ -60,7 +60,7 @@ Public Class FileDownloader
         Dim intFileSize As Long = Me._fileData.FileSize
         intRead = AppSettings.ChunkSize
 
-        Dim sTempFileName As String = Me._saveFileName
+        Dim sSaveFileName As String = Me._saveFileName
 
         Dim oStream As FileStream
 
@@ -68,7 +68,7 @@ Public Class FileDownloader
 
         Try
 
-            oStream = New FileStream(sTempFileName, FileMode.Append, FileAccess.Write)
+            oStream = New FileStream(sSaveFileName, FileMode.Append, FileAccess.Write)
 
             AppState.EnsureConnection()
 
@@ -87,8 +87,7 @@ Public Class FileDownloader
 
                         End SyncLock
                         RaiseEvent DownloadRefreshStatus(LastByteRead, intFileSize)
-                        Dim internalLastByteRead As Long = LastByteRead + intRead
-                        LastByteRead = internalLastByteRead
+                        LastByteRead += intRead
 
                     End With
 
@@ -125,7 +124,7 @@ Public Class FileDownloader
 
             If Me._hasFailed Then
 
-                If File.Exists(sTempFileName) Then File.Delete(sTempFileName)
+                If File.Exists(sSaveFileName) Then File.Delete(sSaveFileName)
                 RaiseEvent DownloadFinished()
 
             Else

@@ -2,25 +2,25 @@ Imports System.Runtime.Remoting.Messaging
 Imports RemotingObjects
 
 Partial Module RemotingHelper
-    Public Sub RefreshSessionEmployee(Optional ByVal EmployeeID As Integer = 0, Optional ByVal LogoutMessage As Boolean = False)
+    Public Sub SetSignOutStatus(Optional ByVal EmployeeID As Integer = 0, Optional ByVal LogoutMessage As Boolean = False)
 
         If Not AppSettings.AutoSetStatus Then Return
-        Dim oCaveatEmployee As Employee2
+        Dim oEmployee As Employee2
         If EmployeeID = 0 Then
-            oCaveatEmployee = LoadEmployee(GetCurrentSession().EmployeeID)
+            oEmployee = LoadEmployee(GetCurrentSession().EmployeeID)
         Else
-            oCaveatEmployee = LoadEmployee(EmployeeID)
+            oEmployee = LoadEmployee(EmployeeID)
         End If
 
-        If oCaveatEmployee.StatusID = AppSettings.EmployeeStatusInID Then
+        If oEmployee.StatusID = AppSettings.EmployeeStatusInID Then
             Try
-                Dim oSecurityObject As EmployeeStatus
-                oSecurityObject = AppState.EmployeeStatuses.ItemByID(AppSettings.EmployeeStatusOutID)
+                Dim oOutStatus As EmployeeStatus
+                oOutStatus = AppState.EmployeeStatuses.ItemByID(AppSettings.EmployeeStatusOutID)
 
-                If Not oSecurityObject Is Nothing Then
-                    SendSessionMessage(oCaveatEmployee, oSecurityObject, AppSettings.SignOutComment, "", LogoutMessage)
+                If Not oOutStatus Is Nothing Then
+                    ChangeEmployeeStatus(oEmployee, oOutStatus, AppSettings.SignOutComment, "", LogoutMessage)
                 Else
-                    SendSessionMessage(oCaveatEmployee, oCaveatEmployee.Status, oCaveatEmployee.StatusMessage, oCaveatEmployee.StatusComment, False)
+                    ChangeEmployeeStatus(oEmployee, oEmployee.Status, oEmployee.StatusMessage, oEmployee.StatusComment, False)
                 End If
             Catch eException As System.Exception
                 Console.WriteLine(eException.Message)
@@ -73,7 +73,7 @@ Partial Module RemotingHelper
 
     End Sub
 
-    Public Sub SaveAttachments(ByVal oMessage As Message2)
+    Public Sub StripAttachmentData(ByVal oMessage As Message2)
         Dim oAttachment As Attachment2
         For Each oAttachment In oMessage.Attachments
             Dim aBuffer(0) As Byte
@@ -154,7 +154,7 @@ Partial Module RemotingHelper
         Dim oStatus As EmployeeStatusList = LoadEmployeeStatuses("")
         Dim oApproval As EmployeeCollection = LoadActiveEmployees("")
 
-        Dim dsAlerts As DataSet = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM EmployeeAlertNullable ") & FilterBy)
+        Dim dsAlerts As DataSet = AppState.Repository.LoadRecords(" SELECT * FROM EmployeeAlertNullable " & FilterBy)
         For Each drAlert As DataRow In dsAlerts.Tables(0).Rows
             oAlert = New Alert(drAlert)
             With oAlert
@@ -170,16 +170,16 @@ Partial Module RemotingHelper
     End Function
 
     Public Function LoadDepartments(Optional ByVal FilterBy As String = "") As DepartmentCollection
-        Dim oAlerts As New DepartmentCollection
-        Dim oAlert As Department
+        Dim oDepartments As New DepartmentCollection
+        Dim oDepartment As Department
 
-        Dim dsAlerts As DataSet = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM EmployeeAlertCriteria ") & FilterBy)
-        For Each drAlert As DataRow In dsAlerts.Tables(0).Rows
-            oAlert = New Department(drAlert)
-            oAlerts.Add(oAlert)
+        Dim dsDepartments As DataSet = AppState.Repository.LoadRecords(" SELECT * FROM EmployeeAlertCriteria " & FilterBy)
+        For Each drDepartment As DataRow In dsDepartments.Tables(0).Rows
+            oDepartment = New Department(drDepartment)
+            oDepartments.Add(oDepartment)
         Next
 
-        Return oAlerts
+        Return oDepartments
     End Function
 
 
@@ -191,7 +191,7 @@ Partial Module RemotingHelper
     Public Function LoadEmployeeList(Optional ByVal FilterBy As String = "") As EmployeeCollection
         LoadEmployeeList = New EmployeeCollection
 
-        Dim dsApprovals As DataSet = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM EmployeeBasicInformationNullable ") & FilterBy)
+        Dim dsApprovals As DataSet = AppState.Repository.LoadRecords(" SELECT * FROM EmployeeBasicInformationNullable " & FilterBy)
         For Each oRow As DataRow In dsApprovals.Tables(0).Rows
             Dim oEmployee As New Employee2(oRow)
 
@@ -208,7 +208,7 @@ Partial Module RemotingHelper
     Public Function LoadActiveEmployees(Optional ByVal FilterBy As String = "") As EmployeeCollection
         LoadActiveEmployees = New EmployeeCollection
 
-        Dim dsApprovals As DataSet = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM EmployeeBasicInformation ") & FilterBy)
+        Dim dsApprovals As DataSet = AppState.Repository.LoadRecords(" SELECT * FROM EmployeeBasicInformation " & FilterBy)
         For Each oRow As DataRow In dsApprovals.Tables(0).Rows
             Dim oEmployee As New Employee2(oRow)
 
@@ -231,13 +231,13 @@ Partial Module RemotingHelper
 
         Dim dsMessages As DataSet
         SyncLock AppState.Repository
-            dsMessages = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM MessageNullable ") & FilterBy)
+            dsMessages = AppState.Repository.LoadRecords(" SELECT * FROM MessageNullable " & FilterBy)
         End SyncLock
 
         For Each oRow As DataRow In dsMessages.Tables(0).Rows
             oMessage = New Message2(oRow)
             With oMessage
-                .Attachments = LoadAttachments(String.Intern(" WHERE FileAttachmentNullable.MessageID = ") & .MessageID)
+                .Attachments = LoadAttachments(" WHERE FileAttachmentNullable.MessageID = " & .MessageID)
             End With
             LoadMessages.Add(oMessage)
         Next
@@ -249,7 +249,7 @@ Partial Module RemotingHelper
 
         Dim dsPhoneMessages As DataSet
         SyncLock AppState.Repository
-            dsPhoneMessages = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM Phone ") & FilterBy)
+            dsPhoneMessages = AppState.Repository.LoadRecords(" SELECT * FROM Phone " & FilterBy)
         End SyncLock
 
         For Each oRow As DataRow In dsPhoneMessages.Tables(0).Rows
@@ -278,15 +278,15 @@ Partial Module RemotingHelper
 
     End Function
 
-    Public Function LoadNotifications(Optional ByVal FilterBy As String = "") As ReminderList
-        LoadNotifications = New ReminderList
+    Public Function LoadReminders(Optional ByVal FilterBy As String = "") As ReminderList
+        LoadReminders = New ReminderList
 
-        Dim dsSecurityObjects As DataSet
+        Dim dsReminders As DataSet
         SyncLock AppState.Repository
-            dsSecurityObjects = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM EmployeeSecurityObjectAssignment ") & FilterBy)
+            dsReminders = AppState.Repository.LoadRecords(" SELECT * FROM EmployeeSecurityObjectAssignment " & FilterBy)
         End SyncLock
-        For Each drSecurityObject As DataRow In dsSecurityObjects.Tables(0).Rows
-            LoadNotifications.Add(New Reminder(drSecurityObject))
+        For Each drReminder As DataRow In dsReminders.Tables(0).Rows
+            LoadReminders.Add(New Reminder(drReminder))
         Next
     End Function
 
@@ -298,7 +298,7 @@ Partial Module RemotingHelper
 
         Dim dsEmployeeStatus As DataSet
         SyncLock AppState.Repository
-            dsEmployeeStatus = AppState.Repository.LoadRecords(String.Intern(" SELECT * FROM SecurityObject ") & FilterBy)
+            dsEmployeeStatus = AppState.Repository.LoadRecords(" SELECT * FROM SecurityObject " & FilterBy)
         End SyncLock
 
         For Each oRow As DataRow In dsEmployeeStatus.Tables(0).Rows
@@ -330,7 +330,7 @@ Partial Module RemotingHelper
     End Function
 
     Public Function GetCurrentSession() As SessionContext
-        Return CallContext.GetData(String.Intern("SessionObject"))
+        Return CallContext.GetData("SessionObject")
     End Function
 
     Public Sub LogOffEmployee(ByVal EmployeeID As Integer)

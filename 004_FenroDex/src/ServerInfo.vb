@@ -25,12 +25,6 @@ Public Class ServerInfo
         End Get
     End Property
 
-    Public ReadOnly Property ServerPort() As Integer
-        Get
-            Return Port
-        End Get
-    End Property
-
     Public ReadOnly Property ServerDescription() As String
         Get
             Return _description

@@ -50,7 +50,7 @@ Public Class ServerSelectForm
 		Else
 			With CType(ServerList.SelectedItem, ServerInfo)
 				DescriptionBox.Text = .ServerDescription
-				ServerPortBox.Text = .ServerPort.ToString
+				ServerPortBox.Text = .Port.ToString
 			End With
 		End If
 	End Sub

@@ -66,7 +66,7 @@ Public Class StaffDatabase
                             SavedMessage = SaveMessage(CType(ClassObject, Message2))
                             NewMessage = New Message2
                             NewMessage.CopyFrom(SavedMessage)
-                            RemotingHelper.SaveAttachments(NewMessage)
+                            RemotingHelper.StripAttachmentData(NewMessage)
                             RemotingHelper.RouteMessage(NewMessage)
                             SavedMessage.MessageID = 0
 
@@ -96,7 +96,6 @@ Public Class StaffDatabase
 
     Public Overrides Function LoadRecords(ByVal Sql As String) As DataSet
         Dim DataAdapter As OleDbDataAdapter
-        Dim Exception As Exception
 
         LoadRecords = New DataSet
         SyncLock Me
@@ -105,8 +104,7 @@ Public Class StaffDatabase
             Try
                 DataAdapter.Fill(LoadRecords)
             Catch ex As Exception
-                Exception = ex
-                System.Console.WriteLine(Exception.Message)
+                System.Console.WriteLine(ex.Message)
                 Throw
             Finally
                 DataAdapter.Dispose()
@@ -205,7 +203,7 @@ Public Class StaffDatabase
                 For Each Attachment In Message.Attachments
                     If Not Attachment.ExistsInDB Then
                         Attachment.ParentMessageID = Message.MessageID
-                        Attachment.CopyFrom(SaveRecipient(Attachment))
+                        Attachment.CopyFrom(SaveAttachment(Attachment))
                     End If
                 Next
 
@@ -225,7 +223,6 @@ Public Class StaffDatabase
     End Function
 
     Public Function SavePhoneMessage(ByVal PhoneMessage As PhoneMessage2) As PhoneMessage2
-        Dim Exception As Exception
         Dim StoredPhoneMessage As PhoneMessage2
         Dim Command As OleDbCommand = New OleDbCommand
 
@@ -260,8 +257,7 @@ Public Class StaffDatabase
             Try
                 .ExecuteScalar()
             Catch ex As Exception
-                Exception = ex
-                Console.WriteLine(Exception.Message)
+                Console.WriteLine(ex.Message)
                 ' a new message that was not stored has no key of its own to be routed with
                 If Not PhoneMessage.ExistsInDB Then Throw
             End Try
@@ -282,7 +278,7 @@ Public Class StaffDatabase
         Return PhoneMessage
     End Function
 
-    Public Function SaveRecipient(ByVal Attachment As Attachment2) As Attachment2
+    Public Function SaveAttachment(ByVal Attachment As Attachment2) As Attachment2
         Dim Command As OleDbCommand = New OleDbCommand
 
         If Not Attachment.ExistsInDB Then
@@ -413,7 +409,6 @@ Public Class StaffDatabase
 
     Public Overrides Sub WriteToTimeSheet(ByVal Employee As Employee2)
         Dim Command As OleDbCommand
-        Dim Exception As Exception
 
         If Employee.EmployeeStatus.Required Then
             Command = New OleDbCommand
@@ -431,8 +426,7 @@ Public Class StaffDatabase
                 Try
                     .ExecuteScalar()
                 Catch ex As Exception
-                    Exception = ex
-                    System.Console.WriteLine(Exception.Message)
+                    System.Console.WriteLine(ex.Message)
                 End Try
             End With
         End If
@@ -488,7 +482,6 @@ Public Class StaffDatabase
         Dim TempFile As String
         Dim NormalFile As String
         Dim JetEngine As JRO.JetEngine
-        Dim IOException As Exception
 
         ' GetTempFileName makes an empty file; only its name is used
         TempFile = Path.GetTempFileName
@@ -504,30 +497,25 @@ Public Class StaffDatabase
             File.Copy(TempFile, AppSettings.GetAssemblyDirectory() & "fenrodex.mdb", True)
             File.Delete(TempFile)
         Catch ex As Exception
-            IOException = ex
         End Try
     End Sub
 
     Public Overrides Sub ExecuteSQL(ByVal Sql As String)
         Dim Command As OleDbCommand
-        Dim Exception As Exception
 
         Command = New OleDbCommand
 
         SyncLock Me
             Dim RowCount As Integer
-            Dim TempCommand As OleDbCommand
 
             OpenConnection()
-            TempCommand = Command
-            TempCommand.CommandText = Sql
-            TempCommand.Connection = Me.connection
+            Command.CommandText = Sql
+            Command.Connection = Me.connection
 
             Try
-                RowCount = TempCommand.ExecuteNonQuery
+                RowCount = Command.ExecuteNonQuery
             Catch ex As Exception
-                Exception = ex
-                System.Console.WriteLine(Exception.Message)
+                System.Console.WriteLine(ex.Message)
                 Throw
             End Try
 

@@ -232,7 +232,7 @@ showGiB:
         Return gib + "GiB"
 
 showMiB:
-        Return FormatNumber(bytes / 1048576, 2) + "MiB"
+        Return FormatNumber(bytes / BytesPerMegabyte, 2) + "MiB"
 
 showKiB:
         Return FormatNumber(bytes / 1024, 2) + "KiB"

@@ -16,7 +16,7 @@ Public Class StaffService
         Dim Session As SessionContext
 
         Session = RemotingHelper.GetCurrentSession()
-        RemotingHelper.RefreshSessionEmployee(0, False)
+        RemotingHelper.SetSignOutStatus(0, False)
 
         If Not Silent Then
             RemotingHelper.LogOffEmployee(Session.EmployeeID)
@@ -88,10 +88,10 @@ Public Class StaffService
                 Dim FromEmployeeFileTransfer As ChatClient
                 SyncLock FileTransferObjects
 
-                    ToEmployeeFileTransfer = AppState.ConnectedClients(RemotingHelper.GetCurrentSession().EmployeeID)
-                    FromEmployeeFileTransfer = AppState.ConnectedClients(ToEmployeeID)
+                    FromEmployeeFileTransfer = AppState.ConnectedClients(RemotingHelper.GetCurrentSession().EmployeeID)
+                    ToEmployeeFileTransfer = AppState.ConnectedClients(ToEmployeeID)
                 End SyncLock
-                FromEmployeeFileTransfer.FileOffered(FromEmployee.FullName, KeyValueObject.Key, Data, ToEmployeeFileTransfer)
+                ToEmployeeFileTransfer.FileOffered(FromEmployee.FullName, KeyValueObject.Key, Data, FromEmployeeFileTransfer)
             Catch se As Net.Sockets.SocketException
                 Throw New ApplicationException(String.Format("45d28b58-55f7-4d5c-b92d-c04f56bb47af", Data.FileName, RemotingHelper.LoadEmployee(ToEmployeeID).FullName), se)
             Catch ex As Exception
@@ -122,13 +122,13 @@ Public Class StaffService
 
         Dim EmployeeFileTransfer As ChatClient
         Dim EmployeeID As Integer
-        Dim t As Integer = RemotingHelper.GetCurrentSession().EmployeeID
+        Dim FromEmployeeID As Integer = RemotingHelper.GetCurrentSession().EmployeeID
 
         For Each EmployeeID In EmployeeList
             Try
                 EmployeeFileTransfer = AppState.ConnectedClients(EmployeeID)
                 If Not EmployeeFileTransfer Is Nothing Then _
-                EmployeeFileTransfer.TypingActivity(t, IsTyping)
+                EmployeeFileTransfer.TypingActivity(FromEmployeeID, IsTyping)
             Catch ex As Exception
                 EmployeeFileTransfer = Nothing
             End Try
@@ -313,7 +313,7 @@ Public Class StaffService
     Public Function GetReminders() As ReminderList Implements ReportService.GetReminders
 
         RemotingHelper.UpdateSessionCache()
-        Return RemotingHelper.LoadNotifications(TextDecoder.DecodeText("", 882970431) & RemotingHelper.GetCurrentSession().EmployeeID)
+        Return RemotingHelper.LoadReminders(TextDecoder.DecodeText("", 882970431) & RemotingHelper.GetCurrentSession().EmployeeID)
 
     End Function
 
@@ -325,13 +325,13 @@ Public Class StaffService
 
     Function GetFullAttachment(ByVal AttachmentID As Integer, ByVal FileTransfer As FileTransferService) As Attachment2 Implements ReportService.getfullattachment
 
-        Dim Attachment As Attachment2, ct As AttachmentUploader
+        Dim Attachment As Attachment2, Uploader As AttachmentUploader
 
         Attachment = RemotingHelper.LoadAttachments(TextDecoder.DecodeText("", 1509734716) & AttachmentID).Item(AttachmentID)
 
         If Not Attachment Is Nothing Then
             StaffHelpers.LoadItemFile(Attachment)
-            ct = New AttachmentUploader(FileTransfer, AttachmentID, Attachment.FileData)
+            Uploader = New AttachmentUploader(FileTransfer, AttachmentID, Attachment.FileData)
         End If
 
     End Function

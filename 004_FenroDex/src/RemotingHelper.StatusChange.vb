@@ -19,8 +19,4 @@ Partial Module RemotingHelper
         DispatchAlerts(Employee, Status)
     End Sub
 
-    Public Sub SendSessionMessage(ByVal Employee As Employee2, ByVal Status As EmployeeStatus, ByVal Comment As String, ByVal DueBack As String, ByVal LogoutMessage As Boolean)
-        ChangeEmployeeStatus(Employee, Status, Comment, DueBack, LogoutMessage)
-    End Sub
-
 End Module
