@@ -45,23 +45,23 @@ Public Class EmployeeForm
 
     Private Sub LoadLists()
 
-        Dim Employee As RemotingObjects.FenroDexObject
+        Dim Record As RemotingObjects.FenroDexObject
         Dim ID As Integer
 
         With DepartmentComboBox.Items
 
             If Not DepartmentComboBox.SelectedItem Is Nothing Then
 
-                Employee = CType(DepartmentComboBox.SelectedItem, Department)
-                ID = Employee.PrimaryKey
+                Record = CType(DepartmentComboBox.SelectedItem, Department)
+                ID = Record.PrimaryKey
 
             End If
 
             .Clear()
 
-            For Each Employee In AppState.EmployeeService.GetDepartments("")
+            For Each Record In AppState.EmployeeService.GetDepartments("")
 
-                .Add(Employee)
+                .Add(Record)
 
             Next
 
@@ -75,16 +75,16 @@ Public Class EmployeeForm
 
             If EmployeeStatusComboBox.SelectedItem IsNot Nothing Then
 
-                Employee = CType(EmployeeStatusComboBox.SelectedItem, EmployeeStatus)
-                ID = Employee.PrimaryKey
+                Record = CType(EmployeeStatusComboBox.SelectedItem, EmployeeStatus)
+                ID = Record.PrimaryKey
 
             End If
 
             .Clear()
 
-            For Each Employee In AppState.EmployeeService.GetEmployeeStatuses("")
+            For Each Record In AppState.EmployeeService.GetEmployeeStatuses("")
 
-                .Add(Employee)
+                .Add(Record)
 
             Next
 

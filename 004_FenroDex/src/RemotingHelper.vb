@@ -117,9 +117,7 @@ Partial Module RemotingHelper
         Dim oSession As SessionContext
         oSession = GetCurrentSession()
         If oSession Is Nothing Then
-            Dim strMessage As String = "could not find session objec "
-            Dim strRecipient As String = RecipientID.ToString
-            MsgBox(strMessage & strRecipient, vbCritical, "")
+            MsgBox("could not find session objec " & RecipientID.ToString, vbCritical, "")
             Exit Sub
         End If
 

@@ -187,9 +187,8 @@ Friend Module StaffHelpers
                 If swoLast.PrimaryKey = swo.PrimaryKey Then
 
                     booExisted = True
-                    Dim swoExisting As FenroDexObject = swoLast
 
-                    If swoExisting Is cbo.SelectedItem Then booSelectedExisting = True
+                    If swoLast Is cbo.SelectedItem Then booSelectedExisting = True
 
                     swoLast.Assimilate(swo)
                     cbo.Items.Remove(swoLast)
@@ -228,8 +227,7 @@ Friend Module StaffHelpers
         End Select
 
 showGiB:
-        Dim gib As String = FormatNumber(bytes / 1073741824, 2)
-        Return gib + "GiB"
+        Return FormatNumber(bytes / 1073741824, 2) + "GiB"
 
 showMiB:
         Return FormatNumber(bytes / BytesPerMegabyte, 2) + "MiB"
@@ -268,8 +266,7 @@ showBusted:
 
     Public Function GetValidationErrors(ByVal e As FenroDexObject) As String
         If TypeOf (e) Is Employee2 Then
-            Dim _message As String = GetValidationErrors(CType(e, Employee2))
-            Return _message
+            Return GetValidationErrors(CType(e, Employee2))
         End If
 
         If TypeOf (e) Is Alert Then Return GetValidationErrors(CType(e, Alert))
