@@ -303,7 +303,7 @@ Public Class AlertCollection
                         Return currentAlert
                 End Select
             Next
-            Return CType(Nothing, Alert)
+            Return Nothing
         End Get
         Set(ByVal Value As Alert)
             For Each currentAlert As Alert In Me.List
@@ -312,9 +312,6 @@ Public Class AlertCollection
         End Set
     End Property
 
-    Public Sub AddSubitem(ByVal newAlert As Alert)
-        Add(newAlert)
-    End Sub
 
     Public Property ItemAt(ByVal Index As Integer) As Alert
         Get

@@ -28,7 +28,7 @@ Imports System.Runtime.Serialization
             End If
         End Set
     End Property
-    Public Property OwnerKey() As Integer
+    Public Property ParentMessageID() As Integer
         Get
             Return _EmployeeID
         End Get
@@ -118,7 +118,7 @@ Imports System.Runtime.Serialization
 
     Public Sub CopyFrom(ByVal ClassObject As Attachment2)
         _AttachmentID = ClassObject.PrimaryKey
-        _EmployeeID = ClassObject.OwnerKey
+        _EmployeeID = ClassObject.ParentMessageID
         _Description = ClassObject.FileName
         _Attachment = ClassObject.Data
         _Updated = ClassObject.IsDirty
@@ -164,7 +164,7 @@ Imports System.Runtime.Serialization
     Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
         info.AddValue("AttachmentID", _AttachmentID)
         info.AddValue("EmployeeID", _EmployeeID)
-        info.AddValue("Description", CStr(_Description))
+        info.AddValue("Description", _Description)
         info.AddValue("Attachment", _Attachment)
         info.AddValue("Updated", _Updated)
     End Sub
@@ -241,31 +241,6 @@ Imports System.Runtime.Serialization
             Data = Value
         End Set
     End Property
-    Public Property ParentMessageID() As Integer
-        Get
-            Return OwnerKey
-        End Get
-        Set(ByVal Value As Integer)
-            OwnerKey = Value
-        End Set
-    End Property
-    Public Property DatabaseChanged() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
-    Public Sub LoadFromFile(ByVal FileName As String)
-        LoadFile(FileName)
-    End Sub
-    Public Sub SetFilename(ByVal FileName As String)
-        LoadFile(FileName)
-    End Sub
-    Public Sub SaveToFile(ByVal FileName As String)
-        SaveFile(FileName)
-    End Sub
 #End Region
 
 End Class

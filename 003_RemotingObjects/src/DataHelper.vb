@@ -1,7 +1,7 @@
 Imports System.Drawing
 Module DataHelper
     Public Function LoadResourceImage(ByVal s As String) As Image
-        Dim assemblyname As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name.ToString
+        Dim assemblyname As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name
         Return Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(assemblyname & ".GraphicResources." & s))
     End Function
 

@@ -120,22 +120,6 @@ Imports System.Runtime.Serialization
             PrimaryKey = Value
         End Set
     End Property
-    Public Property HasChanged() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
-    Public Property DatabaseChanged() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
 #End Region
 
 End Class

@@ -10,9 +10,9 @@ Imports System.IO
 
   Public Event IsActiveChanged As EventHandler
   Public Event CategoryChanged As EventHandler
-  Public Event AliasChanged As EventHandler
+  Public Event EMailAddressChanged As EventHandler
   Public Event OwnerChanged As EventHandler
-  Public Event IsDeletedChanged As EventHandler
+  Public Event IsAdministratorChanged As EventHandler
   Public Event IsVisibleChanged As EventHandler
   Public Event ReferenceChanged As EventHandler
   Public Event PictureChanged As EventHandler
@@ -75,26 +75,26 @@ Imports System.IO
 
   Public Sub CopyFrom(ByVal record As Employee2)
 
-    _ParentId = record.ParentId
+    _ParentId = record.DepartmentID
     _PrimaryKey = record.PrimaryKey
-    _ChildId = record.ChildId
-    _Code = record.Code
+    _ChildId = record.StatusID
+    _Code = record.UserName
     _Title = record.Title
     _Notes = record.Notes
     _Remarks = record.Remarks
     _Picture = record.PictureData
     _Reference = record.Reference
     _Owner = record.Owner
-    _Alias = record.[Alias]
+    _Alias = record.EMailAddress
     _Category = record.Category
     _IsActive = record.IsActive
-    _IsDeleted = record.IsDeleted
+    _IsDeleted = record.IsAdministrator
     _IsVisible = record.IsVisible
     _IsDefault = record.IsDefault
     _IsEnabled = record.IsEnabled
     _IsLocked = record.IsLocked
-    Parent = record.Parent
-    Child = record.Child
+    Department = record.Department
+    Status = record.Status
     _IsModified = record.IsModified
     _FirstName = record.FirstName
     _LastName = record.LastName
@@ -142,7 +142,7 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property ParentId() As Integer
+    Public Property DepartmentID() As Integer
         Get
             Return _ParentId
         End Get
@@ -155,7 +155,7 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property ChildId() As Integer
+    Public Property StatusID() As Integer
         Get
             Return _ChildId
         End Get
@@ -168,7 +168,7 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property Code() As String
+    Public Property UserName() As String
         Get
             Return _Code
         End Get
@@ -284,7 +284,7 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property [Alias]() As String
+    Public Property EMailAddress() As String
         Get
             Return _Alias
         End Get
@@ -292,7 +292,7 @@ Imports System.IO
             If _Alias <> Value Then
                 IsModified = True
                 _Alias = Value
-                RaiseEvent AliasChanged(Me, New EventArgs)
+                RaiseEvent EMailAddressChanged(Me, New EventArgs)
             End If
         End Set
     End Property
@@ -310,7 +310,7 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property IsDeleted() As Boolean
+    Public Property IsAdministrator() As Boolean
         Get
             Return _IsDeleted
         End Get
@@ -318,7 +318,7 @@ Imports System.IO
             If Value <> _IsDeleted Then
                 IsModified = True
                 _IsDeleted = Value
-                RaiseEvent IsDeletedChanged(Me, New EventArgs)
+                RaiseEvent IsAdministratorChanged(Me, New EventArgs)
             End If
         End Set
     End Property
@@ -371,23 +371,23 @@ Imports System.IO
         End Set
     End Property
 
-    Public Property Parent() As Department
+    Public Property Department() As Department
         Get
             Return _Parent
         End Get
         Set(ByVal Value As Department)
             _Parent = Value
-            ParentId = Value.PrimaryKey
+            DepartmentID = Value.PrimaryKey
         End Set
     End Property
 
-    Public Property Child() As EmployeeStatus
+    Public Property Status() As EmployeeStatus
         Get
             Return _Child
         End Get
         Set(ByVal Value As EmployeeStatus)
             _Child = Value
-            ChildId = Value.PrimaryKey
+            StatusID = Value.PrimaryKey
         End Set
     End Property
 
@@ -613,71 +613,23 @@ Imports System.IO
             PrimaryKey = Value
         End Set
     End Property
-    Public Property DepartmentID() As Integer
-        Get
-            Return ParentId
-        End Get
-        Set(ByVal Value As Integer)
-            ParentId = Value
-        End Set
-    End Property
     Public Property OrganizationID() As Integer
         Get
-            Return ParentId
+            Return DepartmentID
         End Get
         Set(ByVal Value As Integer)
-            ParentId = Value
-        End Set
-    End Property
-    Public Property Department() As Department
-        Get
-            Return Parent
-        End Get
-        Set(ByVal Value As Department)
-            Parent = Value
-        End Set
-    End Property
-    Public Property StatusID() As Integer
-        Get
-            Return ChildId
-        End Get
-        Set(ByVal Value As Integer)
-            ChildId = Value
-        End Set
-    End Property
-    Public Property EmployeeStatusID() As Integer
-        Get
-            Return ChildId
-        End Get
-        Set(ByVal Value As Integer)
-            ChildId = Value
-        End Set
-    End Property
-    Public Property Status() As EmployeeStatus
-        Get
-            Return Child
-        End Get
-        Set(ByVal Value As EmployeeStatus)
-            Child = Value
+            DepartmentID = Value
         End Set
     End Property
     Public Property EmployeeStatus() As EmployeeStatus
         Get
-            Return Child
+            Return Status
         End Get
         Set(ByVal Value As EmployeeStatus)
-            Child = Value
+            Status = Value
         End Set
     End Property
     Public Property IsDirty() As Boolean
-        Get
-            Return IsModified
-        End Get
-        Set(ByVal Value As Boolean)
-            IsModified = Value
-        End Set
-    End Property
-    Public Property DatabaseChanged() As Boolean
         Get
             Return IsModified
         End Get
@@ -693,38 +645,6 @@ Imports System.IO
             Title = Value
         End Set
     End Property
-    Public Property UserName() As String
-        Get
-            Return Code
-        End Get
-        Set(ByVal Value As String)
-            Code = Value
-        End Set
-    End Property
-    Public Property LoginName() As String
-        Get
-            Return Code
-        End Get
-        Set(ByVal Value As String)
-            Code = Value
-        End Set
-    End Property
-    Public Property EMailAddress() As String
-        Get
-            Return [Alias]
-        End Get
-        Set(ByVal Value As String)
-            [Alias] = Value
-        End Set
-    End Property
-    Public Property IsAdministrator() As Boolean
-        Get
-            Return IsDeleted
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDeleted = Value
-        End Set
-    End Property
     Public Property LockedOut() As Boolean
         Get
             Return IsLocked
@@ -733,26 +653,13 @@ Imports System.IO
             IsLocked = Value
         End Set
     End Property
-    Public Property ChatEnabled() As Boolean
-        Get
-            Return CanChat
-        End Get
-        Set(ByVal Value As Boolean)
-            CanChat = Value
-        End Set
-    End Property
     Public ReadOnly Property FullName() As String
         Get
             Return Trim(FirstName & " " & LastName)
         End Get
     End Property
-    Public ReadOnly Property DisplayName() As String
-        Get
-            Return FullName
-        End Get
-    End Property
 
-    ' A change to a field the employee form edits marks the record changed
+    ' A change to one of these fields marks the record changed
     Private _FirstName As String = String.Empty
     Public Property FirstName() As String
         Get
@@ -819,23 +726,6 @@ Imports System.IO
         End Set
     End Property
     Public Property StatusMessage As String = String.Empty
-    ' The board shows the due-back time and the status comment under these names
-    Public Property EndDate() As String
-        Get
-            Return DueBack
-        End Get
-        Set(ByVal Value As String)
-            DueBack = Value
-        End Set
-    End Property
-    Public Property ScheduleCode() As String
-        Get
-            Return StatusComment
-        End Get
-        Set(ByVal Value As String)
-            StatusComment = Value
-        End Set
-    End Property
     Public Property SortOrder As Integer = 0
     Public Property CanChat As Boolean = False
     Public Property CanSendFiles As Boolean = False

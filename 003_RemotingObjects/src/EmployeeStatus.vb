@@ -260,14 +260,6 @@ Public Class EmployeeStatus
             PrimaryKey = Value
         End Set
     End Property
-    Public Property DatabaseChanged() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
 
     Public Property ForeColor As Integer = 0
     Public Property BackColor As Integer = 0

@@ -28,7 +28,7 @@ Public Class Message2
     Private _Children As AttachmentCollection
     Private _bChanged As Boolean
 
-    Public Property Items() As ArrayList
+    Public Property Recipients() As ArrayList
         Get
             Return _arrItems
         End Get
@@ -91,7 +91,7 @@ Public Class Message2
         End Set
     End Property
 
-    Public Property DateValue() As String
+    Public Property DueDate() As String
         Get
             Return _sDateValue
         End Get
@@ -160,7 +160,7 @@ Public Class Message2
         End Set
     End Property
 
-    Public Property Children() As AttachmentCollection
+    Public Property Attachments() As AttachmentCollection
         Get
             Return _Children
         End Get
@@ -173,8 +173,8 @@ Public Class Message2
     'Functions
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-    Public Function HasChildren() As Boolean
-        Return (Children.Count > 0)
+    Public Function HasAttachments() As Boolean
+        Return (Attachments.Count > 0)
     End Function
 
     Public Property IsDirty() As Boolean
@@ -195,8 +195,8 @@ Public Class Message2
         End Set
     End Property
 
-    Public Function HasValidDate() As Boolean
-        Return IsDate(DateValue)
+    Public Function HasDueDate() As Boolean
+        Return IsDate(DueDate)
     End Function
 
     Private Sub CreateCopy()
@@ -240,7 +240,7 @@ Public Class Message2
         'Assign the values of this object from
         'the new deserialized object
         _sNotes = objClassObject.Notes
-        _sDateValue = objClassObject.DateValue
+        _sDateValue = objClassObject.DueDate
         _sName = objClassObject.Name
         _iPosition = objClassObject.Position
         _iPrimaryKey = objClassObject.PrimaryKey
@@ -248,8 +248,8 @@ Public Class Message2
         _iLevel = objClassObject.Level
         _bIsActive = objClassObject.IsActive
         _sReference = objClassObject.Reference
-        _Children = objClassObject.Children
-        _arrItems = objClassObject.Items
+        _Children = objClassObject.Attachments
+        _arrItems = objClassObject.Recipients
         _bChanged = objClassObject.IsDirty
     End Sub
 
@@ -367,7 +367,7 @@ Public Class Message2
         info.AddValue("PreviousCopy", _PreviousCopy)
         info.AddValue(TextLookup.d52e02d81cdf024a("", 2052379297), _sReference)
         info.AddValue(TextLookup.d52e02d81cdf024a("", 326305746), _Children)
-        info.AddValue(TextLookup.d52e02d81cdf024a("", 2069166613), Items)
+        info.AddValue(TextLookup.d52e02d81cdf024a("", 2069166613), Recipients)
 
         info.AddValue("bChanged", _bChanged)
 
@@ -397,52 +397,6 @@ Public Class Message2
             PrimaryKey = Value
         End Set
     End Property
-    Public Property Attachments() As AttachmentCollection
-        Get
-            Return Children
-        End Get
-        Set(ByVal Value As AttachmentCollection)
-            Children = Value
-        End Set
-    End Property
-    Public Property MessageAttachments() As AttachmentCollection
-        Get
-            Return Children
-        End Get
-        Set(ByVal Value As AttachmentCollection)
-            Children = Value
-        End Set
-    End Property
-    Public Function HasAttachments() As Boolean
-        Return HasChildren()
-    End Function
-    Public Property Recipients() As ArrayList
-        Get
-            Return Items
-        End Get
-        Set(ByVal Value As ArrayList)
-            Items = Value
-        End Set
-    End Property
-    Public Property DueDate() As String
-        Get
-            Return DateValue
-        End Get
-        Set(ByVal Value As String)
-            DateValue = Value
-        End Set
-    End Property
-    Public Function HasDueDate() As Boolean
-        Return HasValidDate()
-    End Function
-    Public Property DatabaseChanged() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
     Public Property FromEmployeeID() As Integer
         Get
             Return SenderID
@@ -451,52 +405,12 @@ Public Class Message2
             SenderID = Value
         End Set
     End Property
-    Public Property FromName() As String
-        Get
-            Return SenderName
-        End Get
-        Set(ByVal Value As String)
-            SenderName = Value
-        End Set
-    End Property
     Public Property ToEmployeeID() As Integer
         Get
             Return RecipientID
         End Get
         Set(ByVal Value As Integer)
             RecipientID = Value
-        End Set
-    End Property
-    Public Property EmployeeID() As Integer
-        Get
-            Return RecipientID
-        End Get
-        Set(ByVal Value As Integer)
-            RecipientID = Value
-        End Set
-    End Property
-    Public Property ReadReceiptRequested() As Boolean
-        Get
-            Return ReadReceipt
-        End Get
-        Set(ByVal Value As Boolean)
-            ReadReceipt = Value
-        End Set
-    End Property
-    Public Property DeliveryDate() As String
-        Get
-            Return Timestamp
-        End Get
-        Set(ByVal Value As String)
-            Timestamp = Value
-        End Set
-    End Property
-    Public Property MessageText() As String
-        Get
-            Return Body
-        End Get
-        Set(ByVal Value As String)
-            Body = Value
         End Set
     End Property
     Public Function IsRead() As Boolean
@@ -510,7 +424,7 @@ Public Class Message2
     Public Property DateRead As String = String.Empty
     Public Property SenderID As Integer = 0
     Public Property RecipientID As Integer = 0
-    Public Property ReadReceipt As Boolean = False
+    Public Property ReadReceiptRequested As Boolean = False
     Public Property SendEmail As Boolean = False
 #End Region
 

@@ -103,7 +103,7 @@ Public Class PhoneMessage2
 		End Set
 	End Property
 
-	Public Property [Date]() As String
+	Public Property DueDate() As String
 		Get
 			Return _Date
 		End Get
@@ -264,7 +264,7 @@ Public Class PhoneMessage2
 #End Region ' Properties
 
 #Region "Methods"
-	Public Function HasValidDate() As Boolean
+	Public Function HasDueDate() As Boolean
 		Return IsDate(_Date)
 	End Function 'HasValidDate
 
@@ -286,7 +286,7 @@ Public Class PhoneMessage2
 		_Active = Source.Active
 		_Description = Source.Description
 		_Title = Source.Title
-		_Date = Source.Date
+		_Date = Source.DueDate
 		_Reference = Source.Reference
 		_Quantity = Source.Quantity
 		_Comment = Source.Comment
@@ -497,73 +497,6 @@ Public Class PhoneMessage2
 			PrimaryKey = Value
 		End Set
 	End Property
-	Public Property DueDate() As String
-		Get
-			Return [Date]
-		End Get
-		Set(ByVal Value As String)
-			[Date] = Value
-		End Set
-	End Property
-	Public Function HasDueDate() As Boolean
-		Return HasValidDate()
-	End Function
-	Public Property DatabaseChanged() As Boolean
-		Get
-			Return IsDirty
-		End Get
-		Set(ByVal Value As Boolean)
-			IsDirty = Value
-		End Set
-	End Property
-	Public Property CallerCompany() As String
-		Get
-			Return Company
-		End Get
-		Set(ByVal Value As String)
-			Company = Value
-		End Set
-	End Property
-	Public Property CallerPhone() As String
-		Get
-			Return Phone
-		End Get
-		Set(ByVal Value As String)
-			Phone = Value
-		End Set
-	End Property
-	Public Property PhoneNumber() As String
-		Get
-			Return Phone
-		End Get
-		Set(ByVal Value As String)
-			Phone = Value
-		End Set
-	End Property
-	Public Property MessageText() As String
-		Get
-			Return Message
-		End Get
-		Set(ByVal Value As String)
-			Message = Value
-		End Set
-	End Property
-	Public Property Body() As String
-		Get
-			Return Message
-		End Get
-		Set(ByVal Value As String)
-			Message = Value
-		End Set
-	End Property
-	Public Property TimeOfCall() As String
-		Get
-			Return Timestamp
-		End Get
-		Set(ByVal Value As String)
-			Timestamp = Value
-		End Set
-	End Property
 	Public Property DateSent() As String
 		Get
 			Return Timestamp
@@ -594,14 +527,6 @@ Public Class PhoneMessage2
 		End Get
 		Set(ByVal Value As Integer)
 			RecipientID = Value
-		End Set
-	End Property
-	Public Property PleaseCall() As Boolean
-		Get
-			Return CallBack
-		End Get
-		Set(ByVal Value As Boolean)
-			CallBack = Value
 		End Set
 	End Property
 

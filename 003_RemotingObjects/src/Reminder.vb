@@ -33,7 +33,7 @@ Imports System.Data
     Public Event PrimaryKeyChanged As EventHandler
     Public Event ActiveChanged As EventHandler
     Public Event CodeChanged As EventHandler
-    Public Event EnabledChanged As EventHandler
+    Public Event ShowPopupChanged As EventHandler
 
 #End Region
 
@@ -66,7 +66,7 @@ Imports System.Data
             RaiseEvent SequenceChanged(Me, New EventArgs)
         End Set
     End Property
-    Public Property StartDate() As String
+    Public Property ReminderDate() As String
         Get
             Return _StartDate
         End Get
@@ -144,7 +144,7 @@ Imports System.Data
             RaiseEvent NoteChanged(Me, New EventArgs)
         End Set
     End Property
-    Public Property IsEnabled() As Boolean
+    Public Property ShowPopup() As Boolean
         Get
             Return _IsEnabled
         End Get
@@ -154,7 +154,7 @@ Imports System.Data
             End If
             IsDirty = True
             _IsEnabled = Value
-            RaiseEvent EnabledChanged(Me, New EventArgs)
+            RaiseEvent ShowPopupChanged(Me, New EventArgs)
         End Set
     End Property
     Public Property IsDirty() As Boolean
@@ -225,13 +225,13 @@ Imports System.Data
     Public Sub CopyFrom(ByVal NewReminder As Reminder)
         _Name = NewReminder.Name
         _Sequence = NewReminder.Sequence
-        _StartDate = NewReminder.StartDate
+        _StartDate = NewReminder.ReminderDate
         _PrimaryKey = NewReminder.PrimaryKey
         _Description = NewReminder.Description
         _IsActive = NewReminder.IsActive
         _Code = NewReminder.Code
         _Note = NewReminder.Note
-        _IsEnabled = NewReminder.IsEnabled
+        _IsEnabled = NewReminder.ShowPopup
 
         _IsDirty = NewReminder.IsDirty
         _Subject = NewReminder.Subject
@@ -364,60 +364,12 @@ Imports System.Data
             PrimaryKey = Value
         End Set
     End Property
-    Public Property DatabaseChanged() As Boolean
-        Get
-            Return IsDirty
-        End Get
-        Set(ByVal Value As Boolean)
-            IsDirty = Value
-        End Set
-    End Property
-    Public Property ReminderDate() As String
-        Get
-            Return StartDate
-        End Get
-        Set(ByVal Value As String)
-            StartDate = Value
-        End Set
-    End Property
-    Public Property RemindTime() As String
-        Get
-            Return StartDate
-        End Get
-        Set(ByVal Value As String)
-            StartDate = Value
-        End Set
-    End Property
     Public Property ReminderTime() As String
         Get
-            Return StartDate
+            Return ReminderDate
         End Get
         Set(ByVal Value As String)
-            StartDate = Value
-        End Set
-    End Property
-    Public Property ShowPopup() As Boolean
-        Get
-            Return IsEnabled
-        End Get
-        Set(ByVal Value As Boolean)
-            IsEnabled = Value
-        End Set
-    End Property
-    Public Property Message() As String
-        Get
-            Return Body
-        End Get
-        Set(ByVal Value As String)
-            Body = Value
-        End Set
-    End Property
-    Public Property MessageText() As String
-        Get
-            Return Body
-        End Get
-        Set(ByVal Value As String)
-            Body = Value
+            ReminderDate = Value
         End Set
     End Property
 
@@ -487,10 +439,8 @@ End Class
         End Get
         Set(ByVal Value As Reminder)
             Dim Alrm As Reminder
-            Dim TempAlrmID As Integer
             For Each Alrm In List
-                TempAlrmID = Alrm.PrimaryKey
-                If TempAlrmID = ReminderID Then
+                If Alrm.PrimaryKey = ReminderID Then
                     Alrm.CopyFrom(Value)
                 End If
             Next

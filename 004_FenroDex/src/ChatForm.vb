@@ -159,7 +159,7 @@ Partial Class ChatForm
 
     Private Function GetEmployeeName(ByVal EmployeeID As Integer) As String
         For Each emp As RemotingObjects.Employee2 In UserList.Items
-            If emp.EmployeeID = EmployeeID Then Return emp.DisplayName
+            If emp.EmployeeID = EmployeeID Then Return emp.FullName
         Next
         Return ""
     End Function

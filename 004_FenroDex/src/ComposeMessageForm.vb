@@ -138,8 +138,8 @@ Public Class ComposeMessageForm
 				.Subject = SubjectBox.Text
 				.SenderID = AppState.CurrentEmployee.EmployeeID
 				.SenderName = AppState.CurrentEmployee.FullName
-				.EmployeeID = 0
-				.ReadReceipt = ReadReceiptCheckBox.Checked
+				.RecipientID = 0
+				.ReadReceiptRequested = ReadReceiptCheckBox.Checked
 
 				For Each Attachment In AttachmentsList.Items
 					.Attachments.Add(Attachment)
@@ -235,7 +235,7 @@ Public Class ComposeMessageForm
 		fileinfo = New System.IO.FileInfo(filename)
 		Me.Cursor = Cursors.WaitCursor
 		Record.FileName = fileinfo.Name
-		Record.SetFilename(filename)
+		Record.LoadFile(filename)
 
 		AttachmentsList.Items.Add(Record)
 		Me.Cursor = Cursors.Default

@@ -70,7 +70,7 @@ Public Class DepartmentForm
             Return False
         End If
         Call SetData()
-        Select Case Me.currentDept.HasChanged
+        Select Case Me.currentDept.IsDirty
             Case True
                 Select Case MsgBox("Changes have been made to the current department!  Do you want to save these changes?", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Save current department?")
                     Case MsgBoxResult.Yes
@@ -112,7 +112,7 @@ Public Class DepartmentForm
         Try
             Call SetData()
             If Not Me.currentDept Is Nothing Then
-                If Me.currentDept.HasChanged = True Then
+                If Me.currentDept.IsDirty = True Then
                     Me.currentDept = CType(AppState.EmployeeService.SaveObject(Me.currentDept), RemotingObjects.Department)
                     StaffHelpers.AddOrUpdateItem(Me.DepartmentComboBox, Me.currentDept)
                     Me.DepartmentComboBox.SelectedItem = Me.currentDept

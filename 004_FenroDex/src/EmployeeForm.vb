@@ -105,7 +105,7 @@ Public Class EmployeeForm
             PhoneTextBox.Text = .Phone
             ExtensionTextBox.Text = .Extension
             UserNameTextBox.Text = .UserName
-            StaffHelpers.SelectItemByKey(EmployeeStatusComboBox, .EmployeeStatusID)
+            StaffHelpers.SelectItemByKey(EmployeeStatusComboBox, .StatusID)
             StatusCommentTextBox.Text = .StatusComment
             AdministratorCheckBox.Checked = .IsAdministrator
             LockedOutCheckBox.Checked = .LockedOut

@@ -969,10 +969,10 @@ Partial Public Class MainForm
 
     Private Sub SendEmail()
 
-        ' A new mail to the selected employees (Alias holds the e-mail address)
+        ' A new mail to the selected employees
         Dim aAddresses As New ArrayList
         For Each oItem As EmployeeListItem In EmployeeList.SelectedItems
-            If Not String.IsNullOrEmpty(oItem.Staff.Alias) Then aAddresses.Add(oItem.Staff.Alias)
+            If Not String.IsNullOrEmpty(oItem.Staff.EMailAddress) Then aAddresses.Add(oItem.Staff.EMailAddress)
         Next
         If aAddresses.Count > 0 Then Process.Start("mailto:" & String.Join(";", CType(aAddresses.ToArray(GetType(String)), String())))
 
@@ -1060,7 +1060,7 @@ Partial Public Class MainForm
         If AlertList.SelectedItems.Count = 0 Then Exit Sub
 
         For Each oItem As AlertListItem In AlertList.SelectedItems
-            _alertForm.Alerts.AddSubitem(oItem.Alert)
+            _alertForm.Alerts.Add(oItem.Alert)
         Next
         _alertForm.Show()
 

@@ -207,7 +207,7 @@ Partial Public Class MainForm
 
 	Private Sub ShowIncomingAlert(ByVal aAlert As Alert)
 		Dialogs.PlaySound(AppSettings.AlertSound, False)
-		_alertForm.Alerts.AddSubitem(aAlert)
+		_alertForm.Alerts.Add(aAlert)
 		_alertForm.Show()
 		Focus()
 	End Sub

@@ -169,7 +169,7 @@ Public Class MessageListControl
         'If its already in the list, don't add it
         If bUpdated Then Exit Sub
 
-        If Not IsDate(Message.DeliveryDate) Then
+        If Not IsDate(Message.Timestamp) Then
             Dialogs.PlaySound(AppSettings.NewMessageSound, False)
         End If
 
@@ -237,12 +237,12 @@ Public Class MessageListControl
         If Not iMessage.Message.IsRead() Then
             'mark the message as read
             Dim readMessage As RemotingObjects.Message2 = iMessage.Message
-            Dim attachments As RemotingObjects.AttachmentCollection = readMessage.MessageAttachments
-            readMessage.MessageAttachments = New RemotingObjects.AttachmentCollection
+            Dim attachments As RemotingObjects.AttachmentCollection = readMessage.Attachments
+            readMessage.Attachments = New RemotingObjects.AttachmentCollection
             Try
                 readMessage = AppState.EmployeeService.MessageRead(readMessage)
             Finally
-                readMessage.MessageAttachments = attachments
+                readMessage.Attachments = attachments
             End Try
             iMessage.Message = readMessage
 
@@ -259,7 +259,7 @@ Public Class MessageListControl
         'loop through and add all of the attachments
         Dim fileAttachment As RemotingObjects.Attachment2
         Dim attachment As AttachmentMessage
-        For Each fileAttachment In iMessage.Message.MessageAttachments
+        For Each fileAttachment In iMessage.Message.Attachments
             attachment = New AttachmentMessage(fileAttachment, fileAttachment.FileName)
             Me.AttachmentsMenuItem.MenuItems.Add(attachment)
             AddHandler attachment.Click, AddressOf Attachment_Click

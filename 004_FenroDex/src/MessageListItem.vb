@@ -17,7 +17,7 @@ Public Class MessageListItem
     Private Sub FillSubItems()
         SubItems.Clear()
         With _Message
-            Me.Text = .DeliveryDate
+            Me.Text = .Timestamp
             SubItems.Add(.Subject)
             SubItems.Add(.SenderName)
         End With

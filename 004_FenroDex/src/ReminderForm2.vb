@@ -55,11 +55,11 @@ Public Class ReminderForm2
 
     Private Function UpdateReminder() As Boolean
         With _Reminder
-            .StartDate = ReminderDatePicker.Value.ToString
+            .ReminderDate = ReminderDatePicker.Value.ToString
             .AssignedTo = AppState.CurrentEmployee.EmployeeID
             .Subject = SubjectTextBox.Text
             .Body = BodyEditor.RtfContent
-            .IsEnabled = DisplayCheckBox.Checked
+            .ShowPopup = DisplayCheckBox.Checked
             .Command = CommandLineTextBox.Text
             .Arguments = ParametersTextBox.Text
             .IsActive = EnabledCheckBox.Checked
@@ -80,11 +80,11 @@ Public Class ReminderForm2
 
     Private Function AddReminder() As Boolean
         With _Reminder
-            .StartDate = ReminderDatePicker.Value.ToString
+            .ReminderDate = ReminderDatePicker.Value.ToString
             .AssignedTo = AppState.CurrentEmployee.EmployeeID
             .Subject = SubjectTextBox.Text
             .Body = BodyEditor.RtfContent
-            .IsEnabled = DisplayCheckBox.Checked
+            .ShowPopup = DisplayCheckBox.Checked
             .Command = CommandLineTextBox.Text
             .Arguments = ParametersTextBox.Text
             .IsActive = EnabledCheckBox.Checked
@@ -116,8 +116,8 @@ Public Class ReminderForm2
         BodyEditor.RtfContent = _Reminder.Body
         With Me
             SubjectTextBox.Text = ._Reminder.Subject
-            ReminderDatePicker.Value = ._Reminder.StartDate
-            DisplayCheckBox.Checked = ._Reminder.IsEnabled
+            ReminderDatePicker.Value = ._Reminder.ReminderDate
+            DisplayCheckBox.Checked = ._Reminder.ShowPopup
             CommandLineTextBox.Text = ._Reminder.Command
             ParametersTextBox.Text = ._Reminder.Arguments
             EnabledCheckBox.Checked = ._Reminder.IsActive

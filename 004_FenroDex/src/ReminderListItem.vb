@@ -19,7 +19,7 @@ Public Class ReminderListItem
             SubItems.Add(.Subject)
             SubItems.Add(StaffHelpers.FormatBooleanText(.IsImportant))
             SubItems.Add(.Category)
-            SubItems.Add(.Message)
+            SubItems.Add(.Body)
             SubItems.Add(StaffHelpers.FormatBooleanText(.IsRead))
         End With
     End Sub

@@ -56,7 +56,7 @@ Public Class ReminderScheduler
 				If remind_.IsActive Then
 					' Counts second boundaries crossed, so a reminder set for 10:00:00 is not
 					' raised at 10:00:00.9, only from 10:00:01.
-					If DateDiff(DateInterval.Second, CDate(remind_.RemindTime), Now) > 0 Then
+					If DateDiff(DateInterval.Second, CDate(remind_.ReminderDate), Now) > 0 Then
 						RaiseEvent ReminderDue(remind_)
 						removes.Add(remind_)
 					End If

@@ -140,7 +140,7 @@ Public Class StaffDatabase
             .Parameters.Add(TextDecoder.DecodeText("", 686665189), Employee.Extension)
             .Parameters.Add(TextDecoder.DecodeText("", 1008196654), Employee.EMailAddress)
             .Parameters.Add(TextDecoder.DecodeText("", 1232100006), Employee.MobilePhone)
-            .Parameters.Add(TextDecoder.DecodeText("", 1780921399), Employee.LoginName)
+            .Parameters.Add(TextDecoder.DecodeText("", 1780921399), Employee.UserName)
 
             If Not Employee.IsGroupAccount Then
                 .Parameters.Add(TextDecoder.DecodeText("", 1572174929), Employee.Password)
@@ -162,7 +162,7 @@ Public Class StaffDatabase
                 AppState.Employees.Add(Employee)
             End If
 
-            Employee.DatabaseChanged = False
+            Employee.IsDirty = False
         End With
 
         Return Employee
@@ -191,7 +191,7 @@ Public Class StaffDatabase
             .Parameters.Add(TextDecoder.DecodeText("", 1347439124), Message.Timestamp)
             .Parameters.Add(TextDecoder.DecodeText("", 302458235), IIf(Not Message.HasDueDate(), DBNull.Value, Message.DueDate))
             .Parameters.Add("@Subject", Message.Subject)
-            .Parameters.Add(TextDecoder.DecodeText("", 1228736727), Message.MessageText)
+            .Parameters.Add(TextDecoder.DecodeText("", 1228736727), Message.Body)
             .Parameters.Add(TextDecoder.DecodeText("", 442368862), Message.SendEmail)
             .Parameters.Add("@MessageID", Message.MessageID)
 
@@ -216,7 +216,7 @@ Public Class StaffDatabase
                 End If
             End If
 
-            Message.DatabaseChanged = False
+            Message.IsDirty = False
         End With
 
         Return Message
@@ -244,14 +244,14 @@ Public Class StaffDatabase
             .Parameters.Add(TextDecoder.DecodeText("", 1524813188), IIf(Not PhoneMessage.HasDueDate(), DBNull.Value, PhoneMessage.DueDate))
             .Parameters.Add(TextDecoder.DecodeText("", 1844505860), PhoneMessage.CallerName)
             .Parameters.Add(TextDecoder.DecodeText("", 707647853), PhoneMessage.Extension)
-            .Parameters.Add(TextDecoder.DecodeText("", 136863731), PhoneMessage.CallerCompany)
-            .Parameters.Add(TextDecoder.DecodeText("", 1273377215), PhoneMessage.MessageText)
-            .Parameters.Add(TextDecoder.DecodeText("", 246034558), PhoneMessage.PhoneNumber)
+            .Parameters.Add(TextDecoder.DecodeText("", 136863731), PhoneMessage.Company)
+            .Parameters.Add(TextDecoder.DecodeText("", 1273377215), PhoneMessage.Message)
+            .Parameters.Add(TextDecoder.DecodeText("", 246034558), PhoneMessage.Phone)
             .Parameters.Add(TextDecoder.DecodeText("", 148698358), PhoneMessage.MobileNumber)
             .Parameters.Add(TextDecoder.DecodeText("", 170132826), PhoneMessage.FaxNumber)
             .Parameters.Add(TextDecoder.DecodeText("", 726965581), PhoneMessage.CallerEMail)
-            .Parameters.Add(TextDecoder.DecodeText("", 516812287), PhoneMessage.PleaseCall)
-            .Parameters.Add("@TimeOfCall", PhoneMessage.TimeOfCall)
+            .Parameters.Add(TextDecoder.DecodeText("", 516812287), PhoneMessage.CallBack)
+            .Parameters.Add("@TimeOfCall", PhoneMessage.Timestamp)
             .Parameters.Add("@PhoneMessageID", PhoneMessage.PhoneMessageID)
 
             Try
@@ -272,7 +272,7 @@ Public Class StaffDatabase
                 End If
             End If
 
-            PhoneMessage.DatabaseChanged = False
+            PhoneMessage.IsDirty = False
         End With
 
         Return PhoneMessage
@@ -302,7 +302,7 @@ Public Class StaffDatabase
                 StaffHelpers.SaveItemFile(Attachment)
             End If
 
-            Attachment.DatabaseChanged = False
+            Attachment.IsDirty = False
         End With
 
         Return Attachment
@@ -324,7 +324,7 @@ Public Class StaffDatabase
             .Parameters.Add(TextDecoder.DecodeText("", 374495588), Reminder.AssignedTo)
             .Parameters.Add(TextDecoder.DecodeText("", 455668980), Reminder.ReminderDate)
             .Parameters.Add(TextDecoder.DecodeText("", 1483838220), Reminder.Subject)
-            .Parameters.Add(TextDecoder.DecodeText("", 2001483239), Reminder.MessageText)
+            .Parameters.Add(TextDecoder.DecodeText("", 2001483239), Reminder.Body)
             .Parameters.Add(TextDecoder.DecodeText("", 2111314784), Reminder.ReminderTime)
             .Parameters.Add(TextDecoder.DecodeText("", 774264340), Reminder.Recurrence)
             .Parameters.Add(TextDecoder.DecodeText("", 2041410195), Reminder.Completed)
@@ -337,7 +337,7 @@ Public Class StaffDatabase
                 Reminder.ReminderID = GetNewId(TextDecoder.DecodeText("", 670444333))
             End If
 
-            Reminder.DatabaseChanged = False
+            Reminder.IsDirty = False
         End With
 
         Return Reminder
@@ -367,7 +367,7 @@ Public Class StaffDatabase
                 Department.DepartmentID = GetNewId("Departments")
             End If
 
-            Department.DatabaseChanged = False
+            Department.IsDirty = False
             AppState.Departments = RemotingHelper.LoadDepartments("")
         End With
 
@@ -400,7 +400,7 @@ Public Class StaffDatabase
                 Status.EmployeeStatusID = GetNewId("EmployeeStatuses")
             End If
 
-            Status.DatabaseChanged = False
+            Status.IsDirty = False
             AppState.EmployeeStatuses = RemotingHelper.LoadEmployeeStatuses("")
         End With
 

@@ -102,14 +102,14 @@ Friend Module StaffHelpers
         Dim fileName As String
         Dim folder As String = EnsureDataFolder()
         fileName = folder & attachment.Id.ToString() & ".dat"
-        attachment.SaveToFile(fileName)
+        attachment.SaveFile(fileName)
     End Sub
 
     Public Sub LoadItemFile(ByRef attachment As Attachment2)
         Dim fileName As String
         Dim folder As String = EnsureDataFolder()
         fileName = folder & attachment.Id.ToString() & ".dat"
-        attachment.LoadFromFile(fileName)
+        attachment.LoadFile(fileName)
     End Sub
 
     Public Function EnsureDataFolder() As String
@@ -372,7 +372,7 @@ showBusted:
         Dim _message As String = String.Empty
 
         With e
-            If .CallerName.Trim.Length = 0 And .CallerCompany.Trim.Length = 0 And .CallerPhone.Trim.Length = 0 And .Body.Trim.Length = 0 Then
+            If .CallerName.Trim.Length = 0 And .Company.Trim.Length = 0 And .Phone.Trim.Length = 0 And .Message.Trim.Length = 0 Then
                 _message += "Must enter the caller's details or a message." & vbCrLf
             End If
         End With

@@ -88,8 +88,8 @@ Public Class EmployeeListItem
             With .SubItems
                 .Add(Me.Staff.Department.Description)
                 .Add(Staff.Status.Description)
-                .Add(Staff.EndDate)
-                .Add(Staff.ScheduleCode)
+                .Add(Staff.DueBack)
+                .Add(Staff.StatusComment)
                 .Add(Staff.Notes)
                 .Add(Staff.Location)
                 ' Index 2 is the status column: 0 is the name, 1 the department.

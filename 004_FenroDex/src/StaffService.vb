@@ -106,7 +106,7 @@ Public Class StaffService
 
         Dim ChatEmployees As New EmployeeCollection
         For Each Employee As Employee2 In AppState.Employees
-            If Employee.ChatEnabled And AppState.ConnectedClients.ContainsKey(Employee.EmployeeID) And Employee.EmployeeID <> ExcludeMyEmployeeID And Employee.Status.IsAvailable Then
+            If Employee.CanChat And AppState.ConnectedClients.ContainsKey(Employee.EmployeeID) And Employee.EmployeeID <> ExcludeMyEmployeeID And Employee.Status.IsAvailable Then
                 ChatEmployees.Add(Employee)
             End If
         Next
@@ -294,7 +294,7 @@ Public Class StaffService
                 .FromEmployeeID = Message.ToEmployeeID
                 Try
                     ToEmployee = AppState.Employees.Item(Message.ToEmployeeID)
-                    .FromName = ToEmployee.FullName
+                    .SenderName = ToEmployee.FullName
                 Catch e As Exception
                 End Try
                 .Subject = TextDecoder.DecodeText("", 472100809)

@@ -91,7 +91,7 @@ Public Class MessageTests
             Assert.Equal("Budget", Sent.Subject)
             Assert.Contains("Figures attached.", Sent.Body)
             Assert.Equal(1, Sent.SenderID)
-            Assert.True(Sent.ReadReceipt)
+            Assert.True(Sent.ReadReceiptRequested)
             Assert.Same(Attachment, Sent.Attachments.Cast(Of Attachment2)().Single())
             Assert.Equal(1, Answered)
         End Using
@@ -142,7 +142,7 @@ Public Class MessageTests
         Using Window As New MainForm With {.Client = Callback}
             Window.Show()
 
-            RunAnswering("OK", Sub() Callback.MessageArrived(New Message2 With {.MessageID = 5, .Subject = "Budget", .DeliveryDate = Now.ToString()}),
+            RunAnswering("OK", Sub() Callback.MessageArrived(New Message2 With {.MessageID = 5, .Subject = "Budget", .Timestamp = Now.ToString()}),
                          Function() Window.MessageViewPanel.MessageList.Items.Count > 0)
 
             Assert.Equal("Budget", Window.MessageViewPanel.MessageList.Items(0).SubItems(1).Text)

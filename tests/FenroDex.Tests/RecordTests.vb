@@ -24,7 +24,7 @@ Public Class RecordTests
         Assert.Equal({"5", "a.txt", "3", "9"}, {CStr(File.ID), File.FileName, CStr(File.FileData.Length), CStr(File.ParentMessageID)})
 
         Dim Call1 As PhoneMessage2 = Trip(New PhoneMessage2 With {.PhoneMessageID = 4, .CallerName = "Bob", .Company = "Acme", .Message = "{\rtf1 call}", .Urgent = True, .ToEmployeeID = 7, .FromEmployeeName = "Ann Lee"})
-        Assert.Equal({"4", "Bob", "Acme", "{\rtf1 call}", "7", "Ann Lee"}, {CStr(Call1.PhoneMessageID), Call1.CallerName, Call1.CallerCompany, Call1.Body, CStr(Call1.RecipientID), Call1.SenderName})
+        Assert.Equal({"4", "Bob", "Acme", "{\rtf1 call}", "7", "Ann Lee"}, {CStr(Call1.PhoneMessageID), Call1.CallerName, Call1.Company, Call1.Message, CStr(Call1.RecipientID), Call1.SenderName})
         Assert.True(Call1.Urgent)
     End Sub
 
@@ -49,7 +49,7 @@ Public Class RecordTests
         Assert.Equal("3 Description", Sales.DepartmentID & " " & Sales.Description)
 
         Dim Status As New EmployeeStatus(Row("Description", "EmployeeStatusID=2 ForeColor=255 BackColor=0", "UseAsDefault InActive CanLogIn CanRestartClient IsAvailable RequiresDueBack Required IsCurrent"))
-        Assert.True(Status.EmployeeStatusID = 2 And Status.ForeColor = 255 And Status.IsAvailable And Status.IsCurrent And Not Status.DatabaseChanged)
+        Assert.True(Status.EmployeeStatusID = 2 And Status.ForeColor = 255 And Status.IsAvailable And Status.IsCurrent And Not Status.IsDirty)
         Assert.True(Status.IsDefault And Not Status.IsActive)
 
         Dim File As New Attachment2(Row("Description", "EmployeeAttachmentID=5 EmployeeID=9", ""))
@@ -59,7 +59,7 @@ Public Class RecordTests
                                            "Quantity=1 PrimaryKey=4 SortOrder=0 SenderID=8 RecipientID=9",
                                            "Active Enabled Locked Deleted Hidden Published CallBack Telephoned ReturnedCall Urgent WantsToSeeYou WillCallBack")
         Dim Call1 As New PhoneMessage2(CallRow)
-        Assert.Equal({"4", "8", "9", "CallerName", "Company", "Message"}, {CStr(Call1.PhoneMessageID), CStr(Call1.FromEmployeeID), CStr(Call1.ToEmployeeID), Call1.CallerName, Call1.Company, Call1.MessageText})
+        Assert.Equal({"4", "8", "9", "CallerName", "Company", "Message"}, {CStr(Call1.PhoneMessageID), CStr(Call1.FromEmployeeID), CStr(Call1.ToEmployeeID), Call1.CallerName, Call1.Company, Call1.Message})
         Assert.True(Call1.Urgent And Call1.WillCallBack)
         CallRow("Notes") = DBNull.Value
         Assert.Equal(4, New PhoneMessage2(CallRow).PhoneMessageID)
