@@ -14,7 +14,7 @@ Partial Class ComposeMessageForm
 
 	Private components As System.ComponentModel.IContainer
 
-	Friend WithEvents FirstNameLabel As System.Windows.Forms.Label
+	Friend WithEvents SubjectLabel As System.Windows.Forms.Label
 	Friend WithEvents BodyLabel As System.Windows.Forms.Label
 	Friend WithEvents CloseButton3 As FenroDex.SkinnedButton
 	Friend WithEvents SendButton As FenroDex.SkinnedButton
@@ -32,7 +32,7 @@ Partial Class ComposeMessageForm
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(ComposeMessageForm))
 		Me.SubjectBox = New System.Windows.Forms.TextBox
-		Me.FirstNameLabel = New System.Windows.Forms.Label
+		Me.SubjectLabel = New System.Windows.Forms.Label
 		Me.BodyLabel = New System.Windows.Forms.Label
 		Me.CloseButton3 = New FenroDex.SkinnedButton
 		Me.SendButton = New FenroDex.SkinnedButton
@@ -60,17 +60,17 @@ Partial Class ComposeMessageForm
 		Me.SubjectBox.TabIndex = 1
 		Me.SubjectBox.Text = ""
 		'
-		'FirstNameLabel
+		'SubjectLabel
 		'
-		Me.FirstNameLabel.AutoSize = True
-		Me.FirstNameLabel.BackColor = System.Drawing.Color.Transparent
-		Me.FirstNameLabel.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.FirstNameLabel.ForeColor = System.Drawing.SystemColors.ControlText
-		Me.FirstNameLabel.Location = New System.Drawing.Point(232, 48)
-		Me.FirstNameLabel.Name = "FirstNameLabel"
-		Me.FirstNameLabel.Size = New System.Drawing.Size(51, 17)
-		Me.FirstNameLabel.TabIndex = 0
-		Me.FirstNameLabel.Text = "Subject"
+		Me.SubjectLabel.AutoSize = True
+		Me.SubjectLabel.BackColor = System.Drawing.Color.Transparent
+		Me.SubjectLabel.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.SubjectLabel.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.SubjectLabel.Location = New System.Drawing.Point(232, 48)
+		Me.SubjectLabel.Name = "SubjectLabel"
+		Me.SubjectLabel.Size = New System.Drawing.Size(51, 17)
+		Me.SubjectLabel.TabIndex = 0
+		Me.SubjectLabel.Text = "Subject"
 		'
 		'BodyLabel
 		'
@@ -238,7 +238,7 @@ Partial Class ComposeMessageForm
 		Me.Controls.Add(Me.SendButton)
 		Me.Controls.Add(Me.BodyLabel)
 		Me.Controls.Add(Me.SubjectBox)
-		Me.Controls.Add(Me.FirstNameLabel)
+		Me.Controls.Add(Me.SubjectLabel)
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
 		Me.HelpLinks.SetHelpKeyword(Me, "manual/Default.htm")
 		Me.HelpLinks.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.Topic)
@@ -248,7 +248,7 @@ Partial Class ComposeMessageForm
 		Me.Text = "Send Mail"
 		Me.Caption = ""
 		Me.TitleImage = CType(resources.GetObject("$this.TitleImage"), System.Drawing.Image)
-		Me.Controls.SetChildIndex(Me.FirstNameLabel, 0)
+		Me.Controls.SetChildIndex(Me.SubjectLabel, 0)
 		Me.Controls.SetChildIndex(Me.SubjectBox, 0)
 		Me.Controls.SetChildIndex(Me.BodyLabel, 0)
 		Me.Controls.SetChildIndex(Me.SendButton, 0)
